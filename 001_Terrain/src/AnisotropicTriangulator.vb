@@ -772,8 +772,8 @@ Imports System.Runtime.InteropServices
 
         For nCn = 1 To cCon.Count
             If cCon(nCn).Model = Triangulator.cEnumModel.csHole Then
-                For nPu = 1 To cCon(nCn).Nodes()
-                    cCon(nCn).P(nPu, X, Y, Z)
+                For nPu = 1 To cCon(nCn).Count
+                    cCon(nCn).GetPoint(nPu, X, Y, Z)
                     nVet = nVet + 1
                     ReDim Preserve PuVet(nVet)
                     PuVet(nVet).X = X
@@ -1164,6 +1164,7 @@ Imports System.Runtime.InteropServices
 
         edgeNum = edgeNum + 1
         ReDim Preserve edgeArray(edgeNum)
+        edgeArray(edgeNum).Initialize()
         NewEdge = edgeNum
 
     End Function
@@ -1172,6 +1173,7 @@ Imports System.Runtime.InteropServices
 
         segmentNum = segmentNum + 1
         ReDim Preserve segmentArray(segmentNum)
+        segmentArray(segmentNum).Initialize()
         NewSegment = segmentNum
 
     End Function
@@ -1181,6 +1183,7 @@ Imports System.Runtime.InteropServices
 
         triangleNum = triangleNum + 1
         ReDim Preserve triangleArray(triangleNum)
+        triangleArray(triangleNum).Initialize()
         NewTriangle = triangleNum
 
     End Function
@@ -1306,8 +1309,12 @@ Imports System.Runtime.InteropServices
             SvVertexArray(i) = vertexArray(i)
         Next
 
+        ' The corner and side arrays are copied too, so later changes to the triangles stay out of
+        ' the saved ones.
         For i = 1 To triangleNum
             SvTriangleArray(i) = triangleArray(i)
+            SvTriangleArray(i).vertex_Renamed = triangleArray(i).vertex_Renamed.Clone()
+            SvTriangleArray(i).Edge_Renamed = triangleArray(i).Edge_Renamed.Clone()
         Next
 
     End Sub
@@ -1717,13 +1724,13 @@ Imports System.Runtime.InteropServices
 
             ' Contour nodes within 0.001 of a survey point take that point's elevation.
             If GenerateAs3D Then
-                vi = cCon(i).Nodes()
+                vi = cCon(i).Count
                 For v = 1 To vi
-                    cCon(i).P(v, x, y, z)
+                    cCon(i).GetPoint(v, x, y, z)
                     vf = Plist.FindPoint(x, y, 0.001, 0)
                     If vf > 0 Then
                         Plist.GetPoint(vf, x, y, z, 0)
-                        cCon(i).P(v, x, y, z)
+                        cCon(i).ChangePoint(v, x, y, z)
                     End If
                 Next
             End If
@@ -1732,9 +1739,9 @@ Imports System.Runtime.InteropServices
         ' Contours go before loose points, so a point on a node merges into it.
         For i = 1 To cCon.Count
             bAppo = True
-            vi = cCon(i).Nodes()
+            vi = cCon(i).Count
             For v = 1 To vi
-                cCon(i).P(v, x, y, z, 0)
+                cCon(i).GetPoint(v, x, y, z, 0)
                 vf = LocateVertexInVertex(x, y)
                 If vf = 0 Then
                     vf = NewVertex()

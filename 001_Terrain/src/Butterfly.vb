@@ -103,6 +103,7 @@ Partial Module Butterfly
             ic = ia + 2
             ' The coordinates come from Vert, and then t is overwritten with the vertex index so
             ' the triangles keep their link to the vertex list.
+            Triangles(ip).Initialize()
             Triangles(ip).P(0) = Vert(vCorners(ia).v)
             Triangles(ip).P(0).t = vCorners(ia).v
 

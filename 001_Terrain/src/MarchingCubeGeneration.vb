@@ -171,6 +171,7 @@ NextCube:
             MsgBox("Maximum capacity of triangles")
             Stop
         End If
+        Triangles(NumberOfTriangles).Initialize()
         Triangles(NumberOfTriangles).P(0) = Pruseciky(b1)
         Triangles(NumberOfTriangles).P(1) = Pruseciky(b2)
         Triangles(NumberOfTriangles).P(2) = Pruseciky(b3)

@@ -1,6 +1,6 @@
-Imports Dormeto.xDirectCad
-Imports Dormeto.xDirectCad.DormeToCad
-Imports Dormeto.xDirectCad.DormeToCad.Objects
+Imports Geostru.xDirectCad
+Imports Geostru.xDirectCad.GeoStruCad
+Imports Geostru.xDirectCad.GeoStruCad.Objects
 Imports System.Drawing
 
 

@@ -471,9 +471,6 @@ Public Class PointList
         VTemp(1) = nX
         VTemp(2) = nY
         VTemp(3) = nZ
-        VTemp(4) = Bx.Min.X
-        VTemp(5) = Bx.Min.Y
-        VTemp(6) = Bx.Min.Z
         VTemp(7) = Res
         VTemp(8) = Res
         VTemp(9) = Res
@@ -487,6 +484,10 @@ Public Class PointList
         GridBBox.Max.X = GridBBox.Max.X + (Math.Abs(Res - Rad) * 0.5)
         GridBBox.Max.Y = GridBBox.Max.Y + (Math.Abs(Res - Rad) * 0.5)
         GridBBox.Max.Z += (Math.Abs(Res - Rad) * 0.5)
+        ' The surface is placed on the grid that the field is sampled on.
+        VTemp(4) = GridBBox.Min.X
+        VTemp(5) = GridBBox.Min.Y
+        VTemp(6) = GridBBox.Min.Z
 
         ReDim XYZVal(nX, nY, nZ)
         MinD = 1.0E+30
@@ -815,9 +816,9 @@ Public Class PointList
     Public Sub KrigeSet(ByRef key As Triangulator.cKrigingConstants, Optional ByRef value As Object = Nothing)
 
         K_ChangeParameter(key, value)
-        ' A value given for KG_MaxPntRadius is replaced at once by the XY diagonal of Bx: a box
-        ' 300 by 400 gives 500.
-        If key = Triangulator.cKrigingConstants.KG_MaxPntRadius Then
+        ' Key 0 also resets the maximum point radius to the XY diagonal of Bx: a box 300 by 400
+        ' gives 500.
+        If key = Triangulator.cKrigingConstants.KG_DEFAULT Then
             K_ChangeParameter(Triangulator.cKrigingConstants.KG_MaxPntRadius, Math.Sqrt((Bx.Max.X - Bx.Min.X) ^ 2 + (Bx.Max.Y - Bx.Min.Y) ^ 2))
 
         End If
@@ -1093,7 +1094,30 @@ FINE:
         FileClose(n)
     End Sub
     Public Sub LoadFromBinary(ByRef File As String)
-
+        Dim n As Integer, m As Integer
+        If Not FileExists(File) Then
+            LastErrorCode = Triangulator.cExitCodes.ecMissingData
+            Exit Sub
+        End If
+        n = FreeFile()
+        FileOpen(n, File, OpenMode.Binary)
+        ' Fields in the order SaveToBinary writes them; each array is sized before it is read.
+        FileGet(n, m)
+        Model = m
+        FileGet(n, Bx)
+        FileGetObject(n, Tag)
+        FileGet(n, Color)
+        FileGet(n, Elevation)
+        FileGet(n, Count)
+        FileGet(n, ngrp)
+        FileGet(n, ncpr)
+        ReDim Vert(Count)
+        FileGet(n, Vert)
+        ReDim grp(ngrp)
+        ReDim cProp(ncpr)
+        If ngrp > 0 Then FileGet(n, grp)
+        If ncpr > 0 Then FileGet(n, cProp)
+        FileClose(n)
     End Sub
     Public Function GetConvexHull() As PointList
         Dim d2bp, TmpValue, mig As Double
@@ -1543,7 +1567,7 @@ BOXHULL:
 
         If SaveMode = 2 Then
             For i = 1 To Count - 1
-                PrintLine(fil, "POLYLINE")
+                PrintLine(fil, "0")
                 PrintLine(fil, "VERTEX")
                 PrintLine(fil, "8")
                 PrintLine(fil, "1050")
@@ -1567,7 +1591,7 @@ BOXHULL:
             Next i
         Else
             For i = 1 To Count
-                PrintLine(fil, "POLYLINE")
+                PrintLine(fil, "0")
                 PrintLine(fil, "3DPOLYLINE")
                 PrintLine(fil, "8")
                 PrintLine(fil, "POLYLINE")
@@ -1692,6 +1716,20 @@ Fine:
                 End If
             End If
         End If
+    End Sub
+    ''' <summary>
+    ''' True when the last vertex repeats the first (within 0.001 in X and Y).
+    ''' </summary>
+    Public ReadOnly Property Closed As Boolean
+        Get
+            If Count > 1 Then Closed = Math.Abs(Vert(1).X - Vert(Count).X) < 0.001 And Math.Abs(Vert(1).Y - Vert(Count).Y) < 0.001
+        End Get
+    End Property
+    ''' <summary>
+    ''' Closes the outline by repeating its first vertex at the end.
+    ''' </summary>
+    Public Sub AddRing()
+        If Count > 0 Then AddVertex(Vert(1).X, Vert(1).Y, Vert(1).Z, 0)
     End Sub
     Public Sub GetExtents(ByRef xmin As Double, ByRef ymin As Double, ByRef zmin As Double, ByRef xmax As Double, ByRef ymax As Double, ByRef zmax As Double)
         xmin = Bx.Min.X
@@ -1915,8 +1953,9 @@ Fine:
         End If
     End Function
     ''' <summary>
-    ''' The layout is ngrp, ncpr, grp, cProp, and ReadProperties reads the same order. Binary mode
-    ''' does not truncate an existing file.
+    ''' The layout is ngrp, ncpr, grp, cProp, and ReadProperties reads the same order; as in
+    ''' SaveToBinary, grp and cProp follow only when their counts are nonzero. Binary mode does not
+    ''' truncate an existing file.
     ''' </summary>
     Public Sub WriteProperties(ByRef File As String)
         Dim n As Integer
@@ -1924,8 +1963,8 @@ Fine:
         FileOpen(n, File, OpenMode.Binary)
         FilePut(n, ngrp)
         FilePut(n, ncpr)
-        FilePut(n, grp)
-        FilePut(n, cProp)
+        If ngrp > 0 Then FilePut(n, grp)
+        If ncpr > 0 Then FilePut(n, cProp)
         FileClose(n)
     End Sub
     Public Sub ReadProperties(ByRef File As String)
@@ -1938,8 +1977,8 @@ Fine:
         ' entries.
         ReDim grp(ngrp)
         ReDim cProp(ncpr)
-        FileGet(n, grp)
-        FileGet(n, cProp)
+        If ngrp > 0 Then FileGet(n, grp)
+        If ncpr > 0 Then FileGet(n, cProp)
         FileClose(n)
     End Sub
 

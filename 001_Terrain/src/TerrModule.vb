@@ -6,6 +6,10 @@ Imports Dormeto.Terrain
 
 Module TerrModule
     Public Const KEY_REG As String = "TERRAIN"
+    ''' <summary>
+    ''' First word of the text files that list unconnected faces, as QuadMesh.SaveToTXT writes it.
+    ''' </summary>
+    Public Const FIRMA As String = "UNCONNECTEDFACES"
 
     ''' <summary>
     ''' BIG and -1.0E+30 serve as empty-box bounds and, in LinesToPointList, as a used-segment
@@ -415,7 +419,7 @@ ExitJac:
     Public Function CrossProduct(ByRef A As Coord, ByRef b As Coord) As Coord
         Dim ris As Coord
 
-        ris.X = A.Y * b.z - A.z * b.X
+        ris.X = A.Y * b.z - A.z * b.Y
         ris.Y = A.z * b.X - A.X * b.z
         ris.z = A.X * b.Y - A.Y * b.X
 
@@ -442,7 +446,7 @@ ExitJac:
 
     Public Function GetTempDir() As String
 
-        Exit Function
+        GetTempDir = System.IO.Path.GetTempPath()
 
     End Function
 
@@ -477,7 +481,7 @@ ExitJac:
             Exit Function
         End If
         GetFirstWord = VB6Replacer.Left(strTmp, posSep - 1)
-        strRest = Trim(Mid(strTmp, posSep + 1))
+        strRest = Trim(Mid(strTmp, posSep + Len(chrDelimit)))
 GetFirstWord_exit:
         Exit Function
 
@@ -1392,8 +1396,41 @@ Trovata:
         nz = VZ * len1
     End Sub
 
+    ''' <summary>
+    ''' The OLE colour C made darker (value below 0) or lighter (value above 0) by value percent of
+    ''' the way to black or white. Example: 255 (red) with -50 gives 128 (dark red).
+    ''' </summary>
     Public Function ColorBrightNess(ByRef C As Integer, ByRef value As Integer) As Integer
+        Dim ch(2) As Integer
+        GetRGB(C, ch(0), ch(1), ch(2))
+        For i As Integer = 0 To 2
+            If value < 0 Then
+                ch(i) = CInt(ch(i) * (100 + Math.Max(value, -100)) / 100)
+            Else
+                ch(i) = CInt(ch(i) + (255 - ch(i)) * Math.Min(value, 100) / 100)
+            End If
+        Next
+        ColorBrightNess = RGB(ch(0), ch(1), ch(2))
+    End Function
 
+    ''' <summary>
+    ''' Colour ramp of nColors ARGB values, index 0 to nColors - 1, running evenly through blue,
+    ''' cyan, green, yellow, red and magenta.
+    ''' </summary>
+    Public Function TabellaColori(ByVal nColors As Integer) As Integer()
+        Dim Anchors() As System.Drawing.Color = {System.Drawing.Color.Blue, System.Drawing.Color.Cyan, System.Drawing.Color.Lime,
+                                                 System.Drawing.Color.Yellow, System.Drawing.Color.Red, System.Drawing.Color.Magenta}
+        Dim Cols(Math.Max(nColors, 1) - 1) As Integer
+        Dim f As Double, k As Integer
+        For i As Integer = 0 To UBound(Cols)
+            If UBound(Cols) > 0 Then f = i * UBound(Anchors) / UBound(Cols)
+            k = Math.Min(Int(f), UBound(Anchors) - 1)
+            f = f - k
+            Cols(i) = System.Drawing.Color.FromArgb(CInt(Anchors(k).R + (CInt(Anchors(k + 1).R) - Anchors(k).R) * f),
+                                                     CInt(Anchors(k).G + (CInt(Anchors(k + 1).G) - Anchors(k).G) * f),
+                                                     CInt(Anchors(k).B + (CInt(Anchors(k + 1).B) - Anchors(k).B) * f)).ToArgb()
+        Next
+        TabellaColori = Cols
     End Function
 
     ''' <summary>
@@ -1415,8 +1452,15 @@ Trovata:
     ''' before the new one is deleted, because a GDI object still selected into a device context
     ''' should not be deleted.
     ''' </summary>
-    Public Sub xLineTo(ByRef hDC As Integer, ByRef x1 As Integer, ByRef y1 As Integer, ByRef X2 As Integer,
+    Public Sub xLineTo(ByRef hDC As Object, ByRef x1 As Integer, ByRef y1 As Integer, ByRef X2 As Integer,
                        ByRef y2 As Integer, ByRef Color As Integer)
+        ' A device that hands a Graphics instead of a Windows hDC is drawn on with GDI+.
+        If TypeOf hDC Is System.Drawing.Graphics Then
+            Using Pen As New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(Color))
+                hDC.DrawLine(Pen, x1, y1, X2, y2)
+            End Using
+            Exit Sub
+        End If
         Dim oth As Integer
         Dim lp As LOGPEN
         Dim NewPen As Integer
@@ -1449,9 +1493,32 @@ Trovata:
     Public Function EscKey() As Boolean
 
         ' 27 is the Escape virtual-key code, and bit &H8000 of GetAsyncKeyState is set while the
-        ' key is down.
-        EscKey = (GetAsyncKeyState(27) And &H8000) <> 0
+        ' key is down. Where user32 is missing, the program's key messages are watched instead,
+        ' and an Esc pressed since the last check counts.
+        If Environment.OSVersion.Platform = PlatformID.Win32NT Then
+            EscKey = (GetAsyncKeyState(27) And &H8000) <> 0
+        Else
+            If EscWatch Is Nothing Then EscWatch = New EscKeyFilter : System.Windows.Forms.Application.AddMessageFilter(EscWatch)
+            EscKey = EscWatch.Pressed
+            EscWatch.Pressed = False
+        End If
     End Function
+
+    Private EscWatch As EscKeyFilter
+
+    ''' <summary>
+    ''' Notes an Esc key-down message (WM_KEYDOWN, virtual-key code 27) passing through the
+    ''' message loop.
+    ''' </summary>
+    Private Class EscKeyFilter
+        Implements System.Windows.Forms.IMessageFilter
+        Public Pressed As Boolean
+
+        Public Function PreFilterMessage(ByRef m As System.Windows.Forms.Message) As Boolean Implements System.Windows.Forms.IMessageFilter.PreFilterMessage
+            If m.Msg = &H100 AndAlso m.WParam.ToInt64() = 27 Then Pressed = True
+            Return False
+        End Function
+    End Class
 
     ''' <summary>
     ''' Evaluates the order-k B-spline basis functions at parameter ut into bn(0 to npi_1), for

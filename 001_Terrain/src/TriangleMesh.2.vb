@@ -76,8 +76,8 @@ Partial Public Class TriangleMesh
         ' slots and cProp 4.
         ReDim grp(ngrp)
         ReDim cProp(ncpr)
-        FileGet(ff, grp)
-        FileGet(ff, cProp)
+        If ngrp > 0 Then FileGet(ff, grp)
+        If ncpr > 0 Then FileGet(ff, cProp)
         FileClose(ff)
     End Sub
     Private Sub SwapEdge(ByRef edge As Integer)
@@ -478,11 +478,12 @@ Partial Public Class TriangleMesh
         ff = FreeFile()
         FileOpen(ff, File, OpenMode.Binary)
         ' The layout is the two counts followed by the two arrays, which is the order
-        ' ReadProperties expects. Both arrays are written even when their count is zero.
+        ' ReadProperties expects. As in SaveToBinary, an array is written only when its count is
+        ' above zero.
         FilePut(ff, ngrp)
         FilePut(ff, ncpr)
-        FilePut(ff, grp)
-        FilePut(ff, cProp)
+        If ngrp > 0 Then FilePut(ff, grp)
+        If ncpr > 0 Then FilePut(ff, cProp)
         FileClose(ff)
     End Sub
 

@@ -1,4 +1,4 @@
-Imports Dormeto.xDirectCad.DormeToCad
+Imports Geostru.xDirectCad.GeoStruCad
 
 Partial Public Class TriangleMesh
 

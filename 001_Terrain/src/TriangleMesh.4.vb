@@ -165,10 +165,11 @@ Partial Public Class TriangleMesh
                                     Dim dj As Double = cdist(tCr(j), Pt)
                                     vj = dj * bt / tVal
                                     ve = Math.Sqrt(Math.Abs(dj * dj - vj * vj))
-                                    ' Z is the rise over dj added to the lower endpoint. Example:
-                                    ' segment (0,0,10) to (3,0,14) gives bt=5, tVal=3; at dj=1.5,
-                                    ' vj=2.5, ve=Sqrt(|2.25-6.25|)=2, so Z=10+2=12.
-                                    OVAL(i).Z = Min(tCr(j).Z, tCr(j + 1).Z) + ve
+                                    ' Z is the rise over dj taken from tCr(j), up or down as the
+                                    ' segment goes. Example: segment (0,0,10) to (3,0,14) gives
+                                    ' bt=5, tVal=3; at dj=1.5, vj=2.5, ve=Sqrt(|2.25-6.25|)=2, so
+                                    ' Z=10+2=12; from (0,0,14) to (3,0,10) it gives 14-2=12.
+                                    OVAL(i).Z = tCr(j).Z + Math.Sign(tCr(j + 1).Z - tCr(j).Z) * ve
                                     Exit For
                                 End If
                             End If
@@ -344,7 +345,7 @@ Partial Public Class TriangleMesh
                                     Dim dj As Double = cdist(tCr(j), Pt)
                                     vj = dj * bt / tVal
                                     ve = Math.Sqrt(Math.Abs(dj * dj - vj * vj))
-                                    OVAL(i).Z = Min(tCr(j).Z, tCr(j + 1).Z) + ve
+                                    OVAL(i).Z = tCr(j).Z + Math.Sign(tCr(j + 1).Z - tCr(j).Z) * ve
                                     Exit For
                                 End If
                             End If

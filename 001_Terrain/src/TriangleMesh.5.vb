@@ -49,13 +49,9 @@ Partial Public Class TriangleMesh
 				PrintLine(File, "SOLID")
 				PrintLine(File, "8")
 				PrintLine(File, "1")
+				' A color of -1 leaves the SOLID in colour 8.
 				PrintLine(File, "62")
-				PrintLine(File, "8")
-				' A color of -1 omits the group 5 lines.
-				If NewColor <> -1 Then
-					PrintLine(File, "5")
-					PrintLine(File, CStr(NewColor))
-				End If
+				PrintLine(File, If(NewColor <> -1, CStr(NewColor), "8"))
 				PrintLine(File, "10")
 				PrintLine(File, ConvStr(Tr(i).A.X))
 				PrintLine(File, "20")
@@ -84,14 +80,15 @@ Partial Public Class TriangleMesh
 			Next
 		Else
 			' Any SaveMode other than 3 writes each triangle as three 3DFACE records, one per
-			' edge, with X and Y only.
+			' edge, with X and Y only; corners 3 and 4 repeat corner 2, so each face is drawn as
+			' its edge.
 			For i = 1 To TriangleCount
 				PrintLine(File, "0")
 				PrintLine(File, "3DFACE")
 				PrintLine(File, "8")
 				PrintLine(File, "1")
 				If NewColor <> -1 Then
-					PrintLine(File, "5")
+					PrintLine(File, "62")
 					PrintLine(File, CStr(NewColor))
 				End If
 				PrintLine(File, "10")
@@ -102,12 +99,20 @@ Partial Public Class TriangleMesh
 				PrintLine(File, ConvStr(Tr(i).B.X))
 				PrintLine(File, "21")
 				PrintLine(File, ConvStr(Tr(i).B.Y))
+				PrintLine(File, "12")
+				PrintLine(File, ConvStr(Tr(i).B.X))
+				PrintLine(File, "22")
+				PrintLine(File, ConvStr(Tr(i).B.Y))
+				PrintLine(File, "13")
+				PrintLine(File, ConvStr(Tr(i).B.X))
+				PrintLine(File, "23")
+				PrintLine(File, ConvStr(Tr(i).B.Y))
 				PrintLine(File, "0")
 				PrintLine(File, "3DFACE")
 				PrintLine(File, "8")
 				PrintLine(File, "1")
 				If NewColor <> -1 Then
-					PrintLine(File, "5")
+					PrintLine(File, "62")
 					PrintLine(File, CStr(NewColor))
 				End If
 				PrintLine(File, "10")
@@ -118,12 +123,20 @@ Partial Public Class TriangleMesh
 				PrintLine(File, ConvStr(Tr(i).C.X))
 				PrintLine(File, "21")
 				PrintLine(File, ConvStr(Tr(i).C.Y))
+				PrintLine(File, "12")
+				PrintLine(File, ConvStr(Tr(i).C.X))
+				PrintLine(File, "22")
+				PrintLine(File, ConvStr(Tr(i).C.Y))
+				PrintLine(File, "13")
+				PrintLine(File, ConvStr(Tr(i).C.X))
+				PrintLine(File, "23")
+				PrintLine(File, ConvStr(Tr(i).C.Y))
 				PrintLine(File, "0")
 				PrintLine(File, "3DFACE")
 				PrintLine(File, "8")
 				PrintLine(File, "1")
 				If NewColor <> -1 Then
-					PrintLine(File, "5")
+					PrintLine(File, "62")
 					PrintLine(File, CStr(NewColor))
 				End If
 				PrintLine(File, "10")
@@ -133,6 +146,14 @@ Partial Public Class TriangleMesh
 				PrintLine(File, "11")
 				PrintLine(File, ConvStr(Tr(i).A.X))
 				PrintLine(File, "21")
+				PrintLine(File, ConvStr(Tr(i).A.Y))
+				PrintLine(File, "12")
+				PrintLine(File, ConvStr(Tr(i).A.X))
+				PrintLine(File, "22")
+				PrintLine(File, ConvStr(Tr(i).A.Y))
+				PrintLine(File, "13")
+				PrintLine(File, ConvStr(Tr(i).A.X))
+				PrintLine(File, "23")
 				PrintLine(File, ConvStr(Tr(i).A.Y))
 
 			Next

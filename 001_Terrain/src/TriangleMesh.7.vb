@@ -545,6 +545,8 @@ Partial Public Class TriangleMesh
         ' it is nonzero.
         Perimeter = Perimeter + perim
         If vol <> 0.0 Then Volume = vol
+        ' dEE and dNN hold the first moments of the area about the X and Y axes.
+        If sup <> 0.0 Then xBaricenter = -dNN / sup : yBaricenter = dEE / sup
         Surface = Surface + Math.Abs(sup)
         If nuovoLivBase Then
             BaseVolumeLevel = BaseVolumeLevel - 100000

@@ -39,6 +39,7 @@ Partial Public Class TriangleMesh
         NumberOfTriangles = TriangleCount
         For i = 1 To TriangleCount
 
+            Triangles(i).Initialize()
             Triangles(i).P(0) = Tr(i).A
             Triangles(i).P(1) = Tr(i).B
             Triangles(i).P(2) = Tr(i).C
@@ -119,26 +120,27 @@ Partial Public Class TriangleMesh
         Dim zMin As Double = 1.0E+30, zMax As Double = -1.0E+30, z As Double, zLiv As Double
 
         For iLiv = 1 To Levels.Count
-            zMin = Min(Levels(iLiv).Sl, zMin)
-            zMax = Max(Levels(iLiv).Sl, zMax)
+            zMin = Min(Levels(iLiv).Elevation, zMin)
+            zMax = Max(Levels(iLiv).Elevation, zMax)
         Next
         ' Direzione is the sign of the first nonzero difference between consecutive levels. If
-        ' every level has the same Sl, it stays 0 and no labels are made.
+        ' every level has the same Elevation, it stays 0 and no labels are made.
         For iLiv = 1 To Levels.Count - 1
-            Direzione = Math.Sign(Levels(iLiv).Sl - Levels(iLiv + 1).Sl)
+            Direzione = Math.Sign(Levels(iLiv).Elevation - Levels(iLiv + 1).Elevation)
             If Direzione Then
                 Exit For
             End If
         Next
         If Direzione Then
-            For z = zMin To zMax Step Direzione
+            ' The run starts at the end that Direzione steps away from.
+            For z = If(Direzione > 0, zMin, zMax) To If(Direzione > 0, zMax, zMin) Step Direzione
                 n = 0
                 zLiv = z
-                GoSub_FindInt(iLiv, zLiv, DirEst, x1, y1, x2, y2, pM, n, LS)
+                GoSub_FindInt(iLiv, zLiv, DirEst, x1, y1, x2, y2, pM, n, LS, Levels)
                 If (n > 0) Then
                     'Gestione quando è coincidente con linea a livello
                     zLiv = z + Direzione
-                    GoSub_FindInt(iLiv, zLiv, DirEst, x1, y1, x2, y2, pM, n, LS)
+                    GoSub_FindInt(iLiv, zLiv, DirEst, x1, y1, x2, y2, pM, n, LS, Levels)
                 End If
                 ' Labels are added in pairs at 1-based indexes, so LabelCount is always even and
                 ' Labels(0) stays unused.
@@ -168,7 +170,7 @@ Partial Public Class TriangleMesh
         ReDim LstLiv(nLiv, 1)
         For iLiv = 1 To nLiv
             LstLiv(iLiv, 0) = iLiv
-            LstLiv(iLiv, 1) = Levels(iLiv).Sl
+            LstLiv(iLiv, 1) = Levels(iLiv).Elevation
         Next
         For iLiv = 1 To nLiv - 1
             For jst = iLiv + 1 To nLiv
@@ -214,10 +216,10 @@ Partial Public Class TriangleMesh
             End If
 
             ' The number of steps is the elevation divided by sstep, so sstep must be nonzero. For
-            ' example, Sl 10 with sstep 2.5 gives 4 steps.
-            For dz = 1 To Levels(iLiv0).Sl / sstep
+            ' example, Elevation 10 with sstep 2.5 gives 4 steps.
+            For dz = 1 To Levels(iLiv0).Elevation / sstep
                 Dim p As New PointList
-                p = Levels(iLiv0).Points
+                p = Levels(iLiv0).Clone()
                 p.Model = Triangulator.cEnumModel.tdPolyline
 
                 p.ResizePolyLine(sstep * dz)
@@ -226,7 +228,7 @@ Partial Public Class TriangleMesh
                 p.GetPoint(p.Count - 1, A1.X, A1.Y, A1.Z, 0)
                 p.GetPoint(p.Count, A2.X, A2.Y, A2.Z, 0)
 
-                GoSub_GetPerpend(pM, pB, A1, A2, LstLiv, DirEst, DeltaZ, pA, SL, IndexPrec, iLiv1, pC)
+                GoSub_GetPerpend(pM, pB, A1, A2, LstLiv, DirEst, DeltaZ, pA, SL, IndexPrec, iLiv1, pC, Levels)
             Next
         Next iLivA
         GenerateSlope = SL
@@ -460,7 +462,7 @@ Partial Public Class TriangleMesh
     Public Sub Superfici3D(ByRef area3d As Double)
         On Error Resume Next
 
-        Dim k As Short, UBT As Integer
+        Dim k As Integer, UBT As Integer
         Dim T1, T2, T3, Z1, Z2, Z3, x1, y1, x2, ar3d As Double
         ' The loop runs to UBound(Tr), not TriangleCount, and skips index 0.
         UBT = UBound(Tr)
@@ -625,7 +627,48 @@ Partial Public Class TriangleMesh
     End Sub
 
     Public Function LoadFromBinary(ByRef File As String) As Boolean
-
+        Dim I As Integer, Tmp() As TriMin
+        Dim FF As Integer, m As Integer
+        If Not FileExists(File) Then
+            LastErrorCode = Triangulator.cExitCodes.ecMissingData
+            Exit Function
+        End If
+        FF = FreeFile()
+        FileOpen(FF, File, OpenMode.Binary)
+        ' Fields in the order SaveToBinary writes them; each array is sized before it is read.
+        FileGet(FF, m)
+        Model = m
+        FileGetObject(FF, Tag)
+        FileGet(FF, EdgeColor)
+        FileGet(FF, FillColor)
+        FileGet(FF, GroupCount)
+        FileGet(FF, TriangleCount)
+        FileGet(FF, PointCount)
+        FileGet(FF, ngrp)
+        FileGet(FF, ncpr)
+        FileGet(FF, LabelCount)
+        FileGet(FF, Bx)
+        ReDim Vert(PointCount)
+        FileGet(FF, Vert)
+        ReDim Tmp(TriangleCount)
+        FileGet(FF, Tmp)
+        ReDim grp(ngrp)
+        ReDim cProp(ncpr)
+        ReDim Labels(LabelCount)
+        If ngrp > 0 Then FileGet(FF, grp)
+        If ncpr > 0 Then FileGet(FF, cProp)
+        If LabelCount > 0 Then FileGet(FF, Labels)
+        FileClose(FF)
+        ' Each corner is the vertex it names, with t kept as that vertex's number.
+        ReDim Tr(TriangleCount)
+        For I = 1 To TriangleCount
+            Tr(I).A = Vert(Tmp(I).idx.p1) : Tr(I).A.t = Tmp(I).idx.p1
+            Tr(I).b = Vert(Tmp(I).idx.p2) : Tr(I).b.t = Tmp(I).idx.p2
+            Tr(I).C = Vert(Tmp(I).idx.P3) : Tr(I).C.t = Tmp(I).idx.P3
+            Tr(I).Color = Tmp(I).Color
+            Tr(I).Group = Tmp(I).Group
+        Next I
+        LoadFromBinary = True
     End Function
 
     Public Sub Reindex()

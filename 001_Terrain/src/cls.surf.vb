@@ -9,6 +9,7 @@ Partial Public Class TriangleMesh
     Public Enum clCurveMode
         CL_PLAIN = 1
         CL_BSPLINE = 2
+        Smooth = CL_BSPLINE
     End Enum
 
     Public Model As Triangulator.cEnumModel
@@ -279,6 +280,7 @@ EndProc:
 
                 ' An empty mesh gives 0. Each triangle adds the value TriangleInfo writes to Area
                 ' for BaseElevation.
+                Area = 0
                 .TriangleInfo(ndxTri, Tmp, Tmp2, Area, BaseElevation, dummy, dummy2, 0)
 
                 retVolume = retVolume + Area

@@ -94,6 +94,32 @@ Module ModKriging
 
 #Region "Parametri"
     ''' <summary>
+    ''' Par's variogram arrays exist from the start, so any key can be set or read.
+    ''' </summary>
+    Sub New()
+        Par.Initialize()
+    End Sub
+
+    ''' <summary>
+    ''' Kriges the points of Source, a PointList or a TriangleMesh, onto the grid set by the
+    ''' parameters (KrigeSet) and returns it as a QuadMesh; Nothing when Do_KTB2D builds no grid.
+    ''' </summary>
+    Public Function K_GetKriging(ByRef Source As Object) As QuadMesh
+        Dim i As Integer, x, y, z, t As Double
+        If TypeOf Source Is PointList Then ND = Source.Count Else ND = Source.PointCount
+        ReDim xd(ND), yd(ND), zd(ND)
+        For i = 1 To ND
+            Source.GetPoint(i, x, y, z, t)
+            xd(i) = x : yd(i) = y : zd(i) = z
+        Next
+        NXI = Par.xCells
+        NYI = Par.yCells
+        RetQuad = Nothing
+        Do_KTB2D()
+        K_GetKriging = RetQuad
+    End Function
+
+    ''' <summary>
     ''' Sets one kriging parameter in Par, then mirrors Par into kVariogram. Keys not listed leave
     ''' Par unchanged.
     ''' </summary>
