@@ -66,13 +66,7 @@ Public Class ClosableTabControl
 
     End Sub
 
-    ''' <summary>
-    ''' Me.Parent must be an MDI container form, or setting MdiParent fails.
-    ''' </summary>
-    Private Sub FormOperations(ByRef f As Form, ByRef tabPage As TabPage)
-
-        'mdi the form to the mainform
-        f.MdiParent = Me.Parent
+    Private Sub FormOperations(ByRef f As Form, ByVal tabPage As TabPage)
 
         'asign the form to the tabpage
         f.Parent = tabPage

@@ -245,7 +245,7 @@ Partial Friend Class Form_Disegno
         ' COORDINATE MAX E MIN
         Dim cdXMin As Double, cdXMax As Double
         Dim cdYMin As Double, cdYMax As Double
-        Dim GP As Dormeto.xDirectCad.DormeToCad.Objects.GCadPoint
+        Dim GP As Geostru.xDirectCad.GeoStruCad.Objects.GCadPoint
 
 
         With Bacino(1)
@@ -280,7 +280,7 @@ Partial Friend Class Form_Disegno
                             y11 = Bacino(1).Mcoord(jk + 1).Y
                         End If
 
-                        Call Modulo_Math.Inters1(xO, yO, x1, y1, x1P, y1P, x11, y11, AA, BB, Alfa1)
+                        Call Module_Math.Inters1(xO, yO, x1, y1, x1P, y1P, x11, y11, AA, BB, Alfa1)
 
                         CadFunctions.DrawStyle = 2 '================================================================
 
@@ -333,14 +333,14 @@ Partial Friend Class Form_Disegno
         ' Restores the normal style after the dashed style used for the section crossings.
         CadFunctions.DrawStyle = 0
     End Sub
-    Public Function DrawSottoBacini() As Dormeto.xDirectCad.DormeToCad.Objects.GCadPoligon
+    Public Function DrawSottoBacini() As Geostru.xDirectCad.GeoStruCad.Objects.GCadPoligon
         Dim j As Short
         Dim NumeroVertici, ii As Short
         Dim x() As Double
         Dim Y() As Double
         Dim z() As Double
         Dim MG As Single
-        Dim MyPoint As Dormeto.xDirectCad.DormeToCad.Objects.GCadPoint
+        Dim MyPoint As Geostru.xDirectCad.GeoStruCad.Objects.GCadPoint
         Dim oz As Integer
 
         On Error Resume Next

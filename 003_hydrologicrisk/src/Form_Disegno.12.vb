@@ -185,7 +185,7 @@ Partial Class Form_Disegno
         DeselectAll()
         cMesh = New Collection
         Terr = New Terrain.Triangulator
-        TIN = New Terrain.Mesh
+        TIN = New Mesh
         obj = New Collection
         TIN.Name = "Terrain"
         cMesh.Add(TIN, TIN.Id)

@@ -1,6 +1,6 @@
 Option Strict Off
 Option Explicit On
-Imports Dormeto.xDirectCad
+Imports Geostru.xDirectCad
 Imports VB = Microsoft.VisualBasic
 Partial Friend Class Form_Disegno
 	Inherits System.Windows.Forms.Form
@@ -24,7 +24,7 @@ Partial Friend Class Form_Disegno
         Dim Prop_Grip As Double
         Prop_Grip = Module_Properties.Prop_Grip
 
-        Dim temp As New List(Of DormeToCad.Objects.GCadObjBase)()
+        Dim temp As New List(Of GeoStruCad.Objects.GCadObjBase)()
         Select Case sel.obj
             Case "POINT"
                 DrawMode(P, 6)
@@ -110,11 +110,11 @@ Partial Friend Class Form_Disegno
     ''' Builds the preview of the rectangle in Pts with corner sel.idx moved to (x1, Y1), working on
     ''' icCpy.
     ''' </summary>
-    Private Function GoSub_DrawMem(ByRef x1 As Single, ByRef Y1 As Single, ByRef p1 As Coord, ByRef p2 As Coord) As List(Of DormeToCad.Objects.GCadObjBase)
+    Private Function GoSub_DrawMem(ByRef x1 As Single, ByRef Y1 As Single, ByRef p1 As Coord, ByRef p2 As Coord) As List(Of GeoStruCad.Objects.GCadObjBase)
         Dim icCpy() As Coord
 
         Dim i As Integer, x As Double, Y As Double
-        Dim lst As List(Of DormeToCad.Objects.GCadObjBase) = New List(Of DormeToCad.Objects.GCadObjBase)()
+        Dim lst As List(Of GeoStruCad.Objects.GCadObjBase) = New List(Of GeoStruCad.Objects.GCadObjBase)()
 
         CopyArrayNET(Pts, icCpy)
         Select Case sel.idx
@@ -166,15 +166,15 @@ Partial Friend Class Form_Disegno
         Return lst
     End Function
 
-    Private Function GoSub_DrawLine(ByRef x1 As Single, ByRef Y1 As Single, ByRef x2 As Single, ByRef Y2 As Single) As DormeToCad.Objects.GCadLine
-        Dim lp As DormeToCad.Objects.GCadLine = CAD.dwLine(x1, Y1, x2, Y2, Color.Black, System.Drawing.Drawing2D.DashStyle.Solid)
+    Private Function GoSub_DrawLine(ByRef x1 As Single, ByRef Y1 As Single, ByRef x2 As Single, ByRef Y2 As Single) As GeoStruCad.Objects.GCadLine
+        Dim lp As GeoStruCad.Objects.GCadLine = CAD.dwLine(x1, Y1, x2, Y2, Color.Black, System.Drawing.Drawing2D.DashStyle.Solid)
         CAD.RemoveLastObject()
         Return lp
     End Function
 
-    Private Function GoSub_DrawNode(ByRef x1 As Single, ByRef Y1 As Single, ByRef x2 As Single, ByRef Y2 As Single) As DormeToCad.Objects.GCadPoligon
+    Private Function GoSub_DrawNode(ByRef x1 As Single, ByRef Y1 As Single, ByRef x2 As Single, ByRef Y2 As Single) As GeoStruCad.Objects.GCadPoligon
         ' Corners go (x1,Y1), (x1,Y2), (x2,Y2), (x2,Y1), then the outline is closed into a square.
-        Dim lp As DormeToCad.Objects.GCadPoligon = CAD.dwPolyLine(New Double() {x1, x1, x2, x2}, New Double() {Y1, Y2, Y2, Y1}, 4, Color.Black)
+        Dim lp As GeoStruCad.Objects.GCadPoligon = CAD.dwPolyLine(New Double() {x1, x1, x2, x2}, New Double() {Y1, Y2, Y2, Y1}, 4, Color.Black)
         lp.ClosePolygon()
         CAD.RemoveLastObject()
         Return lp

@@ -37,8 +37,9 @@ Partial Friend Class Form_Disegno
 
     Friend Sub DoActionExecute_FormDisegno(ByVal eventSender As Object)
 
-        ' The ribbon item is late-bound. Its ID selects the action, and unknown IDs do nothing.
-        Select Case eventSender.ID
+        ' The ribbon item is late-bound. Its Tag, the command number, selects the action, and
+        ' unknown numbers do nothing.
+        Select Case eventSender.Tag
 
             Case 120S
                 STool = STATOPULSANTI.TSELECT
@@ -462,7 +463,7 @@ Partial Friend Class Form_Disegno
                 CambiaLingua(Me, My.Application.Info.Title)
 
             Case 7010S
-                Process.Start(New ProcessStartInfo(HelpFile) With {.UseShellExecute = True})
+                Process.Start(New ProcessStartInfo(ClassPub.HelpFile) With {.UseShellExecute = True})
 
             Case 50637
                 Process.Start(New ProcessStartInfo("https://www.product.example/link-a") With {.UseShellExecute = True})

@@ -22,7 +22,7 @@ Partial Friend Class Form_Disegno
     End Structure
 
 
-    Private Structure local_stream_type
+    Friend Structure local_stream_type
         Dim key As String
         Dim value As Object
     End Structure

@@ -2,8 +2,8 @@ Imports Dormeto_Utility
 Imports C1.Win.FlexGrid
 Imports C1.Framework
 Imports TXTextControl
-Imports Dormeto.xDirectCad
-Imports Dormeto.Report
+Imports Geostru.xDirectCad
+Imports Geostru.Report
 Imports Dormeto.Terrain
 
 Partial Friend Class Form_Disegno
@@ -362,13 +362,13 @@ BadNews:
         ' The whole grid is saved again on every key press in the chosen list.
         Select Case uni
             Case "m"
-                Save_VerticiBacino(Fg2)
+                Save_VerticiBacino(Fg2, 1)
             Case Lr(50410)
-                Save_VerticiQuotati(Fg2)
+                Save_VerticiQuotati(Fg2, 1)
             Case Lr(50411)
-                Save_AstaPrincipale(Fg2)
+                Save_AstaPrincipale(Fg2, 1)
             Case Lr(50412)
-                Save_AstaSecondaria(Fg2, , Val(Fg2.Tag))
+                Save_AstaSecondaria(Fg2, 1, Val(Fg2.Tag))
         End Select
         Call Redraw1()
     End Sub

@@ -1241,7 +1241,7 @@ Partial Class Form_Disegno
         'ImageList2
         '
         Me.ImageList2.ColorDepth = System.Windows.Forms.ColorDepth.Depth8Bit
-        Me.ImageList2.ImageStream = CType(resources.GetObject("ImageList2.ImageStream"),System.Windows.Forms.ImageListStreamer)
+        Me.ImageList2.Images.AddStrip(CType(resources.GetObject("ImageList2.ImageStream"), System.Drawing.Image))
         Me.ImageList2.TransparentColor = System.Drawing.Color.FromArgb(CType(CType(192,Byte),Integer), CType(CType(192,Byte),Integer), CType(CType(192,Byte),Integer))
         Me.ImageList2.Images.SetKeyName(0, "")
         Me.ImageList2.Images.SetKeyName(1, "")
@@ -1259,7 +1259,7 @@ Partial Class Form_Disegno
         'ImageList1
         '
         Me.ImageList1.ColorDepth = System.Windows.Forms.ColorDepth.Depth8Bit
-        Me.ImageList1.ImageStream = CType(resources.GetObject("ImageList1.ImageStream"),System.Windows.Forms.ImageListStreamer)
+        Me.ImageList1.Images.AddStrip(CType(resources.GetObject("ImageList1.ImageStream"), System.Drawing.Image))
         Me.ImageList1.TransparentColor = System.Drawing.Color.FromArgb(CType(CType(192,Byte),Integer), CType(CType(192,Byte),Integer), CType(CType(192,Byte),Integer))
         Me.ImageList1.Images.SetKeyName(0, "")
         Me.ImageList1.Images.SetKeyName(1, "")
@@ -1277,7 +1277,7 @@ Partial Class Form_Disegno
         'ImgList
         '
         Me.ImgList.ColorDepth = System.Windows.Forms.ColorDepth.Depth8Bit
-        Me.ImgList.ImageStream = CType(resources.GetObject("ImgList.ImageStream"),System.Windows.Forms.ImageListStreamer)
+        Me.ImgList.Images.AddStrip(CType(resources.GetObject("ImgList.ImageStream"), System.Drawing.Image))
         Me.ImgList.TransparentColor = System.Drawing.Color.FromArgb(CType(CType(192,Byte),Integer), CType(CType(192,Byte),Integer), CType(CType(192,Byte),Integer))
         Me.ImgList.Images.SetKeyName(0, "")
         Me.ImgList.Images.SetKeyName(1, "")

@@ -1,9 +1,9 @@
 Option Strict Off
 Option Explicit On
 Imports System.Drawing.Drawing2D
-Imports Dormeto.Utility
+Imports Geostru.Utility
 Imports MsgBox_Dormeto
-Imports Dormeto.Utility.Vb6CadFunctions_Module
+Imports Geostru.Utility.Vb6CadFunctions_Module
 Partial Friend Class Form_Disegno
 	Inherits System.Windows.Forms.Form
 	Private Sub P_MouseUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles P.MouseUp
@@ -42,22 +42,22 @@ Partial Friend Class Form_Disegno
 					If Button = 1 And sel.obj <> "" Then
 						' A release within 2 pixels of the press point in tmpSx/tmpSy counts as a
 						' click, so the object is not moved.
-						If Math.Abs(X - tmpSx) > 2 Or Math.Abs(Y - tmpSy) > 2 Then MoveObj(X, Y)
+						If Math.Abs(X - CadFunctions.tmpSx) > 2 Or Math.Abs(Y - CadFunctions.tmpSy) > 2 Then MoveObj(X, Y)
 					End If
 					AutoRedraw(P, True)
 					STool = STATOPULSANTI.TSELECT
 				Case STATOPULSANTI.TMOVE
 					If Not Button <> 1 Then
-						If Math.Abs(X - tmpSx) > 2 Or Math.Abs(Y - tmpSy) > 2 Then MoveObj(X, Y)
+						If Math.Abs(X - CadFunctions.tmpSx) > 2 Or Math.Abs(Y - CadFunctions.tmpSy) > 2 Then MoveObj(X, Y)
 					End If
 					AutoRedraw(P, True)
 					STool = STATOPULSANTI.TSELECT
 				Case STATOPULSANTI.TSELECT
 					' A rectangle selection runs only when nothing was already picked at the
 					' press.
-					If Button = 1 And sel.obj = "" Then SelectByRect(tmpSx, tmpSy, X, Y)
+					If Button = 1 And sel.obj = "" Then SelectByRect(CadFunctions.tmpSx, CadFunctions.tmpSy, X, Y)
 					If SelectedText <> 0 And Button = 1 Then
-						If Not (tmpSx = X) Or Not (tmpSy = Y) Then
+						If Not (CadFunctions.tmpSx = X) Or Not (CadFunctions.tmpSy = Y) Then
 							MoveText(X, Y, True)
 							AutoRedraw(P, True)
 							Redraw1()

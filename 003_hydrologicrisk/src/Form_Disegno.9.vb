@@ -1,4 +1,4 @@
-Imports Dormeto.xDirectCad.DormeToCad
+Imports Geostru.xDirectCad.GeoStruCad
 
 Partial Class Form_Disegno
     Inherits System.Windows.Forms.Form

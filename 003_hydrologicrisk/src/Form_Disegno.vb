@@ -112,10 +112,9 @@ Partial Friend Class Form_Disegno
     <System.Diagnostics.DebuggerNonUserCode()> _
     Public Sub New()
         InitializeComponent()
-        ' Setting MdiParent throws ArgumentException unless MDIForm1 has IsMdiContainer set, so
-        ' this form can only be built once that parent is an MDI container. The default instance
-        ' is created on first access.
-        Me.MdiParent = My.Forms.MDIForm1
+        ' The form lives in a tab page of MDIForm1 (ClosableTabControl), as a child control, not as
+        ' an MDI child: Mono refuses a form with an MDI parent in any other control collection.
+        Me.TopLevel = False
         ' The parent is shown so that this child has a visible client area to appear in. Calling
         ' Show on a parent that is already visible has no further effect.
         My.Forms.MDIForm1.Show()

@@ -38,9 +38,9 @@ Public Class Form_ImportaDati
     End Property
 #End Region
 
-    Private verticiBacino As New List(Of Dormeto.xDirectCad.DormeToCad.Objects.GCadPoint)
-    Private verticiInterni As New List(Of Dormeto.xDirectCad.DormeToCad.Objects.GCadPoint)
-    Private verticiAstaPrincipale As New List(Of Dormeto.xDirectCad.DormeToCad.Objects.GCadPoint)
+    Private verticiBacino As New List(Of Geostru.xDirectCad.GeoStruCad.Objects.GCadPoint)
+    Private verticiInterni As New List(Of Geostru.xDirectCad.GeoStruCad.Objects.GCadPoint)
+    Private verticiAstaPrincipale As New List(Of Geostru.xDirectCad.GeoStruCad.Objects.GCadPoint)
 
     Dim nomeFile As String = ""
 
@@ -91,7 +91,7 @@ Public Class Form_ImportaDati
                     If RB_SoloBacino.Checked Then
 
                         verticiBacino = verticiInterni
-                        verticiInterni = New List(Of Dormeto.xDirectCad.DormeToCad.Objects.GCadPoint)
+                        verticiInterni = New List(Of Geostru.xDirectCad.GeoStruCad.Objects.GCadPoint)
 
                     ElseIf RB_SoloVertici.Checked Then
                         verticiBacino.Clear()
@@ -149,7 +149,7 @@ Public Class Form_ImportaDati
     ''' Carica una polilinea da un file .csv o .txt
     ''' </summary>
     ''' <param name="pattern">Cambia i valori delle X,Y,Z e Commento in funzione di come è impostato nel file</param>
-    Private Sub CaricaPuntiTXTCSV(nomeFile As String, puntiPolilinea As List(Of Dormeto.xDirectCad.DormeToCad.Objects.GCadPoint), puntiLiberi As List(Of Dormeto.xDirectCad.DormeToCad.Objects.GCadPoint), barraAvanzamento As ProgressBar, pattern As String, separator As String)
+    Private Sub CaricaPuntiTXTCSV(nomeFile As String, puntiPolilinea As List(Of Geostru.xDirectCad.GeoStruCad.Objects.GCadPoint), puntiLiberi As List(Of Geostru.xDirectCad.GeoStruCad.Objects.GCadPoint), barraAvanzamento As ProgressBar, pattern As String, separator As String)
         Dim x As Single
         Dim y As Single
         Dim z As Single
@@ -218,16 +218,16 @@ Public Class Form_ImportaDati
             ' boundary.
             If commento = "NULL" OrElse commento = "SOLO_PUNTO" Then
 
-                puntiLiberi.Add(New Dormeto.xDirectCad.DormeToCad.Objects.GCadPoint(x, y, z))
+                puntiLiberi.Add(New Geostru.xDirectCad.GeoStruCad.Objects.GCadPoint(x, y, z))
 
             ElseIf commento = "LINEA_ASTA_PRINCIPALE" OrElse commento = "LINEA_ASTA_SECONDARIA" Then
 
                 ' This always fills the form's own channel list, whatever lists were passed in.
-                verticiAstaPrincipale.Add(New Dormeto.xDirectCad.DormeToCad.Objects.GCadPoint(x, y, z))
+                verticiAstaPrincipale.Add(New Geostru.xDirectCad.GeoStruCad.Objects.GCadPoint(x, y, z))
 
             Else
 
-                puntiPolilinea.Add(New Dormeto.xDirectCad.DormeToCad.Objects.GCadPoint(x, y, z))
+                puntiPolilinea.Add(New Geostru.xDirectCad.GeoStruCad.Objects.GCadPoint(x, y, z))
 
             End If
 
@@ -238,7 +238,7 @@ Public Class Form_ImportaDati
         ' A ring whose last point exactly equals its first loses the duplicate, so the boundary is
         ' not closed twice.
         If puntiPolilinea.Count > 0 Then
-            Dim ultimo As Dormeto.xDirectCad.DormeToCad.Objects.GCadPoint = puntiPolilinea.Item(puntiPolilinea.Count - 1)
+            Dim ultimo As Geostru.xDirectCad.GeoStruCad.Objects.GCadPoint = puntiPolilinea.Item(puntiPolilinea.Count - 1)
             With puntiPolilinea.Item(0)
                 If ultimo.x = .x AndAlso ultimo.y = .y AndAlso ultimo.z = .z Then
                     puntiPolilinea.RemoveAt(puntiPolilinea.Count - 1)
@@ -249,8 +249,8 @@ Public Class Form_ImportaDati
 
     End Sub
 
-    Private Sub CaricaPuntiDXF(percorso As String, ByRef puntiPolilinea As List(Of Dormeto.xDirectCad.DormeToCad.Objects.GCadPoint), ByRef puntiLiberi As List(Of Dormeto.xDirectCad.DormeToCad.Objects.GCadPoint), progressBar As ProgressBar)
-        Dim punto As Dormeto.xDirectCad.DormeToCad.Objects.GCadPoint
+    Private Sub CaricaPuntiDXF(percorso As String, ByRef puntiPolilinea As List(Of Geostru.xDirectCad.GeoStruCad.Objects.GCadPoint), ByRef puntiLiberi As List(Of Geostru.xDirectCad.GeoStruCad.Objects.GCadPoint), progressBar As ProgressBar)
+        Dim punto As Geostru.xDirectCad.GeoStruCad.Objects.GCadPoint
 
         Dim sezionePolilinea As Boolean = False
         Dim sezionePuntoLibero As Boolean = False
@@ -297,15 +297,15 @@ Public Class Form_ImportaDati
                                 puntiPolilinea.Add(punto)
                             End If
 
-                            punto = New Dormeto.xDirectCad.DormeToCad.Objects.GCadPoint(ValR(rigaCoordinateY), 0, 0)
+                            punto = New Geostru.xDirectCad.GeoStruCad.Objects.GCadPoint(ValR(rigaCoordinateY), 0, 0)
 
                             'Coordinata Y
                         Case "20"
-                            punto = New Dormeto.xDirectCad.DormeToCad.Objects.GCadPoint(punto.x, ValR(rigaCoordinateY), punto.z)
+                            punto = New Geostru.xDirectCad.GeoStruCad.Objects.GCadPoint(punto.x, ValR(rigaCoordinateY), punto.z)
 
                             'Coordinata Z
                         Case "30"
-                            punto = New Dormeto.xDirectCad.DormeToCad.Objects.GCadPoint(punto.x, punto.y, ValR(rigaCoordinateY))
+                            punto = New Geostru.xDirectCad.GeoStruCad.Objects.GCadPoint(punto.x, punto.y, ValR(rigaCoordinateY))
 
                             'Fine della sezione entita 
                         Case "0"
@@ -447,7 +447,7 @@ Public Class Form_ImportaDati
     ''' <summary>
     ''' Only X and Y widen the box; Z is ignored.
     ''' </summary>
-    Private Sub AggiornaMinMax(ByRef punto As Dormeto.xDirectCad.DormeToCad.Objects.GCadPoint, ByRef dExt As Module_Grafica.Box_Struct)
+    Private Sub AggiornaMinMax(ByRef punto As Geostru.xDirectCad.GeoStruCad.Objects.GCadPoint, ByRef dExt As Module_Grafica.Box_Struct)
         If punto.x < dExt.Min.x Then dExt.Min.x = punto.x
         If punto.y < dExt.Min.Y Then dExt.Min.Y = punto.y
 

@@ -19,8 +19,9 @@ Partial Friend Class Form_NewTCEV
     Const Colore_Disattivato As Integer = &H8000000F
     Dim IndexNode As Short
     Const P As String = "0.0000"
-    Private WithEvents myTcev As Tcev
+    Private WithEvents myTcev As TCEV.Tcev
     Private WithEvents mySerie As Serie
+    Private Input As Serie
     Dim Info(3) As String
     Const Numerodecimali As Short = 2
 
@@ -148,7 +149,7 @@ Partial Friend Class Form_NewTCEV
 
         ' mySerie aliases the sample, so statistics can be read after each estimate without going
         ' through myTcev.
-        myTcev = New Tcev
+        myTcev = New TCEV.Tcev
         mySerie = myTcev.Campione
 
         Dim myFG As C1.Win.FlexGrid.C1FlexGrid
@@ -541,7 +542,7 @@ L2:
     End Sub
     Private Sub PushHelp_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles PushHelp.Click
         '-------------------------------
-        System.Diagnostics.Process.Start(New System.Diagnostics.ProcessStartInfo(HelpFile) With {
+        System.Diagnostics.Process.Start(New System.Diagnostics.ProcessStartInfo(ClassPub.HelpFile) With {
                                          .UseShellExecute = True})
 
 

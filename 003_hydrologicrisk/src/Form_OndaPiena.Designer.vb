@@ -5,7 +5,7 @@
 		MyBase.New()
 		'This call is required by the Windows Form Designer.
 		InitializeComponent()
-		MdiParent = MDIForm1
+		TopLevel = False
 		MDIForm1.Show()
 	End Sub
 	'Form overrides dispose to clean up the component list.
@@ -884,7 +884,7 @@
         '
         'ImageList1
         '
-        Me.ImageList1.ImageStream = CType(resources.GetObject("ImageList1.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        Me.ImageList1.Images.AddStrip(CType(resources.GetObject("ImageList1.ImageStream"), System.Drawing.Image))
         Me.ImageList1.TransparentColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer))
         Me.ImageList1.Images.SetKeyName(0, "")
         Me.ImageList1.Images.SetKeyName(1, "Copy.bmp")

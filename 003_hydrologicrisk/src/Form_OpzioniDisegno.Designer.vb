@@ -885,7 +885,7 @@ Partial Class Form_OpzioniDisegno
         '
         'ImageList1
         '
-        Me.ImageList1.ImageStream = CType(resources.GetObject(aq.gk(55875)), System.Windows.Forms.ImageListStreamer)
+        Me.ImageList1.Images.AddStrip(CType(resources.GetObject(aq.gk(55875)), System.Drawing.Image))
         Me.ImageList1.TransparentColor = System.Drawing.Color.Red
         Me.ImageList1.Images.SetKeyName(0, "")
         Me.ImageList1.Images.SetKeyName(1, "")

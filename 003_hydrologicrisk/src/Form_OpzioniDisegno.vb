@@ -84,21 +84,47 @@ Partial Friend Class Form_OpzioniDisegno
         CmbStileLinea2.SelectedIndex = Setup_Renamed.StilelineaAsteSecondartie
         _cColor_3.BackColor = ColorTranslator.FromOle(Setup_Renamed.ColoreAsteSecondarie)
 
-        _ChkI_1.CheckState = Setup_Renamed.RTF_I(j)
-        _ChkI_2.CheckState = Setup_Renamed.RTF_I(j)
-        _ChkI_3.CheckState = Setup_Renamed.RTF_I(j)
-        _ChkI_4.CheckState = Setup_Renamed.RTF_I(j)
-        _ChkI_5.CheckState = Setup_Renamed.RTF_I(j)
-        _ChkI_6.CheckState = Setup_Renamed.RTF_I(j)
-        _ChkI_7.CheckState = Setup_Renamed.RTF_I(j)
+        _ChkI_1.CheckState = Setup_Renamed.RTF_I(1)
+        _ChkI_2.CheckState = Setup_Renamed.RTF_I(2)
+        _ChkI_3.CheckState = Setup_Renamed.RTF_I(3)
+        _ChkI_4.CheckState = Setup_Renamed.RTF_I(4)
+        _ChkI_5.CheckState = Setup_Renamed.RTF_I(5)
+        _ChkI_6.CheckState = Setup_Renamed.RTF_I(6)
+        _ChkI_7.CheckState = Setup_Renamed.RTF_I(7)
 
-        _ChkO_1.CheckState = Setup_Renamed.RTF_O(j)
-        _ChkO_2.CheckState = Setup_Renamed.RTF_O(j)
-        _ChkO_3.CheckState = Setup_Renamed.RTF_O(j)
-        _ChkO_4.CheckState = Setup_Renamed.RTF_O(j)
+        _ChkO_1.CheckState = Setup_Renamed.RTF_O(1)
+        _ChkO_2.CheckState = Setup_Renamed.RTF_O(2)
+        _ChkO_3.CheckState = Setup_Renamed.RTF_O(3)
+        _ChkO_4.CheckState = Setup_Renamed.RTF_O(4)
 
         TxtSpBacino.Text = Setup_Renamed.SpessoreContornoBacino
         TxtSpaste.Text = Setup_Renamed.SpessoreAste
+    End Sub
+
+    ''' <summary>
+    ''' Stores the dialog's values into the drawing setup, the mirror of Load_Opz.
+    ''' </summary>
+    Sub Save_Opz(ByRef j As Short)
+        Setup_Renamed.ColoreBordo = ColorTranslator.ToOle(_cColor_0.BackColor)
+        Setup_Renamed.ColoreInterno = ColorTranslator.ToOle(_cColor_1.BackColor)
+        Setup_Renamed.Riempimento = Check1.CheckState
+        Setup_Renamed.PrefissoSezioni = TxtNomisezioni.Text
+        Setup_Renamed.StileVerticiQuotati = ImgCmb_SelectedItem
+        Setup_Renamed.ColoreVerticiQuotati = ColorTranslator.ToOle(_cColor_4.BackColor)
+        Setup_Renamed.StilelineaAstePrincipali = CmbStileLinea1.SelectedIndex
+        Setup_Renamed.ColoreAstePrincipali = ColorTranslator.ToOle(_cColor_2.BackColor)
+        Setup_Renamed.StilelineaAsteSecondartie = CmbStileLinea2.SelectedIndex
+        Setup_Renamed.ColoreAsteSecondarie = ColorTranslator.ToOle(_cColor_3.BackColor)
+        Dim ChkI() As CheckBox = {Nothing, _ChkI_1, _ChkI_2, _ChkI_3, _ChkI_4, _ChkI_5, _ChkI_6, _ChkI_7}
+        Dim ChkO() As CheckBox = {Nothing, _ChkO_1, _ChkO_2, _ChkO_3, _ChkO_4}
+        For n As Integer = 1 To 7
+            Setup_Renamed.RTF_I(n) = ChkI(n).CheckState
+        Next
+        For n As Integer = 1 To 4
+            Setup_Renamed.RTF_O(n) = ChkO(n).CheckState
+        Next
+        Setup_Renamed.SpessoreContornoBacino = ValR(TxtSpBacino.Text)
+        Setup_Renamed.SpessoreAste = ValR(TxtSpaste.Text)
     End Sub
 
     Private Sub cColor_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _cColor_3.Click, _cColor_2.Click, _cColor_1.Click, _cColor_4.Click, _cColor_0.Click

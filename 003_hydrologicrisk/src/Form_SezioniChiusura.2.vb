@@ -1,9 +1,9 @@
 Imports C1.Win.FlexGrid
-Imports Dormeto.Report
+Imports Geostru.Report
 Imports Dormeto.TCEV
 Imports Dormeto.Terrain
 Imports Dormeto.Updater
-Imports Dormeto.xDirectCad.DormeToCad
+Imports Geostru.xDirectCad.GeoStruCad
 Imports WinForms.DataVisualization.Charting
 
 Partial Friend Class Form_SezioniChiusura
@@ -72,7 +72,7 @@ Partial Friend Class Form_SezioniChiusura
     Public WithEvents _Commandg_1 As Button
     Public WithEvents Command3 As Button
 
-    Dim CAD As New Dormeto.xDirectCad.DormeToCad.DirectCAD
+    Dim CAD As New Geostru.xDirectCad.GeoStruCad.DirectCAD
     ''' <summary>
     ''' VB array bounds are inclusive, so Dis(4) holds five Coord entries, indices 0 to 4.
     ''' </summary>
@@ -83,9 +83,8 @@ Partial Friend Class Form_SezioniChiusura
         MyBase.New()
         'Chiamata richiesta da Progettazione Windows Form.
         InitializeComponent()
-        ' MDIForm1 must be an MDI container, otherwise WinForms throws when it is set as
-        ' MdiParent.
-        MdiParent = MDIForm1
+        ' The form lives in a tab page of MDIForm1 as a child control, not as an MDI child.
+        TopLevel = False
         ' A child form is only visible inside its parent, so the main window is shown here in case
         ' it is not already open.
         MDIForm1.Show()

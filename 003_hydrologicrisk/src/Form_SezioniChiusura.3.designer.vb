@@ -151,7 +151,7 @@ Partial Friend Class Form_SezioniChiusura
         Me._StatusBar1_Panel2 = New System.Windows.Forms.ToolStripStatusLabel()
         Me._StatusBar1_Panel3 = New System.Windows.Forms.ToolStripStatusLabel()
         Me._StatusBar1_Panel4 = New System.Windows.Forms.ToolStripStatusLabel()
-        Me.Canvas = New Dormeto.xDirectCad.Canvas()
+        Me.Canvas = New Geostru.xDirectCad.Canvas()
         Me.MSChart1 = New System.Windows.Forms.DataVisualization.Charting.Chart()
         Me.SSTabScabrezza = New System.Windows.Forms.TabControl()
         Me._SSTabScabrezza_TabPage0 = New System.Windows.Forms.TabPage()

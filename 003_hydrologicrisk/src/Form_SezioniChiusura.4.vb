@@ -88,7 +88,7 @@ Partial Friend Class Form_SezioniChiusura
         ' Skip is true only while the Activated handler fills the grids.
         If Skip = True Then Exit Sub
 
-        idActionToPerform = eventSender.Id
+        idActionToPerform = eventSender.Tag
         If idActionToPerform = 5300 Then
             Ib = 1
             ' The edited section is saved before Setup_Sezioni and the check run, so both work on

@@ -248,7 +248,7 @@ Partial Friend Class MDIForm1
         'ImageList2
         '
         Me.ImageList2.ColorDepth = System.Windows.Forms.ColorDepth.Depth8Bit
-        Me.ImageList2.ImageStream = CType(resources.GetObject(StringTable.GetString(8025)), System.Windows.Forms.ImageListStreamer)
+        Me.ImageList2.Images.AddStrip(CType(resources.GetObject(StringTable.GetString(8025)), System.Drawing.Image))
         Me.ImageList2.TransparentColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer))
         Me.ImageList2.Images.SetKeyName(0, "")
         Me.ImageList2.Images.SetKeyName(1, "")

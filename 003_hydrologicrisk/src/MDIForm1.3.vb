@@ -232,6 +232,9 @@ Partial Class MDIForm1
         Dim i As Int16
         Dim TempDir As String = Module_AppPaths.TempDir
 
+        ' The ribbon-state polling threads end with the window.
+        UpdaterMdi.StopThread()
+
         ' ripulisco tutto. definitivamente
         For i = 0 To File1.Items.Count - 1
             System.Windows.Forms.Application.DoEvents()

@@ -52,7 +52,7 @@ Friend Class Mesh
     End Sub
 
     Public Sub InterpolateCurveLevel(ByRef vHeight As Double, ByRef zStart As Double)
-        Levels = tr.InterpolateCurveLevel(vHeight, zStart, 2, Terrain.TriangleMesh.clCurveMode.Smooth)
+        Levels = tr.InterpolateCurveLevel(vHeight, zStart, 2, Terrain.TriangleMesh.clCurveMode.CL_BSPLINE)
         ' Levels is never left Nothing, so callers can read Count.
         If Levels Is Nothing Then Levels = New Collection
     End Sub

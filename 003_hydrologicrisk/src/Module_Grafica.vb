@@ -39,7 +39,7 @@ Module Module_Grafica
     ''' Draws every vertex as a cross with its 1-based index printed beside it. Coordinates are
     ''' divided by Scala, so Scala must not be 0.
     ''' </summary>
-    Public Sub DrawNode(ByRef P As Dormeto.xDirectCad.DormeToCad.DirectCAD, ByRef xcoord() As Coord, ByRef Scala As Short, ByRef Color As Integer)
+    Public Sub DrawNode(ByRef P As Geostru.xDirectCad.GeoStruCad.DirectCAD, ByRef xcoord() As Coord, ByRef Scala As Short, ByRef Color As Integer)
 
         Dim X As Double
         Dim Y As Double
@@ -133,7 +133,7 @@ Module Module_Grafica
     ''' Returns in jntrov the first vertex closer than Tollcur to (x, Y), or 0 when none is. The
     ''' cursor becomes a hand on a hit and a cross otherwise.
     ''' </summary>
-    Public Sub CercaVertice(ByRef obj As Dormeto.xDirectCad.Canvas, ByRef Mcoord() As Coord, ByRef x As Single, ByRef Y As Single, ByVal Tollcur As Single, ByRef jntrov As Short)
+    Public Sub CercaVertice(ByRef obj As Geostru.xDirectCad.Canvas, ByRef Mcoord() As Coord, ByRef x As Single, ByRef Y As Single, ByVal Tollcur As Single, ByRef jntrov As Short)
         Dim vignettaMove As Bitmap = Form_Disegno.ImageList2.Images(5)
         Dim i As Short
         Dim Totex As Single = 0
@@ -176,7 +176,7 @@ Module Module_Grafica
         End If
     End Function
 
-    Public Sub DrawImage(ByRef Finestra As Dormeto.xDirectCad.DormeToCad.DirectCAD, Optional ByRef Scala As Short = 1)
+    Public Sub DrawImage(ByRef Finestra As Geostru.xDirectCad.GeoStruCad.DirectCAD, Optional ByRef Scala As Short = 1)
     End Sub
     ''' <summary>
     ''' Finds where the section line P1-P2 crosses the main channel. It interpolates the elevation

@@ -1,5 +1,5 @@
-Imports Dormeto.Translation
-Imports Dormeto.Report
+Imports Geostru.Translation
+Imports Geostru.Report
 
 Module Module_Report
     ''' <summary>
@@ -14,7 +14,7 @@ Module Module_Report
     ''' <summary>
     ''' Shared across the module and replaced by each report build.
     ''' </summary>
-    Public cStampa As Dormeto.Report.ClassPrintReport
+    Public cStampa As Geostru.Report.ClassPrintReport
     ''' <summary>
     ''' Builds the whole report in a fixed order. Each section prints only when its RTF_I or RTF_O
     ''' flag equals 1, and the discharge and hydraulic sections also require closing sections and
@@ -23,7 +23,7 @@ Module Module_Report
     Public Sub Stampa_ALL()
         ' Every call replaces the module-level report object. Stampa_legge_pioggia can also
         ' replace it when called from its own form.
-        cStampa = New Dormeto.Report.ClassPrintReport
+        cStampa = New Geostru.Report.ClassPrintReport
 
         cStampa.BarraSegnalibriVisibile = True
         cStampa.SelectedLanguage = ClassTranslate.Translate().CurrentLanguage

@@ -200,7 +200,7 @@ Module Module_Triangulator
         DblPnts.AddVertex(Mcoord(1).x, Mcoord(1).y, Mcoord(1).z, 0)
 
         cMesh = New Microsoft.VisualBasic.Collection
-        DblPnts.Model = Triangulator.cEnumModel.ModelPolygon
+        DblPnts.Model = Triangulator.cEnumModel.csHull
         cMesh.Add(DblPnts) 'Crea array Mesh 2-D Poligono
 
         If (UBound(ACoord, 1) > 0) Then
@@ -208,7 +208,7 @@ Module Module_Triangulator
             For i = 1 To UBound(ACoord, 1)
                 DblPnts.AddVertex(ACoord(i).x, ACoord(i).y, ACoord(i).z, 0)
             Next
-            DblPnts.Model = Triangulator.cEnumModel.ModelHoles
+            DblPnts.Model = Triangulator.cEnumModel.csHole
             cMesh.Add(DblPnts) 'Crea array Mesh 2-D Hole
         End If
         bTr = New Microsoft.VisualBasic.Collection
@@ -216,7 +216,7 @@ Module Module_Triangulator
             ' Only polygon, hole and 1-D lists are passed to the triangulator as constraints.
             If TypeOf cMesh.Item(i) Is PointList Then
                 Select Case CallByName(cMesh.Item(i), aq.gk(1375), CallType.Get)
-                    Case Triangulator.cEnumModel.ModelPolygon, Triangulator.cEnumModel.ModelHoles, Triangulator.cEnumModel.Model1D
+                    Case Triangulator.cEnumModel.csHull, Triangulator.cEnumModel.csHole, Triangulator.cEnumModel.csPath
                         bTr.Add(cMesh.Item(i))
                 End Select
             End If

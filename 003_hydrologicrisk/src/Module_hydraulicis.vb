@@ -423,7 +423,7 @@ Module Module_hydraulicis
     ''' Ycrit, 12 Froude. Slots 9 to 12 are written only for the upstream member of each pair, so
     ''' the last section keeps 0 there.
     ''' </summary>
-    Function Veloci(ByRef HIM() As Single, ByRef Cveloci(,,) As Single) As String
+    Function Veloci(ByRef HIM() As Single, ByRef Cveloci(,,) As Single, Optional ByVal Ikk As Short = -1) As String
         Dim s As String
         Dim j As Integer
         Dim K_Tr As Integer
@@ -507,7 +507,7 @@ Module Module_hydraulicis
                     AlfaV = .Coriolis
                 End With
                 Dx = Dist(Bacino(1).SezioniChiusura(j).Pm.x, Bacino(1).SezioniChiusura(j).Pm.Y, Bacino(1).SezioniChiusura(j - 1).Pm.x, Bacino(1).SezioniChiusura(j - 1).Pm.Y)
-                Moto_Permanente(PanelMP, ISezV, ALfac, AlfaV, -1, Dx, Ks, Q, yAlveo, SC, YminC, KsV, QV, SV, YminV, XyI, XyIV, Hv, yv, Jc, JV, Ec, EV, CodError, Area, AV, Cc, CV, SSIndici, SSIndici1, Dim11, Dim21, Vcrit, Icrit, Ycrit, Froude)
+                Moto_Permanente(PanelMP, ISezV, ALfac, AlfaV, Ikk, Dx, Ks, Q, yAlveo, SC, YminC, KsV, QV, SV, YminV, XyI, XyIV, Hv, yv, Jc, JV, Ec, EV, CodError, Area, AV, Cc, CV, SSIndici, SSIndici1, Dim11, Dim21, Vcrit, Icrit, Ycrit, Froude)
                 jj = UBound(XyI)
                 ' With no crossings, the slots for this section are left unchanged.
                 If jj = 0 Then
@@ -547,6 +547,13 @@ Module Module_hydraulicis
 ErrH:
         MsgBox(Lr(50449) & gk(3323) & j & gk(3323) & Lr(50164) & K_Tr, MsgBoxStyle.ApplicationModal)
         Resume Next
+    End Function
+    ''' <summary>
+    ''' The same sweep as Veloci for the slow (subcritical) profile: the energy of the section
+    ''' reached is that of the known one plus the friction loss over the reach (Ikk = 1).
+    ''' </summary>
+    Function Lente(ByRef HIM() As Single, ByRef Clente(,,) As Single) As String
+        Return Veloci(HIM, Clente, 1)
     End Function
     ''' <summary>
     ''' One steady-flow step between a section with known depth (suffix C) and its neighbour (suffix

@@ -64,9 +64,9 @@ Partial Module Utility
 #Region "TRADUZIONI"
 
     Public Function Lr(ByRef Id As Object, Optional ByRef s As String = "") As String
-        ' With no id, the fallback text comes back unchanged. Any other tag must be convertible to
-        ' Integer, or CInt throws.
-        If (Id Is Nothing OrElse String.IsNullOrWhiteSpace(Id)) Then
+        ' With no id, or a tag that is not a whole number (such as a list "18,21"), the fallback
+        ' text comes back unchanged.
+        If (Id Is Nothing OrElse String.IsNullOrWhiteSpace(Id)) OrElse Not Integer.TryParse(CStr(Id), 0) Then
             Return s
         End If
 
@@ -141,6 +141,26 @@ Partial Module Utility
         AddItemHandler(ribbon.ApplicationMenu.LeftPaneItems, ExecuteRibbon)
         AddItemHandler(ribbon.ApplicationMenu.RightPaneItems, ExecuteRibbon)
         AddItemHandler(ribbon.ApplicationMenu.BottomPaneItems, ExecuteRibbon)
+    End Sub
+    ''' <summary>
+    ''' Joins each command item of the collection to the handler: combo boxes by their selection,
+    ''' buttons, toggles, check boxes and list items by Click, split buttons with their sub-items
+    ''' and menus through theirs. The handler finds the command number in the item's Tag.
+    ''' </summary>
+    Public Sub AddItemHandler(ByVal Items As RibbonItemCollection, ByVal ExecuteRibbon As EventHandler)
+        For Each item As C1.Win.Ribbon.RibbonItem In Items
+            If TypeOf item Is RibbonComboBox Then
+                AddHandler DirectCast(item, RibbonComboBox).SelectedIndexChanged, ExecuteRibbon
+            ElseIf TypeOf item Is RibbonMenu Then
+                AddItemHandler(DirectCast(item, RibbonMenu).Items, ExecuteRibbon)
+            ElseIf TypeOf item Is RibbonSplitButton Then
+                AddHandler item.Click, ExecuteRibbon
+                AddItemHandler(DirectCast(item, RibbonSplitButton).Items, ExecuteRibbon)
+            ElseIf TypeOf item Is RibbonButton OrElse TypeOf item Is RibbonToggleButton OrElse
+                   TypeOf item Is RibbonCheckBox OrElse TypeOf item Is RibbonListItem Then
+                AddHandler item.Click, ExecuteRibbon
+            End If
+        Next
     End Sub
     Public Sub SetStatusBarTextByLanguage(ByRef ribbon As C1StatusBar)
         SetItemTextByLanguage(ribbon.RightPaneItems)

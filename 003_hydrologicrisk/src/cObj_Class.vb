@@ -68,7 +68,7 @@ Class cObj_Class
     ''' Vertices and layer fields are not written. n is a file number opened by the caller.
     ''' </summary>
     Public Sub SaveToBinary(ByRef File As String, ByRef n As Short)
-        Dim RecV(18) As local_stream_type
+        Dim RecV(18) As Form_Disegno.local_stream_type
 
         RecV(0).value = Model
         RecV(1).value = ClassType
@@ -94,7 +94,7 @@ Class cObj_Class
 
     End Sub
     Public Sub LoadFromBinary(ByRef File As String, ByRef n As Short)
-        Dim RecV(18) As local_stream_type
+        Dim RecV(18) As Form_Disegno.local_stream_type
 
         FileGet(n, RecV)
 
@@ -203,5 +203,118 @@ Class cObj_Class
     End Sub
     Public Sub New()
         Class_Initialize_Renamed()
+    End Sub
+    ''' <summary>
+    ''' The names under which the drawing window reaches these fields: Type and otype are the
+    ''' class type; Sel and Seleziona the selection; xOffset, yOffset and WholeHeight the text box;
+    ''' x1, y1 the origin and x2, y2 the size of a box.
+    ''' </summary>
+    Public Property [Type] As String
+        Get
+            Return ClassType
+        End Get
+        Set(value As String)
+            ClassType = value
+        End Set
+    End Property
+    Public Property otype As String
+        Get
+            Return ClassType
+        End Get
+        Set(value As String)
+            ClassType = value
+        End Set
+    End Property
+    Public Property Sel As Boolean
+        Get
+            Return Selected
+        End Get
+        Set(value As Boolean)
+            Selected = value
+        End Set
+    End Property
+    Public Property Seleziona As Boolean
+        Get
+            Return Selected
+        End Get
+        Set(value As Boolean)
+            Selected = value
+        End Set
+    End Property
+    Public Property xOffset As Double
+        Get
+            Return XPos
+        End Get
+        Set(value As Double)
+            XPos = value
+        End Set
+    End Property
+    Public Property yOffset As Double
+        Get
+            Return YPos
+        End Get
+        Set(value As Double)
+            YPos = value
+        End Set
+    End Property
+    Public Property WholeHeight As Double
+        Get
+            Return Height
+        End Get
+        Set(value As Double)
+            Height = value
+        End Set
+    End Property
+    Public Property x1 As Double
+        Get
+            Return XPos
+        End Get
+        Set(value As Double)
+            XPos = value
+        End Set
+    End Property
+    Public Property y1 As Double
+        Get
+            Return YPos
+        End Get
+        Set(value As Double)
+            YPos = value
+        End Set
+    End Property
+    Public Property x2 As Double
+        Get
+            Return Width
+        End Get
+        Set(value As Double)
+            Width = value
+        End Set
+    End Property
+    Public Property y2 As Double
+        Get
+            Return Height
+        End Get
+        Set(value As Double)
+            Height = value
+        End Set
+    End Property
+    ''' <summary>Corner of the text box taken by a resize (1 to 4), 0 when none.</summary>
+    Public SelectedCorner As Integer
+    Public RotationAngle As Single
+
+    ''' <summary>Moves the object and its vertices by (dx, dy).</summary>
+    Public Sub Translate(ByVal dx As Double, ByVal dy As Double, ByVal dz As Double)
+        XPos += dx
+        YPos += dy
+        For i As Integer = 1 To vCount
+            vert(i).x += dx
+            vert(i).Y += dy
+            vert(i).z += dz
+        Next
+    End Sub
+    Public Sub ChangePoint(ByVal i As Integer, ByVal x As Double, ByVal Y As Double)
+        ChangeVert(i, x, Y)
+    End Sub
+    Public Sub Save(ByRef File As String, ByRef n As Short)
+        SaveToBinary(File, n)
     End Sub
 End Class
