@@ -377,10 +377,10 @@ Public Class Tcev
 
         'Verifico il raggiungimento del numero massimo di iterazioni
         If iter > My.Settings.nbMaxIter Then
-            RaiseEvent SoluzioneNumerica(Me, New TcevEventArgs.SoluzioneNumericaEventArgs(TipoFunzione.FrattileTcev, CDF(xMedio) - pnon, iter, False, StatoSoluzione.MaxIterReached, CDF(xMedio), My_Resources_RaggiunteMaxIterazioni))
+            RaiseEvent SoluzioneNumerica(Me, New TcevEventArgs.SoluzioneNumericaEventArgs(TipoFunzione.FrattileTcev, CDF(xMedio) - pnon, iter, False, StatoSoluzione.MaxIterReached, CDF(xMedio), My.Resources.RaggiunteMaxIterazioni))
             Return Double.NaN
         Else
-            RaiseEvent SoluzioneNumerica(Me, New TcevEventArgs.SoluzioneNumericaEventArgs(TipoFunzione.FrattileTcev, CDF(xMedio) - pnon, iter, True, StatoSoluzione.Success, CDF(xMedio), My_Resources_SoluzioneRaggiunta))
+            RaiseEvent SoluzioneNumerica(Me, New TcevEventArgs.SoluzioneNumericaEventArgs(TipoFunzione.FrattileTcev, CDF(xMedio) - pnon, iter, True, StatoSoluzione.Success, CDF(xMedio), My.Resources.SoluzioneRaggiunta))
             Return xMedio
         End If
 
@@ -505,10 +505,10 @@ Public Class Tcev
 
         'Verifico il raggiungimento del numero massimo di iterazioni
         If iter > My.Settings.nbMaxIter Then
-            RaiseEvent SoluzioneNumerica(Me, New TcevEventArgs.SoluzioneNumericaEventArgs(TipoFunzione.FrattileCurvaCrescita, CDF_CurvaCrescita(xMedio) - pnon, iter, False, StatoSoluzione.MaxIterReached, CDF_CurvaCrescita(xMedio), My_Resources_RaggiunteMaxIterazioni))
+            RaiseEvent SoluzioneNumerica(Me, New TcevEventArgs.SoluzioneNumericaEventArgs(TipoFunzione.FrattileCurvaCrescita, CDF_CurvaCrescita(xMedio) - pnon, iter, False, StatoSoluzione.MaxIterReached, CDF_CurvaCrescita(xMedio), My.Resources.RaggiunteMaxIterazioni))
             Return Double.NaN
         Else
-            RaiseEvent SoluzioneNumerica(Me, New TcevEventArgs.SoluzioneNumericaEventArgs(TipoFunzione.FrattileCurvaCrescita, CDF_CurvaCrescita(xMedio) - pnon, iter, True, StatoSoluzione.Success, CDF_CurvaCrescita(xMedio), My_Resources_SoluzioneRaggiunta))
+            RaiseEvent SoluzioneNumerica(Me, New TcevEventArgs.SoluzioneNumericaEventArgs(TipoFunzione.FrattileCurvaCrescita, CDF_CurvaCrescita(xMedio) - pnon, iter, True, StatoSoluzione.Success, CDF_CurvaCrescita(xMedio), My.Resources.SoluzioneRaggiunta))
             Return xMedio
         End If
     End Function
@@ -600,14 +600,14 @@ Public Class Tcev
         If Campione.DatiPresenti Then
             'Elimino eventuali risultati sistema precedentemente
             Reset()
-            If tipo = TipoStima.MetodoMomenti Then
+            If tipo = TipoStima.Momenti Then
                 ' 1.28255 and 0.45 are the Gumbel moment relations α = π/(√6·σ) and ε = μ −
                 ' 0.45·σ. For mean 50 and σ 10: α = 0.128255, ε = 45.5. An Sqm of 0 makes α
                 ' +Infinity.
                 _alfa = 1.28255 / Campione.Sqm
                 _epsilon = Campione.Media - 0.45 * Campione.Sqm
                 _tipoStimaEseguita = TipoModello.Gumbel_momenti
-                RaiseEvent SoluzioneNumerica(Me, New TcevEventArgs.SoluzioneNumericaEventArgs(TipoFunzione.StimaGumbel, 0, 0, True, StatoSoluzione.Success, _alfa, My_Resources_SoluzioneRaggiunta))
+                RaiseEvent SoluzioneNumerica(Me, New TcevEventArgs.SoluzioneNumericaEventArgs(TipoFunzione.StimaGumbel, 0, 0, True, StatoSoluzione.Success, _alfa, My.Resources.SoluzioneRaggiunta))
                 RaiseEvent StimaGumbelCompletata(Me, New TcevEventArgs.StimaGumbelCompletataEventArgs(_alfa, _epsilon))
             Else
                 'Lancio l'iterazione su un thread BackgroundWorker
@@ -666,7 +666,7 @@ Public Class Tcev
             SomaD = 0
 
             'Sommatoria a denominatore e a numeratore della seconda terna
-            For Each val In _campione.Dati
+            For Each val As Double In _campione.Dati
                 SomaN += val * Math.Exp(-alfaPrec * val)
                 SomaD += Math.Exp(-alfaPrec * val)
             Next
@@ -680,7 +680,7 @@ Public Class Tcev
 
             'Endo the event with a percentual analysis, specialy for high number of iteration
             If GeneraEventoAvanzamento(nbIter) Then
-                results = New TcevEventArgs.SoluzioneNumericaEventArgs(TipoFunzione.StimaGumbel, Math.Abs(alfaPrec - alfaProv), nbIter, False, StatoSoluzione.InProgress, alfaProv, My_Resources_IterazioneInEsecuzione)
+                results = New TcevEventArgs.SoluzioneNumericaEventArgs(TipoFunzione.StimaGumbel, Math.Abs(alfaPrec - alfaProv), nbIter, False, StatoSoluzione.InProgress, alfaProv, My.Resources.IterazioneInEsecuzione)
                 bwStimaGumbel.ReportProgress(stato(Math.Abs(alfaPrec - alfaProv)), results)
             End If
 
@@ -693,11 +693,11 @@ Public Class Tcev
 
         'Imposto lo stato di uscita
         If nbIter > My.Settings.nbMaxIter Then
-            results = New TcevEventArgs.SoluzioneNumericaEventArgs(TipoFunzione.StimaGumbel, Math.Abs(alfaPrec - alfaProv), nbIter, False, StatoSoluzione.MaxIterReached, alfaProv, My_Resources_RaggiunteMaxIterazioni)
+            results = New TcevEventArgs.SoluzioneNumericaEventArgs(TipoFunzione.StimaGumbel, Math.Abs(alfaPrec - alfaProv), nbIter, False, StatoSoluzione.MaxIterReached, alfaProv, My.Resources.RaggiunteMaxIterazioni)
         ElseIf bwStimaGumbel.CancellationPending Then
-            results = New TcevEventArgs.SoluzioneNumericaEventArgs(TipoFunzione.StimaGumbel, Math.Abs(alfaPrec - alfaProv), nbIter, False, StatoSoluzione.Cancelled, alfaProv, My_Resources_IterazioneAnnullata)
+            results = New TcevEventArgs.SoluzioneNumericaEventArgs(TipoFunzione.StimaGumbel, Math.Abs(alfaPrec - alfaProv), nbIter, False, StatoSoluzione.Cancelled, alfaProv, My.Resources.IterazioneAnnullata)
         Else
-            results = New TcevEventArgs.SoluzioneNumericaEventArgs(TipoFunzione.StimaGumbel, Math.Abs(alfaPrec - alfaProv), nbIter, True, StatoSoluzione.Success, alfaProv, My_Resources_SoluzioneRaggiunta)
+            results = New TcevEventArgs.SoluzioneNumericaEventArgs(TipoFunzione.StimaGumbel, Math.Abs(alfaPrec - alfaProv), nbIter, True, StatoSoluzione.Success, alfaProv, My.Resources.SoluzioneRaggiunta)
             ' The estimate type is recorded only on convergence. Cancelled or capped runs leave it
             ' at Nessuna.
             _tipoStimaEseguita = TipoModello.Gumbel_MV
@@ -742,7 +742,7 @@ Public Class Tcev
             _T2 = _Ts * _T1
             _L2 = _Ls * Math.Pow(_L1, 1 / _Ts)
             _tipoStimaEseguita = TipoModello.TCEV_livello_3
-            RaiseEvent SoluzioneNumerica(Me, New TcevEventArgs.SoluzioneNumericaEventArgs(TipoFunzione.StimaTcevLiv3, 0, 0, True, StatoSoluzione.Success, _T1, My_Resources_SoluzioneRaggiunta))
+            RaiseEvent SoluzioneNumerica(Me, New TcevEventArgs.SoluzioneNumericaEventArgs(TipoFunzione.StimaTcevLiv3, 0, 0, True, StatoSoluzione.Success, _T1, My.Resources.SoluzioneRaggiunta))
             RaiseEvent StimaCompletata(Me, New TcevEventArgs.StimaCompletataEventArgs(TipoFunzione.StimaTcevLiv3, _Ls, _Ts, _L1, _T1, _L2, _T2))
         Else
             RaiseEvent StimaFallita(Me, New TcevEventArgs.StimaFallitaEventArgs(StatoSoluzione.Error))
@@ -857,7 +857,7 @@ Public Class Tcev
 
             'Abilito l'evento al progredire dell'analisi
             If GeneraEventoAvanzamento(iter) Then
-                results = New TcevEventArgs.SoluzioneNumericaEventArgs(TipoFunzione.StimaTcevLiv2, errore, iter, False, StatoSoluzione.InProgress, t1Corr, My_Resources_IterazioneInEsecuzione)
+                results = New TcevEventArgs.SoluzioneNumericaEventArgs(TipoFunzione.StimaTcevLiv2, errore, iter, False, StatoSoluzione.InProgress, t1Corr, My.Resources.IterazioneInEsecuzione)
                 bwStimaTcevLiv2.ReportProgress(stato(errore), results)
             End If
 
@@ -871,11 +871,11 @@ Public Class Tcev
         Loop Until errore < My.Settings.approx OrElse iter > My.Settings.nbMaxIter OrElse bwStimaTcevLiv2.CancellationPending
 
         If iter > My.Settings.nbMaxIter Then
-            results = New TcevEventArgs.SoluzioneNumericaEventArgs(TipoFunzione.StimaTcevLiv2, errore, iter, False, StatoSoluzione.MaxIterReached, t1Corr, My_Resources_RaggiunteMaxIterazioni)
+            results = New TcevEventArgs.SoluzioneNumericaEventArgs(TipoFunzione.StimaTcevLiv2, errore, iter, False, StatoSoluzione.MaxIterReached, t1Corr, My.Resources.RaggiunteMaxIterazioni)
         ElseIf bwStimaTcevLiv2.CancellationPending Then
-            results = New TcevEventArgs.SoluzioneNumericaEventArgs(TipoFunzione.StimaTcevLiv2, errore, iter, False, StatoSoluzione.Cancelled, t1Corr, My_Resources_IterazioneAnnullata)
+            results = New TcevEventArgs.SoluzioneNumericaEventArgs(TipoFunzione.StimaTcevLiv2, errore, iter, False, StatoSoluzione.Cancelled, t1Corr, My.Resources.IterazioneAnnullata)
         Else
-            results = New TcevEventArgs.SoluzioneNumericaEventArgs(TipoFunzione.StimaTcevLiv2, errore, iter, True, StatoSoluzione.Success, t1Corr, My_Resources_SoluzioneRaggiunta)
+            results = New TcevEventArgs.SoluzioneNumericaEventArgs(TipoFunzione.StimaTcevLiv2, errore, iter, True, StatoSoluzione.Success, t1Corr, My.Resources.SoluzioneRaggiunta)
             _tipoStimaEseguita = TipoModello.TCEV_livello_2
         End If
 
@@ -1050,18 +1050,18 @@ Public Class Tcev
 
             'Abilito l'evento al progredire dell'analisi
             If GeneraEventoAvanzamento(iter) Then
-                results = New TcevEventArgs.SoluzioneNumericaEventArgs(TipoFunzione.StimaTcevLiv1, errore, iter, False, StatoSoluzione.InProgress, bmin, My_Resources_IterazioneInEsecuzione)
+                results = New TcevEventArgs.SoluzioneNumericaEventArgs(TipoFunzione.StimaTcevLiv1, errore, iter, False, StatoSoluzione.InProgress, bmin, My.Resources.IterazioneInEsecuzione)
                 bwStimaTcevLiv1.ReportProgress(stato(errore), results)
             End If
 
         Loop Until errore < My.Settings.approx OrElse iter > My.Settings.nbMaxIter OrElse bwStimaTcevLiv1.CancellationPending
 
         If iter > My.Settings.nbMaxIter Then
-            results = New TcevEventArgs.SoluzioneNumericaEventArgs(TipoFunzione.StimaTcevLiv1, errore, iter, False, StatoSoluzione.MaxIterReached, bmin, My_Resources_RaggiunteMaxIterazioni)
+            results = New TcevEventArgs.SoluzioneNumericaEventArgs(TipoFunzione.StimaTcevLiv1, errore, iter, False, StatoSoluzione.MaxIterReached, bmin, My.Resources.RaggiunteMaxIterazioni)
         ElseIf bwStimaTcevLiv1.CancellationPending Then
-            results = New TcevEventArgs.SoluzioneNumericaEventArgs(TipoFunzione.StimaTcevLiv1, errore, iter, False, StatoSoluzione.Cancelled, bmin, My_Resources_IterazioneAnnullata)
+            results = New TcevEventArgs.SoluzioneNumericaEventArgs(TipoFunzione.StimaTcevLiv1, errore, iter, False, StatoSoluzione.Cancelled, bmin, My.Resources.IterazioneAnnullata)
         Else
-            results = New TcevEventArgs.SoluzioneNumericaEventArgs(TipoFunzione.StimaTcevLiv1, errore, iter, True, StatoSoluzione.Success, bmin, My_Resources_SoluzioneRaggiunta)
+            results = New TcevEventArgs.SoluzioneNumericaEventArgs(TipoFunzione.StimaTcevLiv1, errore, iter, True, StatoSoluzione.Success, bmin, My.Resources.SoluzioneRaggiunta)
             _tipoStimaEseguita = TipoModello.TCEV_livello_1
         End If
 
@@ -1232,21 +1232,21 @@ Public Class Tcev
 
             'Abilito l'evento al progredire dell'analisi
             If GeneraEventoAvanzamento(ni) Then
-                results = New TcevEventArgs.SoluzioneNumericaEventArgs(TipoFunzione.StimaTcevLiv0, errore, ni, False, StatoSoluzione.InProgress, t1Corr, My_Resources_IterazioneInEsecuzione)
+                results = New TcevEventArgs.SoluzioneNumericaEventArgs(TipoFunzione.StimaTcevLiv0, errore, ni, False, StatoSoluzione.InProgress, t1Corr, My.Resources.IterazioneInEsecuzione)
                 bwStimaTcevLiv0.ReportProgress(stato(errore), results)
             End If
 
         Loop Until errore < My.Settings.approx OrElse ni > My.Settings.nbMaxIter OrElse bwStimaTcevLiv0.CancellationPending
 
         If ni > My.Settings.nbMaxIter Then
-            results = New TcevEventArgs.SoluzioneNumericaEventArgs(TipoFunzione.StimaTcevLiv0, errore, ni, False, StatoSoluzione.MaxIterReached, t1Corr, My_Resources_RaggiunteMaxIterazioni)
+            results = New TcevEventArgs.SoluzioneNumericaEventArgs(TipoFunzione.StimaTcevLiv0, errore, ni, False, StatoSoluzione.MaxIterReached, t1Corr, My.Resources.RaggiunteMaxIterazioni)
         ElseIf bwStimaTcevLiv0.CancellationPending Then
-            results = New TcevEventArgs.SoluzioneNumericaEventArgs(TipoFunzione.StimaTcevLiv0, errore, ni, False, StatoSoluzione.Cancelled, t1Corr, My_Resources_IterazioneAnnullata)
+            results = New TcevEventArgs.SoluzioneNumericaEventArgs(TipoFunzione.StimaTcevLiv0, errore, ni, False, StatoSoluzione.Cancelled, t1Corr, My.Resources.IterazioneAnnullata)
         Else
             'Calcolo parametri a corredo delle stime di L1 e T1
             _Ts = _T2 / _T1
             _Ls = _L2 / Math.Pow(_L1, 1 / _Ts)
-            results = New TcevEventArgs.SoluzioneNumericaEventArgs(TipoFunzione.StimaTcevLiv0, errore, ni, True, StatoSoluzione.Success, t1Corr, My_Resources_SoluzioneRaggiunta)
+            results = New TcevEventArgs.SoluzioneNumericaEventArgs(TipoFunzione.StimaTcevLiv0, errore, ni, True, StatoSoluzione.Success, t1Corr, My.Resources.SoluzioneRaggiunta)
             _tipoStimaEseguita = TipoModello.TCEV_livello_0
         End If
 
@@ -1535,12 +1535,5 @@ Public Class Tcev
     End Sub
 
 #End Region 'Root Calc
-
-#Region "My.Resources"
-    Friend My_Resources_IterazioneInEsecuzione As String = "Execution in progress"
-    Friend My_Resources_RaggiunteMaxIterazioni As String = "Max iterations reached"
-    Friend My_Resources_IterazioneAnnullata As String = "Iteration cancel"
-    Friend My_Resources_SoluzioneRaggiunta As String = "Solution found"
-#End Region 'My.Resources
 
 End Class

@@ -52,7 +52,7 @@ Public Class Decimali
 
     Private Sub Decimali_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        SetHelp(HelpProvider1)
+        Main.SetHelp(HelpProvider1)
 
         ' The spinner starts at 0 and allows 0 to 8, so the stored digit count must fall in that
         ' range or this assignment throws. Any other value raises ValueChanged, which updates

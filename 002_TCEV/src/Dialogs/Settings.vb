@@ -53,7 +53,9 @@ Public Class Settings
     End Sub
 
     Private Sub IterazioniNumericUpDown_ValueChanged(sender As Object, e As EventArgs) Handles IterazioniNumericUpDown.ValueChanged
-        ' Both controls share the 1000..100000 range, so this assignment stays valid.
+        ' InitializeComponent sets the up-down range before the track bar's, which is still 0..10
+        ' then; the track bar takes the value once both share the 1000..100000 range.
+        If IterazioniNumericUpDown.Value > IterazioniTrackBar.Maximum Then Exit Sub
         IterazioniTrackBar.Value = CInt(IterazioniNumericUpDown.Value)
     End Sub
 

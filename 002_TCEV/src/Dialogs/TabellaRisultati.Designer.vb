@@ -69,7 +69,7 @@ Partial Class TabellaRisultati
         '
         'ImageList1
         '
-        Me.ImageList1.ImageStream = CType(resources.GetObject("ImageList1.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        Me.ImageList1.Images.AddRange(New System.Drawing.Image() {My.Resources.Resources.triangle_green_16, My.Resources.Resources.blue_16})
         Me.ImageList1.TransparentColor = System.Drawing.Color.Transparent
         Me.ImageList1.Images.SetKeyName(0, "triangle_green_16.png")
         Me.ImageList1.Images.SetKeyName(1, "blue_16.png")

@@ -187,4 +187,78 @@ Public Class StimaFallitaEventArgs
         _motivo = motivo
     End Sub
 End Class
+
+<ComClass(SoluzioneNumericaEventArgs.ClassId, SoluzioneNumericaEventArgs.InterfaceId, SoluzioneNumericaEventArgs.EventsId)>
+Public Class SoluzioneNumericaEventArgs
+    Inherits EventArgs
+
+    Public Const ClassId As String = "0fd0bdfa-5d97-4f6e-9ac4-199416607e69"
+    Public Const InterfaceId As String = "391590bc-999f-49f0-a236-141b8306bee8"
+    Public Const EventsId As String = "9baae207-20a4-4d99-9530-c229cf793a23"
+
+    ' Campi Privati
+    Private _tipoFunzione As Enums.TipoFunzione
+    Private _approssimazione As Double
+    Private _iterazioni As Integer
+    Private _soluzioneRaggiunta As Boolean
+    Private _statoRicerca As Enums.StatoSoluzione
+    Private _valore As Double
+    Private _messaggio As String
+
+    Public ReadOnly Property TipoFunzione() As Enums.TipoFunzione
+        Get
+            TipoFunzione = _tipoFunzione
+        End Get
+    End Property
+    Public ReadOnly Property Approssimazione() As Double
+        Get
+            Approssimazione = _approssimazione
+        End Get
+    End Property
+    Public ReadOnly Property Iterazioni() As Integer
+        Get
+            Iterazioni = _iterazioni
+        End Get
+    End Property
+    Public ReadOnly Property SoluzioneRaggiunta() As Boolean
+        Get
+            SoluzioneRaggiunta = _soluzioneRaggiunta
+        End Get
+    End Property
+    Public ReadOnly Property StatoRicerca() As Enums.StatoSoluzione
+        Get
+            StatoRicerca = _statoRicerca
+        End Get
+    End Property
+    Public ReadOnly Property DescrizioneStatoRicerca() As String
+        Get
+            DescrizioneStatoRicerca = Tcev.DescrizioneStatoSoluzione(_statoRicerca)
+        End Get
+    End Property
+    Public ReadOnly Property Valore() As Double
+        Get
+            Valore = _valore
+        End Get
+    End Property
+    Public ReadOnly Property Messaggio() As String
+        Get
+            Messaggio = _messaggio
+        End Get
+    End Property
+
+
+    Public Sub New()
+        MyBase.New()
+    End Sub
+    Public Sub New(ByVal tipoFunzione As Enums.TipoFunzione, ByVal approssimazione As Double, ByVal iterazioni As Integer, ByVal soluzioneRaggiunta As Boolean, ByVal statoRicerca As Enums.StatoSoluzione, ByVal valore As Double, ByVal messaggio As String)
+        MyBase.New()
+        _tipoFunzione = tipoFunzione
+        _approssimazione = approssimazione
+        _iterazioni = iterazioni
+        _soluzioneRaggiunta = soluzioneRaggiunta
+        _statoRicerca = statoRicerca
+        _valore = valore
+        _messaggio = messaggio
+    End Sub
+End Class
 End Namespace

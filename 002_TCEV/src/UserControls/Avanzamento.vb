@@ -48,7 +48,7 @@ Public Class Avanzamento
     End Sub
     Private Sub Avanzamento_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
-        SetHelp(Me.HelpProvider1)
+        Main.SetHelp(Me.HelpProvider1)
 
     End Sub
 
@@ -80,7 +80,7 @@ Public Class Avanzamento
 
             StatoPictureBox.Image = My.Resources.yellow_24
 
-        ElseIf e.StatoRicerca = StatoSoluzione.Raggiunta Then
+        ElseIf e.StatoRicerca = StatoSoluzione.Success Then
 
             StatoPictureBox.Image = My.Resources.green_24
 

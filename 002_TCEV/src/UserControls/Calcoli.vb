@@ -155,22 +155,22 @@ Public Class Calcoli
     End Sub
 
     Private Sub DecTButton_Click(sender As Object, e As EventArgs) Handles DecKTButton.Click, DecT2Button.Click, DecXButton.Click, DecTButton.Click
-        Dim dialogo As TCEV.Dialogs.Decimali = Nothing
+        Dim dialogo As Global.TCEV.Dialogs.Decimali = Nothing
         Dim valore As Double
         If sender Is DecTButton Then
             ' Only a bare decimal point is allowed, with no sign or spaces. On failure valore
             ' stays 0.
             Double.TryParse(TempoDiRitornoTextBox.Text, Globalization.NumberStyles.AllowDecimalPoint, provider, valore)
-            dialogo = New TCEV.Dialogs.Decimali(TipoCifreDecimali.TempoRitorno, valore, provider)
+            dialogo = New Global.TCEV.Dialogs.Decimali(TipoCifreDecimali.TempoRitorno, valore, provider)
         ElseIf sender Is DecXButton Then
             Double.TryParse(ValoreTextBox.Text, Globalization.NumberStyles.AllowDecimalPoint, provider, valore)
-            dialogo = New TCEV.Dialogs.Decimali(TipoCifreDecimali.VariabileCasuale, valore, provider)
+            dialogo = New Global.TCEV.Dialogs.Decimali(TipoCifreDecimali.VariabileCasuale, valore, provider)
         ElseIf sender Is DecT2Button Then
             Double.TryParse(CrescitaTTextBox.Text, Globalization.NumberStyles.AllowDecimalPoint, provider, valore)
-            dialogo = New TCEV.Dialogs.Decimali(TipoCifreDecimali.TempoRitorno, valore, provider)
+            dialogo = New Global.TCEV.Dialogs.Decimali(TipoCifreDecimali.TempoRitorno, valore, provider)
         ElseIf sender Is DecKTButton Then
             Double.TryParse(CrescitaKTTextBox.Text, Globalization.NumberStyles.AllowDecimalPoint, provider, valore)
-            dialogo = New TCEV.Dialogs.Decimali(TipoCifreDecimali.FattoreCrescita, valore, provider)
+            dialogo = New Global.TCEV.Dialogs.Decimali(TipoCifreDecimali.FattoreCrescita, valore, provider)
         End If
         If dialogo IsNot Nothing Then
             dialogo.ShowDialog(Me)

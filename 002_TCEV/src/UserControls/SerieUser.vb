@@ -42,7 +42,7 @@ Public Class SerieUser
 	End Sub
 
 	Private Sub SerieUser_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-		SetHelp(HelpProvider1)
+		Main.SetHelp(HelpProvider1)
 		' The statistics panel always keeps at least half the loaded width.
 		SplitContainer1.Panel2MinSize = CInt(SplitContainer1.Size.Width / 2)
 
@@ -134,28 +134,30 @@ Public Class SerieUser
 	End Sub
 
 	Private Sub BindingSourceDati_CurrentChanged(sender As Object, e As EventArgs) Handles BindingSourceDati.CurrentChanged
-		If (BindingSourceDati IsNot Nothing AndAlso BindingSourceDati.Current IsNot Nothing) Then
+		' Position is -1 while the list is rebound; Mono's Current throws there instead of returning Nothing.
+		If (BindingSourceDati IsNot Nothing AndAlso BindingSourceDati.Position >= 0 AndAlso BindingSourceDati.Position < BindingSourceDati.Count AndAlso BindingSourceDati.Current IsNot Nothing) Then
 			Dim d As Double = Double.Parse(BindingSourceDati.Current.ToString())
-			CurrTextBox.Text = d.ToString(StringaFormato(My.Settings.nbDecDato), provider)
+			CurrTextBox.Text = d.ToString(Tcev.StringaFormato(My.Settings.nbDecDato), provider)
 		End If
 	End Sub
 
 	Private Sub BindingSourceDati_ListChanged(sender As Object, e As System.ComponentModel.ListChangedEventArgs) Handles BindingSourceDati.ListChanged
 		' Every add, edit, removal and sort reset reaches here, so the statistics are recomputed
-		' after each change.
+		' after each change. Mono raises it already in InitializeComponent, before SetSerie.
+		If _serieDati Is Nothing Then Exit Sub
 		_serieDati.StatisticheCampione()
 		AggiornaDati()
 	End Sub
 
 	Private Sub AggiornaDati()
 		DimTextBox.Text = _serieDati.NumeroDati.ToString()
-		MinTextBox.Text = _serieDati.Min.ToString(StringaFormato(My.Settings.nbDecMin), provider)
-		MaxTextBox.Text = _serieDati.Max.ToString(StringaFormato(My.Settings.nbDecMax), provider)
-		MediaTextBox.Text = _serieDati.Media.ToString(StringaFormato(My.Settings.nbDecMedia), provider)
-		SqmTextBox.Text = _serieDati.Sqm.ToString(StringaFormato(My.Settings.nbDecDevStd), provider)
-		CoeffVarTextBox.Text = _serieDati.CoeffVariazione.ToString(StringaFormato(My.Settings.nbDecCoeffVariazione), provider)
-		AsimmetriaTextBox.Text = _serieDati.CoeffAsimmetria.ToString(StringaFormato(My.Settings.nbDecAsimmetria), provider)
-		ListBox1.FormatString = StringaFormato(My.Settings.nbDecDato)
+		MinTextBox.Text = _serieDati.Min.ToString(Tcev.StringaFormato(My.Settings.nbDecMin), provider)
+		MaxTextBox.Text = _serieDati.Max.ToString(Tcev.StringaFormato(My.Settings.nbDecMax), provider)
+		MediaTextBox.Text = _serieDati.Media.ToString(Tcev.StringaFormato(My.Settings.nbDecMedia), provider)
+		SqmTextBox.Text = _serieDati.Sqm.ToString(Tcev.StringaFormato(My.Settings.nbDecDevStd), provider)
+		CoeffVarTextBox.Text = _serieDati.CoeffVariazione.ToString(Tcev.StringaFormato(My.Settings.nbDecCoeffVariazione), provider)
+		AsimmetriaTextBox.Text = _serieDati.CoeffAsimmetria.ToString(Tcev.StringaFormato(My.Settings.nbDecAsimmetria), provider)
+		ListBox1.FormatString = Tcev.StringaFormato(My.Settings.nbDecDato)
 		' The current value is reformatted too, since its decimal count may have changed.
 		BindingSourceDati_CurrentChanged(Me, EventArgs.Empty)
 	End Sub
@@ -178,6 +180,8 @@ Public Class SerieUser
 					AggiornaStatusBar()
 				Else
 					BindingSourceDati(BindingSourceDati.IndexOf(BindingSourceDati.Current)) = v
+					' Mono raises no ListChanged for this assignment; the reset (as in Sort_Click) repaints the list and raises it.
+					BindingSourceDati.ResetBindings(False)
 				End If
 
 				StatoEditazione(False)

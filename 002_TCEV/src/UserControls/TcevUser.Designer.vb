@@ -89,11 +89,11 @@ Partial Class TcevUser
       Me.DirettaGumbelRadioButton = New System.Windows.Forms.RadioButton()
       Me.TabControl1 = New System.Windows.Forms.TabControl()
       Me.TabPage1 = New System.Windows.Forms.TabPage()
-      Me.SerieUser1 = New TCEV.UserControls.SerieUser()
+      Me.SerieUser1 = New Global.TCEV.UserControls.SerieUser()
       Me.TabPage2 = New System.Windows.Forms.TabPage()
-      Me.Avanzamento1 = New TCEV.UserControls.Avanzamento()
+      Me.Avanzamento1 = New Global.TCEV.UserControls.Avanzamento()
       Me.TabPage3 = New System.Windows.Forms.TabPage()
-      Me.Calcoli1 = New TCEV.UserControls.Calcoli()
+      Me.Calcoli1 = New Global.TCEV.UserControls.Calcoli()
       Me.ImageList1 = New System.Windows.Forms.ImageList(Me.components)
       Me.StatusStrip1 = New System.Windows.Forms.StatusStrip()
       Me.ToolStripStatusLabel1 = New System.Windows.Forms.ToolStripStatusLabel()
@@ -1016,7 +1016,7 @@ Partial Class TcevUser
       '
       'ImageList1
       '
-      Me.ImageList1.ImageStream = CType(resources.GetObject("ImageList1.ImageStream"), System.Windows.Forms.ImageListStreamer)
+      Me.ImageList1.Images.AddRange(New System.Drawing.Image() {My.Resources.Resources.delete_16, My.Resources.Resources.elab, My.Resources.Resources.triangle_green_16, My.Resources.Resources.triangle_red_16, My.Resources.Resources.calcoli_16})
       Me.ImageList1.TransparentColor = System.Drawing.Color.Transparent
       Me.ImageList1.Images.SetKeyName(0, "delete_16.png")
       Me.ImageList1.Images.SetKeyName(1, "elab.png")

@@ -229,7 +229,7 @@ Public Class TcevUser
       ' SetStatus is not called here, so the first label keeps the state of the last stored
       ' estimate.
       ToolStripStatusLabel2.Text = e.DescrizioneMotivo
-      If e.Motivo <> StatoSoluzione.NoError Then
+      If e.Motivo <> StatoSoluzione.Success Then
          ToolStripStatusLabel2.Image = My.Resources.triangle_red_16
       ElseIf e.Motivo = StatoSoluzione.InProgress Then
          ToolStripStatusLabel2.Image = My.Resources.triangle_yellow_16
@@ -299,7 +299,7 @@ Public Class TcevUser
    Private Sub SetStatus()
       ' A red icon means no estimate is stored. The second label, which holds any failure message,
       ' is cleared.
-      If _statTcev.TipoStimaEseguita = TipoSoluzione.distNone Then
+      If _statTcev.TipoStimaEseguita = TipoModello.Nessuna Then
          ToolStripStatusLabel1.Image = My.Resources.triangle_red_16
       Else
          ToolStripStatusLabel1.Image = My.Resources.triangle_green_16
@@ -443,11 +443,11 @@ Public Class TcevUser
    ''' <param name="e">args</param>
    ''' <remarks></remarks>
    Private Sub DecPlaces_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles SetDecButton.Click
-      Dim dlg As TCEV.Dialogs.Decimali = Nothing
+      Dim dlg As Global.TCEV.Dialogs.Decimali = Nothing
       If GumbelRadioButton.Checked Then
-         dlg = New TCEV.Dialogs.Decimali(TipoCifreDecimali.ParametriGumbel, Double.Parse(EpsilonTextBox.Text, provider), provider)
+         dlg = New Global.TCEV.Dialogs.Decimali(TipoCifreDecimali.ParametriGumbel, Double.Parse(EpsilonTextBox.Text, provider), provider)
       Else
-         dlg = New TCEV.Dialogs.Decimali(TipoCifreDecimali.ParametriTcev, Double.Parse(LsTextBox.Text, provider), provider)
+         dlg = New Global.TCEV.Dialogs.Decimali(TipoCifreDecimali.ParametriTcev, Double.Parse(LsTextBox.Text, provider), provider)
       End If
       ' The dialog is given the current Epsilon or Lambda* text. That text can be parsed because
       ' this button is enabled only after a completion handler has filled the fields, and every
