@@ -206,6 +206,7 @@ Partial Friend Class Form_Disegno
 
     End Sub
     Public Sub Triangulate()
+        Triangulate1(Bacino(1).Mcoord, Bacino(1).VQCoord, Bacino(1).ACoord, CShort(Val(Prop_ColorTri)))
     End Sub
 
 #End Region

@@ -67,8 +67,8 @@ Partial Friend Class Form_Disegno
             Case 1030S
 
                 ' The default HR.CAD in the program folder is never overwritten by a plain save.
-                ' The user is asked for a name instead.
-                If NomeFile = My.Application.Info.DirectoryPath & "\HR.CAD" Then
+                ' The user is asked for a name instead, as for a drawing with no file name yet.
+                If NomeFile = My.Application.Info.DirectoryPath & "\HR.CAD" OrElse NomeFile = "" Then
                     Salva_Nome()
                 Else
                     Scrive_Dati(NomeFile)
@@ -106,14 +106,14 @@ Partial Friend Class Form_Disegno
 
             Case 2003S
 
-                Get_FileTemp(MDIForm1.File1, "PREDISEGNO_DATA")
+                Get_FileTemp(MDIForm1.File1, "COM")
 
                 Redraw1()
 
 
             Case 2006S
 
-                Get_FileTemp(MDIForm1.File1, "IDRAULICA_TEMP")
+                Get_FileTemp(MDIForm1.File1, "REDO")
 
                 Redraw1()
             Case 2010S

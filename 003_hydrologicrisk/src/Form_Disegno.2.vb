@@ -38,6 +38,40 @@ Partial Friend Class Form_Disegno
         Redraw1()
     End Sub
 
+    ' The flood-map boxes of tab 3 and the sub-basin box are filled from Setup and from the section
+    ' shown by the form itself; only a state that differs from the stored one is a user's change,
+    ' which is stored and drawn.
+    Private Sub ChkAreaPiena_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ChkAreaPiena.CheckStateChanged
+        If Setup_Renamed.EsondazioneFill = ChkAreaPiena.CheckState Then Exit Sub
+        Setup_Renamed.EsondazioneFill = ChkAreaPiena.CheckState
+        Redraw1()
+    End Sub
+
+    Private Sub ChkSpline_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ChkSpline.CheckStateChanged
+        If Setup_Renamed.AreeEsondateSpline = ChkSpline.CheckState Then Exit Sub
+        Setup_Renamed.AreeEsondateSpline = ChkSpline.CheckState
+        Redraw1()
+    End Sub
+
+    ' The same flag as the flood-map command (5310), under the same trial gate.
+    Private Sub ChkVistaEsondazione_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ChkVistaEsondazione.CheckStateChanged
+        If Setup_Renamed.EsondazioneVisibile = ChkVistaEsondazione.CheckState Then Exit Sub
+        If Not ClassRegistrazione_FunzioneAbilitata(Geostru.Translation.ClassTranslate.Translate.CurrentLanguage) Then
+            ChkVistaEsondazione.CheckState = Setup_Renamed.EsondazioneVisibile
+            Exit Sub
+        End If
+        Setup_Renamed.EsondazioneVisibile = ChkVistaEsondazione.CheckState
+        Redraw1()
+    End Sub
+
+    Private Sub ChkSottobacini_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ChkSottobacini.CheckStateChanged
+        If SottoBacinoVista <= 0 OrElse SottoBacinoVista > UBound(Bacino(1).SezioniChiusura) Then Exit Sub
+        If Bacino(1).SezioniChiusura(SottoBacinoVista).Generazioneautomaticabacino = ChkSottobacini.CheckState Then Exit Sub
+        Bacino(1).SezioniChiusura(SottoBacinoVista).Generazioneautomaticabacino = ChkSottobacini.CheckState
+        GeneraSottoBacini()
+        Redraw1()
+    End Sub
+
 #Region "Sezioni Di Chiusura"
     Private Sub ComboBoxTemporitornoSez_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBoxTemporitornoSez.SelectedIndexChanged
         ' The combo is 0-based and the section list is 1-based.

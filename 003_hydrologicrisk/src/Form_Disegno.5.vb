@@ -217,6 +217,11 @@ err_mnucalcoloquote_Click:
             STool = STATOPULSANTI.TSELECT
         End If
     End Sub
+    Private Sub P_KeyPressEvent(sender As Object, e As Windows.Forms.KeyPressEventArgs) Handles P.KeyPress
+        Dim KeyAscii As Short = Asc(e.KeyChar)
+        P_KeyPress(KeyAscii)
+        If KeyAscii = 0 Then e.Handled = True
+    End Sub
 	Private Sub P_MouseDown(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles P.MouseDown
         Dim TmpZ As Single
         ' Button and modifier flags are scaled down to VB6-style codes. Left (&H100000) gives 1,

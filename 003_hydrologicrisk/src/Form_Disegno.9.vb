@@ -377,6 +377,10 @@ LblErr:
 #Region "Mnu_deleteRaster"
     Public Sub Mnu_deleteRaster()
         Raster_Renamed.File = ""
+        ' The raster lives in the drawing objects as the images InsertImg adds.
+        For i As Integer = obj.Count To 1 Step -1
+            If TypeOf obj(i) Is cObj_Class AndAlso obj(i).ClassType = "cImg" Then obj.Remove(i)
+        Next
         Redraw1()
     End Sub
 #End Region

@@ -278,9 +278,9 @@ Public Class Form_ImportaDati
 
                 progressBar.PerformStep()
 
-                ' Group codes are ignored until the pair "0"/"ENTITIES" is met, and again after
+                ' Group codes are ignored until the pair "2"/"ENTITIES" is met, and again after
                 ' ENDSEC.
-                If rigaCoordinateX = "0" AndAlso rigaCoordinateY = "ENTITIES" Then
+                If rigaCoordinateX = "2" AndAlso rigaCoordinateY = "ENTITIES" Then
                     sezioneEntita = True
                 End If
 
@@ -478,6 +478,8 @@ Public Class Form_ImportaDati
     End Sub
 
     Private Sub TB_NomeFile_TextChanged(sender As Object, e As EventArgs) Handles TB_NomeFile.TextChanged
+        ' A name typed in the box is the file read, as one chosen with B_Apri.
+        nomeFile = TB_NomeFile.Text
         Dim estensioneFile As String = System.IO.Path.GetExtension(TB_NomeFile.Text).ToLowerInvariant()
 
         Select Case estensioneFile

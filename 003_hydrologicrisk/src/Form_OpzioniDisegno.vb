@@ -142,7 +142,7 @@ Partial Friend Class Form_OpzioniDisegno
     End Sub
 
 
-    Private Sub Frame5_DblClick()
+    Private Sub Frame5_DblClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Frame5.DoubleClick
         _ChkI_1.CheckState = _ChkI_1.CheckState
         _ChkI_2.CheckState = _ChkI_1.CheckState
         _ChkI_3.CheckState = _ChkI_1.CheckState

@@ -57,11 +57,11 @@ Friend Class Form_Vertici
     ''' </summary>
     Public Sub Salva_FG2()
         If Len(FG2.Tag) = 0 Then Exit Sub
-        If FG2.Tag = "IMB" Then
+        If FG2.Tag = "ivb" Then
             Save_VerticiBacino(FG2, 1)
-        ElseIf FG2.Tag = "VQ" Then
+        ElseIf FG2.Tag = "vbq" Then
             Save_VerticiQuotati(FG2, 1)
-        ElseIf FG2.Tag = "ASP" Then
+        ElseIf FG2.Tag = "asp" Then
             Save_AstaPrincipale(FG2, 1)
         ElseIf Strings.Right(FG2.Tag, 3) = "ass" Then
             Save_AstaSecondaria(FG2, 1, Val(FG2.Tag))
@@ -292,8 +292,44 @@ Friend Class Form_Vertici
         PrintSelection(FG2, 1, 0, FG2.Rows.Count, FG2.Cols.Count - 1)
     End Sub
 
+    ''' <summary>
+    ''' Deletes what NodeX stands for: the outline, the spot heights, the main channel or a
+    ''' sub-basin outline is emptied, a secondary channel leaves the list. The grid is emptied when
+    ''' it held that item, so Salva_FG2 does not write it back, and the tree is rebuilt.
+    ''' </summary>
     Public Sub EliminaNodo(ByRef Tv As TreeView, ByRef NodeX As TreeNode)
+        If NodeX Is Nothing Then Exit Sub
+        Dim i As Short = Val(NodeX.Name)
+        Select Case NodeX.Name
+            Case "ivb" : ReDim Bacino(1).Mcoord(0)
+            Case "vbq" : ReDim Bacino(1).VQCoord(0)
+            Case "asp" : ReDim Bacino(1).ACoord(0)
+            Case i & ".ass"
+                For k As Short = i To UBound(Bacino(1).AsteSecondarieCoord) - 1
+                    Bacino(1).AsteSecondarieCoord(k) = Bacino(1).AsteSecondarieCoord(k + 1)
+                Next
+                ReDim Preserve Bacino(1).AsteSecondarieCoord(UBound(Bacino(1).AsteSecondarieCoord) - 1)
+            Case i & ".sbi" : ReDim Bacino(1).SezioniChiusura(i).CoordinateBacino(0)
+            Case Else : Exit Sub
+        End Select
+        If FG2.Tag = NodeX.Name Then
+            FG2.Tag = ""
+            Flex_LetCellText(FG2, 1, 1, FG2.Rows.Count - 1, FG2.Cols.Count - 1, "")
+        End If
+        RinfrescaAlbero(Tv)
+    End Sub
 
+    Private Sub mnueliminabacino_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnueliminabacino.Click
+        EliminaNodo(Trv, nodocorrente)
+        nodocorrente = Nothing
+    End Sub
+
+    ''' <summary>
+    ''' A new basin starts from an empty outline, loaded in the grid for input.
+    ''' </summary>
+    Private Sub mnunuovobacino_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnunuovobacino.Click
+        EliminaNodo(Trv, Trv.Nodes.Find("ivb", True)(0))
+        Trv_NodeClick(Trv, New TreeNodeMouseClickEventArgs(Trv.Nodes.Find("ivb", True)(0), MouseButtons.None, 0, 0, 0))
     End Sub
 
     Public Sub Save_Opz(ByRef j As Short)
@@ -306,7 +342,7 @@ Friend Class Form_Vertici
 
     ''' <summary>
     ''' Node names are the keys that Trv_NodeClick and Salva_FG2 dispatch on. Indexed nodes are
-    ''' "i.ass", "i.sz1" and "i.sb".
+    ''' "i.ass", "i.sz1" and "i.sbi".
     ''' </summary>
     Public Sub RinfrescaAlbero(ByRef Tv As TreeView)
 
@@ -341,7 +377,7 @@ Friend Class Form_Vertici
 
             For i = 1 To UBound(Bacino(1).SezioniChiusura)
 
-                Nodename = i & ".sb"
+                Nodename = i & ".sbi"
                 .Nodes.Find("szd", True)(0).Nodes.Add(Nodename, Bacino(1).SezioniChiusura(i).Nome)
             Next
 
