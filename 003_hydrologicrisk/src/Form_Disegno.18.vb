@@ -278,7 +278,7 @@ Partial Friend Class Form_Disegno
                     InversioneSottoBacini = 0
                 End If
 
-
+                GeneraSottoBacini()
                 Redraw1()
 
 

@@ -104,6 +104,8 @@ Module Module_Grafica
         ' The side of the first channel vertex is the reference. If that vertex lies exactly on
         ' the line (0), no outline vertex is kept.
         ii_I = PointSide(IntesezioneBacinoXY(2), IntesezioneBacinoXY(1), Pass_A, 0)
+        ' Inverted sub-basins (command 8021) take the other side of the section line.
+        If InversioneSottoBacini <> 0 Then ii_I = -ii_I
 
         ReDim McoordS(0)
         For i = 1 To UBound(Bacino(1).Mcoord)

@@ -444,7 +444,8 @@ latino:
                     'oppure con l'area
                     Dim Ar = (p * (p - A) * (p - B) * (p - C)) ^ 0.5
 
-                    m = An360(m)
+                    ' The direction of P1 to P2 is built on the angle at P1, already in degrees.
+                    m = BB
 
                 End If
             End If
