@@ -95,13 +95,14 @@ Public Class Form_CalibraRaster
                 End If
         End Select
 
-        ' Hidden, not closed, so the same instance can be shown again.
-        Me.Hide()
+        ' Closing a dialog shown modally only hides it, so the same instance can be shown again; under
+        ' Mono a plain Hide leaves the main window disabled.
+        Me.Close()
     End Sub
 
     Private Sub B_Annulla_Click(sender As Object, e As EventArgs) Handles B_Annulla.Click
         Me.Operazione = Operazioni.IMPORTA
-        Me.Hide()
+        Me.Close()
     End Sub
 
 End Class
