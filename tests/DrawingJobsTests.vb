@@ -514,7 +514,7 @@ Public Class DrawingJobsTests
     End Sub
 
     <Fact>
-    Public Sub PropertyGridDefaultsAndOptions()
+    Public Sub PropertyGridDefaultsFontAndOptions()
         Dim settings = hydrologicrisk.My.MySettings.Default, grip = settings.Ambiente_Grip
         TypeIn(fd.Flex1, 5, 1, "6")
         Assert.Equal(6, Module_Properties.Prop_Grip)
@@ -525,6 +525,16 @@ Public Class DrawingJobsTests
         Assert.Equal(6, Module_Properties.Prop_Grip)
         settings.Ambiente_Grip = grip
         settings.Save()
+        ' The scale font's button cell opens the font chooser.
+        Answer(Sub(f)
+                   Dim c = DirectCast(f, Form_FontNameChooser)
+                   c.CB_Fonts.SelectedIndex = c.CB_Fonts.Items.Count - 1
+                   c.Button1.PerformClick()
+               End Sub)
+        fd.Flex1.Select(8, 1)
+        Raise(fd.Flex1, "OnKeyPress", New KeyPressEventArgs("x"c))
+        Assert.NotEqual("", Module_Properties.Prop_ScalaFont)
+        Assert.Equal(Drawing.FontFamily.Families.Last().Name, Module_Properties.Prop_ScalaFont)
 
         Answer(Sub(f)
                    Dim o = DirectCast(f, Form_OpzioniDisegno)
