@@ -377,6 +377,23 @@ Public Class DrawingJobsTests
         Dim img As cObj_Class = Objects(1)
         Assert.Equal({"cImg", png}, {img.ClassType, img.bitmap})
         Assert.Equal({10.0, 20, 400, 200}, {img.XPos, img.YPos, img.Width, img.Height})
+        ' Calibration (4120) edits the selected background image with a new scale.
+        Dim sel = GetType(Form_Disegno).GetField("sel", BindingFlags.NonPublic Or BindingFlags.Instance)
+        Dim sv As ValueType = sel.GetValue(fd)
+        sv.GetType().GetField("obj").SetValue(sv, "cImg")
+        sv.GetType().GetField("idxc").SetValue(sv, 1)
+        sel.SetValue(fd, sv)
+        Answer(Sub(f)
+                   Dim c = DirectCast(f, Form_CalibraRaster)
+                   ' Without a window manager the dialog is not activated by the system.
+                   If c.TB_Path.Text = "" Then Raise(c, "OnActivated", EventArgs.Empty)
+                   Assert.Equal(png, c.TB_Path.Text)
+                   c.TB_Reale.Text = "100" : c.TB_Misurata.Text = "25"
+                   c.B_Ok.PerformClick()
+               End Sub)
+        Cmd(4120)
+        img = Objects(1)
+        Assert.Equal({10.0, 20, 800, 400}, {img.XPos, img.YPos, img.Width, img.Height})
         Cmd(2040)
         Assert.Equal(0, Objects.Count)
     End Sub

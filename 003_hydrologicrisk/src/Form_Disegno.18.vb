@@ -190,7 +190,8 @@ Partial Friend Class Form_Disegno
                 ' Action is set before the selection is checked. SetupDTMExtents and the redraw
                 ' run whether or not the background was selected.
                 Raster_Renamed.Action = 2
-                If sel.obj <> "Background" Then
+                ' The background raster is the image InsertImg adds and edits ("cImg").
+                If sel.obj <> "cImg" Then
                     MsgBox(Lr(50398), vbInformation)
                     ' Any selection other than the background drops back to the select tool
                     ' instead of inserting an image.
