@@ -50,6 +50,7 @@ Partial Class MDIForm1
 
         ReDim DatiPluviometrici(0)
         ReDim Legge_Pioggia(0)
+        Setup_Renamed.Initialize()
 
 
         ' Resume Next stays active for the rest of Load. A failure in any later step (icon,

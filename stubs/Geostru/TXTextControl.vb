@@ -487,7 +487,7 @@ Namespace TXTextControl
 
         Private Function DrawParagraph(g As Graphics, b As Block, x As Single, y As Single, width As Single, perInch As Single, paint As Boolean) As Single
             Dim f = If(b.Font, Font)
-            Dim lineHeight = f.GetHeight(g)
+            Dim lineHeight = f.GetHeight(perInch)
             Using brush As New SolidBrush(b.Color)
                 If Not b.Text.Contains(vbTab) Then
                     Using sf As New StringFormat With {.Alignment = Align(b.Alignment)}
@@ -600,6 +600,9 @@ Namespace TXTextControl
                 Sub(sender As Object, e As PrintPageEventArgs)
                     page += 1
                     Dim g = e.Graphics, area As RectangleF = e.MarginBounds
+                    ' Mono puts text on a printer's page in points whatever the page unit: each printed page is drawn in
+                    ' points scaled to hundredths of an inch.
+                    If Not doc.PrintController.IsPreview Then g.PageUnit = GraphicsUnit.Point : g.Transform = New Drawing2D.Matrix(0.72F, 0, 0, 0.72F, 0, 0)
                     PrintHeaderFooter(g, HeadersAndFooters.ForPage(page, True), page, area, True)
                     PrintHeaderFooter(g, HeadersAndFooters.ForPage(page, False), page, area, False)
                     Dim y = area.Top
