@@ -463,13 +463,13 @@ Partial Friend Class Form_Disegno
                 CambiaLingua(Me, My.Application.Info.Title)
 
             Case 7010S
-                Process.Start(New ProcessStartInfo(ClassPub.HelpFile) With {.UseShellExecute = True})
+                If FileExists(ClassPub.HelpFile) Then ApriConShell(ClassPub.HelpFile) Else MessageBox.Show(aq.gk(9618) & ClassPub.HelpFile, aq.gk(9476))
 
             Case 50637
-                Process.Start(New ProcessStartInfo("https://www.product.example/link-a") With {.UseShellExecute = True})
+                ApriConShell("https://www.product.example/link-a")
 
             Case 50657
-                Process.Start(New ProcessStartInfo("https://www.product.example/link-b") With {.UseShellExecute = True})
+                ApriConShell("https://www.product.example/link-b")
 
             Case 7020S
                 ClassRegistrazione.MostraFinestraAttivazioneGPA_WP(ClassTranslate.Translate.CurrentLanguage)
@@ -482,7 +482,7 @@ Partial Friend Class Form_Disegno
                 Mnu_NrAstesecondarie()
 
             Case 50001
-                Process.Start(New ProcessStartInfo(LAROUTINE.IA_URL) With {.UseShellExecute = True})
+                ApriConShell(LAROUTINE.IA_URL)
             Case 109
                 VISTAQUOTE = Not VISTAQUOTE
 

@@ -60,6 +60,23 @@ Partial Module Utility
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Opens a document or web address with the system's opener and does not wait for it. On Mono the
+    ''' shell start waits for xdg-open and fails for what is not a program, so xdg-open is started itself.
+    ''' A failed start shows the same message as ShellandWait.
+    ''' </summary>
+    Public Sub ApriConShell(ByVal Target As String)
+        Try
+            If Environment.OSVersion.Platform = PlatformID.Unix Then
+                Process.Start(New ProcessStartInfo("xdg-open", """" & Target & """") With {.UseShellExecute = False})
+            Else
+                Process.Start(New ProcessStartInfo(Target) With {.UseShellExecute = True})
+            End If
+        Catch
+            MessageBox.Show(aq.gk(9618) & Target, aq.gk(9476))
+        End Try
+    End Sub
+
 
 #Region "TRADUZIONI"
 
