@@ -219,6 +219,10 @@ Partial Class MDIForm1
             End If
         End While
 
+        ' The ribbon-state polling threads end with the window (here, as Mono's Application.Exit and
+        ' Restart raise no FormClosed).
+        UpdaterMdi.StopThread()
+
         ' Reached only after every tab has closed, so a cancelled shutdown writes nothing to the
         ' registry.
         SaveSetting(appname:=Lr(91814), section:=Lr(91830), key:=Lr(91839), setting:=My.Application.Info.DirectoryPath & Lr(91844))
@@ -232,9 +236,6 @@ Partial Class MDIForm1
     Private Sub MDIForm1_FormClosed(eventSender As System.Object, eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         Dim i As Int16
         Dim TempDir As String = Module_AppPaths.TempDir
-
-        ' The ribbon-state polling threads end with the window.
-        UpdaterMdi.StopThread()
 
         ' ripulisco tutto. definitivamente
         For i = 0 To File1.Items.Count - 1

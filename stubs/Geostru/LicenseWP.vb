@@ -14,10 +14,12 @@ Namespace DormetoLicenseWP
             errata = False
         End Sub
 
-        ' No activation, so no end date.
+        ' No activation, so no end date. Nothing here sets one; a test may, to work behind the service check.
+        Friend ExpirationDate As Object
+
         Public ReadOnly Property ExpirationDateReturnedActivation As Object
             Get
-                Return Nothing
+                Return ExpirationDate
             End Get
         End Property
 
