@@ -127,7 +127,8 @@ Public Class ReportJobsTests
 
     ' The report's rules: the optional header file comes first; a section left out, a balance whose
     ' totals are equal, a runoff coefficient never computed and rain data never given print nothing;
-    ' the TCEV method prints the TCEV tables and the permanent-flow method its own check table.
+    ' the TCEV method prints the TCEV tables (the whole series) and the permanent-flow method its own
+    ' check table.
     <Fact>
     Public Sub ReportFollowsOptionsDataAndMethods()
         Dim header = Path.Combine(hydrologicrisk.My.MyProject.Application.Info.DirectoryPath, "settings", "Intestazione.rtf")
@@ -147,6 +148,7 @@ Public Class ReportJobsTests
                          End Try
                          ChooseSections(1, 1)
                          Bacino(1).DatiGen.MetodoPortataPiena = 1
+                         TcevNew(0).SerieStorica.x = {0, 11.5, 22.5}
                          Bacino(1).DatiGen.MetodoVerificaIdraulica = 1
                          Cmd(20010)
                          Dim text2 = ReportText()
@@ -155,6 +157,7 @@ Public Class ReportJobsTests
                          Assert.DoesNotContain("50039", text2)
                          Assert.DoesNotContain("50540", text2)
                          Assert.Contains("Livello 0", text2)
+                         Assert.Contains("1" & vbTab & "11.5" & vbCrLf & "2" & vbTab & "22.5", text2)
                          Assert.Contains("50341", text2)
                          Assert.DoesNotContain("50348", text2)
                          Assert.Contains("50359", text2)

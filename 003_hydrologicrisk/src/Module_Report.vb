@@ -1111,10 +1111,10 @@ Module Module_Report
             rstr = ""
             StampaF(Tx, rstr, True, 0, 1)
             StampaF(Tx, "", False, 0, 1)
-            ReDim Matrice(num, 2)
+            ReDim Matrice(num + 1, 2)
             Matrice(1, 1) = ""
             Matrice(1, 2) = ""
-            For i = 2 To num
+            For i = 2 To num + 1
                 Matrice(i, 1) = i - 1
                 Matrice(i, 2) = TcevNew(III).SerieStorica.x(i - 1)
             Next i
