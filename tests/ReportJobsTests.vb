@@ -290,7 +290,7 @@ Public Class ReportJobsTests
 
     ' Status bar info box: a keyword typed in it is recognised ("open" becomes OPEN), and a typed
     ' command (here the folder command, as its look-up returns it) runs on Enter: asked whether to
-    ' open the folder (No), the box shows the program's folder.
+    ' open the folder (No), the box shows the program's folder; the promotion keyword clears the box.
     <Fact>
     Public Sub InfoBoxRecognisesKeywordsAndRunsTypedCommands()
         InMainWindow(Sub()
@@ -302,6 +302,9 @@ Public Class ReportJobsTests
                          Dim seen = Dialogs(Sub() Raise(box, "OnKeyPress", New KeyPressEventArgs(ChrW(13))))
                          Assert.Equal({"91530"}, seen)
                          Assert.Equal("91860" & Application.StartupPath, mdi.TXTINFO.Text)
+                         box.Text = "dormetoai"
+                         Raise(box, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
+                         Assert.Equal("", mdi.TXTINFO.Text)
                      End Sub)
     End Sub
 
