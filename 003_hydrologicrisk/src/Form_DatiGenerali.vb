@@ -225,7 +225,7 @@ Partial Friend Class Form_DatiGenerali
 
     End Sub
 
-    Private Sub Frame1_Click()
+    Private Sub Frame1_Click() Handles Frame1.Click
 
         Txtnote.Text = Info(6)
 

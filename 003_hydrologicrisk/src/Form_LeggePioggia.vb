@@ -191,7 +191,7 @@ Friend Class Form_LeggePioggia
             Case 45 ' Inserimento "INS"
 
                 For i = 1 To Fg2.Rows.Count
-                    If Fg2(i, 1) = "" Then
+                    If CStr(Fg2(i, 1)) = "" Then
                         n = i - 1
                         Exit For
                     End If
@@ -226,7 +226,7 @@ Friend Class Form_LeggePioggia
                     'elimina riga cavo
 
                     For i = 1 To Fg2.Rows.Count
-                        If Fg2(i, 1) = "" Then
+                        If CStr(Fg2(i, 1)) = "" Then
                             n = i - 1
                             Exit For
                         End If
@@ -236,7 +236,7 @@ Friend Class Form_LeggePioggia
 
 
                     For i = Fg2.Row To n
-                        For k = Fg2.Cols.Fixed To Fg2.Cols.Fixed - 1
+                        For k = Fg2.Cols.Fixed To Fg2.Cols.Count - 1
                             Fg2(i, k) = Fg2(i + offs, k)
                         Next k
                     Next i

@@ -71,7 +71,7 @@ Module Module_Calculation
       ' that Gauss and INSIDEP expect.
       XYs(P) = Mcoord(1)
       Dim PBacino, Dista As Object : PBacino = 0
-      For P = 1 To Npunti - 1
+      For P = 1 To Npunti
         'perimetro del bacino
         Dista = Module_Math.Dist(XYs(P).x, XYs(P).Y, XYs(P + 1).x, XYs(P + 1).Y)
         PBacino = PBacino + Dista

@@ -241,7 +241,7 @@ Module Module_Triangulator
         ' Triangulazione.
         Terr.Initialise(Bounds, bTr)
 
-        TIN.tr = Terr.GetTriangleMesh()
+        TIN.tr = If(Terr.GetTriangleMesh(), New TriangleMesh)
         TIN.tr.EdgeColor = Prop_ColorEdge
         SetTrColors(TIN.tr, Jcolor)
         MDIForm1.TXTINFO.Text = Utility.Lr(50652, aq.gk(934))
