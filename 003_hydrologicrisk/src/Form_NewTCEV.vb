@@ -12,11 +12,11 @@ Partial Friend Class Form_NewTCEV
     ''' </summary>
     Dim PRR(17) As Object
     ''' <summary>
-    ''' High-bit OLE colours select system colours. Index 5 is the window background, used for
-    ''' active inputs; index 15 is the control face, used for inactive ones.
+    ''' OLE colours of the window background, used for active inputs, and of the control face,
+    ''' used for inactive ones (taken from the system colours: Mono reads no high-bit OLE colour).
     ''' </summary>
-    Const Colore_Attivato As Integer = &H80000005
-    Const Colore_Disattivato As Integer = &H8000000F
+    ReadOnly Colore_Attivato As Integer = ColorTranslator.ToOle(SystemColors.Window)
+    ReadOnly Colore_Disattivato As Integer = ColorTranslator.ToOle(SystemColors.Control)
     Dim IndexNode As Short
     Const P As String = "0.0000"
     Private WithEvents myTcev As TCEV.Tcev
@@ -166,7 +166,7 @@ Partial Friend Class Form_NewTCEV
         FGQ.Item(0, 5) = Lr(50587) & Resource_UNIT.Q_Launo_piena
 
         'Legge solo la colonna non modificabile Q
-        Call Flex_LetCellBackColor(FGQ, 1, 4, myFG.Rows.Count - 1, 4, ColorTranslator.FromOle(&H80000018))
+        Call Flex_LetCellBackColor(FGQ, 1, 4, myFG.Rows.Count - 1, 4, SystemColors.Info)
 
         Call SetFGridColWidth(FGQ, False, 5, False, True, 0)
 

@@ -256,6 +256,11 @@ Partial Friend Class Form_PortataUdometrici
         Fg2.WriteXml(NomeFileXml, C1.Win.FlexGrid.XmlOptions.All)
     End Sub
 
+    ' Copy on the grid's menu copies the selected cells.
+    Private Sub mnucopia_Click(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles mnucopia.Click
+        Copy_Grid(Fg2, 0)
+    End Sub
+
     Private Sub SSCommand1_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles SSCommand1.Click
         Me.WindowState = System.Windows.Forms.FormWindowState.Maximized
         ' Saving first puts the grid's values into the basin model before Stampa_Q_Empirici runs.
