@@ -9,13 +9,20 @@ Module Module_Pub
     Public npt As Integer
 
     ''' <summary>
-    ''' Val that accepts a comma as decimal separator and empty cells (0).
+    ''' Val that accepts a comma as decimal separator, group separators and empty cells (0).
     ''' </summary>
     Public Function ValR(ByVal s As Object) As Double
         If s Is Nothing OrElse IsDBNull(s) Then Return 0
         If TypeOf s Is Double OrElse TypeOf s Is Single OrElse TypeOf s Is Integer OrElse TypeOf s Is Short OrElse TypeOf s Is Long OrElse TypeOf s Is Decimal OrElse TypeOf s Is Byte Then Return CDbl(s)
         If TypeOf s Is Boolean Then Return If(CBool(s), -1, 0)
-        Return Val(CStr(s).Trim.Replace(","c, "."c))
+        Dim t As String = CStr(s).Trim
+        ' Group separators are dropped: a separator that occurs more than once, or that comes
+        ' before the other one ("1,234,567.8", "1.234.567,8"), groups digits.
+        For Each g As Char In ",."
+            Dim other As Char = If(g = ","c, "."c, ","c)
+            If t.Split(g).Length > 2 OrElse (t.Contains(g) AndAlso t.Contains(other) AndAlso t.IndexOf(g) < t.IndexOf(other)) Then t = t.Replace(g.ToString(), "")
+        Next
+        Return Val(t.Replace(","c, "."c))
     End Function
 
     Public Function FileExists(ByVal path As String) As Boolean
