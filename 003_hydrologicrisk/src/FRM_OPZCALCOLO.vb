@@ -56,6 +56,8 @@ Friend Class FRM_OPZCALCOLO
 	
 	Private Sub FRM_OPZCALCOLO_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
 		SSTab1.SelectedIndex = 1
+		' The option handlers below write column 3, so both grids get their four columns first.
+		FGCV.Cols.Count = 4 : FGCM.Cols.Count = 4
 		Call TranslateForm(Me)
 		With Bacino(1).DatiGen.OpzMp
 			' Setting Checked raises the CheckedChanged handlers, which fill column 3 with

@@ -89,11 +89,13 @@ Partial Friend Class Form_Disegno
                         Dis(1) = .P1
                         Dis(2) = .P2
                         ' Pm is overwritten here and the ordering step measures from Pm, so
-                        ' recalculate before reordering. zz and Msg are discarded.
+                        ' recalculate before reordering. zz is discarded; Msg is the crossed
+                        ' segment, which changes when the channel was inverted.
                         IntersezioneAstaSezione(Dis(1), Dis(2), x, y, z, zz, Msg)
                         .Pm.x = x
                         .Pm.Y = y
                         .Pm.z = z
+                        .Pm.t = Msg
                     End With
                 Next j
             End With

@@ -162,6 +162,8 @@ Friend Class Form_OndaPiena
 
         With Me.FG2
             SetFGridProperties(FG2, True)
+            ' The designer leaves the grid with no columns; time and discharge go in 1 and 2.
+            FG2.Cols.Count = 3
 
             Me.FG2(0, 1) = Lr(50504, "")
             Me.FG2(0, 2) = "Q [m³/s]"

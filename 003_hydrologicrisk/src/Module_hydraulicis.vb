@@ -491,8 +491,9 @@ Module Module_hydraulicis
                     ' banks still cuts both sides.
                     SC = CoordinateTemp(.Coordinate)
                     YminC = SezioneCotornobagnatoYmin(SC, SSIndici)
-                    ' 1.0E+30 is the no-result value, so the bounding-box minimum is used instead.
-                    If YminC = 1.0E+30 Then YminC = .Box.Min.Y
+                    ' 1.0E+30 is the no-result value (compared as the Single it is held in), so the
+                    ' bounding-box minimum is used instead.
+                    If YminC = CSng(1.0E+30) Then YminC = .Box.Min.Y
                     ALfac = .Coriolis
                 End With
                 With Bacino(1).SezioniChiusura(j - 1).Sezione
@@ -503,7 +504,7 @@ Module Module_hydraulicis
                     QV = .Qverifica(K_Tr).QAssegnata
                     SV = CoordinateTemp(.Coordinate)
                     YminV = SezioneCotornobagnatoYmin(SV, SSIndici1)
-                    If YminV = 1.0E+30 Then YminV = .Box.Min.Y
+                    If YminV = CSng(1.0E+30) Then YminV = .Box.Min.Y
                     AlfaV = .Coriolis
                 End With
                 Dx = Dist(Bacino(1).SezioniChiusura(j).Pm.x, Bacino(1).SezioniChiusura(j).Pm.Y, Bacino(1).SezioniChiusura(j - 1).Pm.x, Bacino(1).SezioniChiusura(j - 1).Pm.Y)
@@ -768,7 +769,9 @@ ErrH:
                     distY = distY + 0.05
                     If distY < yMax - 0.05 Then
                         Dim SezBagn As Boolean
-                        SezBagn = ToGenerateSecion(distY, .Coordinate, SezArea, SApp, .IndiciSezioneWet)
+                        ' Cut on the extended copy, as the checks do: entry 0 of the stored
+                        ' points is unused, and left at the origin it would add a false bank.
+                        SezBagn = ToGenerateSecion(distY, CoordinateTemp(.Coordinate), SezArea, SApp, .IndiciSezioneWet)
                         If SezBagn Then
                             Dim xg1 As Double = 0, yg2 As Double = 0
                             Gauss(SezArea, bckPerim, xg1, yg2)
