@@ -1,5 +1,6 @@
 Imports System.Windows.Forms
 
+<Collection("Program")>
 Public Class ProgramTests
     ' The main window loads (ribbon joined, drawing in tab 0) and a ribbon item reaches its Case:
     ' the vertex combo carries command 120, which puts the drawing back to the select tool.
