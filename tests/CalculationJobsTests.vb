@@ -3,6 +3,10 @@ Imports hydrologicrisk
 Imports hydrologicrisk.Module_Grafica
 Imports C1.Win.Ribbon
 
+' The test classes share one process's windows and the Terrain library's licence state, so the
+' collections run one after another (windows on two threads at once stop Mono's X11 driver).
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ' The hydrological and hydraulic calculation jobs, each reached as the program reaches it (the
 ' drawing's dispatcher with an item carrying the command number, or the job's own form and
 ' buttons), on one small basin built here: a 2000 m square with spot heights, a straight main
@@ -170,10 +174,14 @@ Public Class CalculationJobsTests
     ' inner points (150+160+400+380+250+260+300+180)/8 = 260, Giandotti Tc = (4*2 + 1.5*1.8) /
     ' (0.8*sqrt(260-110)) = 1.0921 h. Section at y = 1000: upstream boundary and closing point,
     ' triangle of 1.1 km², perimeter 2*1486.6+2000, mean (400+380+190+300)/4 = 317.5, Tc 0.6305 h.
+    ' The window opens on the whole basin, and leaving one of its boxes writes the same values back.
     <Fact>
     Public Sub AnalisiIdrografica_MorphometryAndTimesInSynthesisWindow()
-        Dim area As String = ""
+        Dim area As String = "", basin As String = "", tc0 As Single
         ConFinestra(Of Form_Sintesi)(Sub() Esegui(5200), Sub(s)
+                                                            tc0 = Bacino(1).SezioniChiusura(0).Tc
+                                                            basin = s._Text1_1.Text        ' the basin node, selected at start
+                                                            GetType(Control).GetMethod("OnLeave", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(s._Text1_2, {EventArgs.Empty})
                                                             s.Load_Text(1)
                                                             area = s._Text1_1.Text
                                                         End Sub)
@@ -181,7 +189,8 @@ Public Class CalculationJobsTests
             Assert.Equal(4000000.0F, .AreaBacino)
             Assert.Equal(8000.0F, .PerimetroBacino)
             Assert.Equal(260.0F, .AltitudinemediaBacino)
-            Assert.Equal(1.0921, .Tc, 3)
+            Assert.Equal(1.0921, tc0, 3)
+            Assert.Equal(1.09F, .Tc)                                          ' as shown, 2 decimals
         End With
         With Bacino(1).SezioniChiusura(1)
             Assert.Equal(1100000.0F, .AreaBacino)
@@ -190,6 +199,7 @@ Public Class CalculationJobsTests
             Assert.Equal(0.6305, .Tc, 3)
         End With
         Assert.Equal("1.1", area)
+        Assert.Equal("4", basin)
         Assert.True(Bacino(1).DatiGen.AnalisiIdrografica)
     End Sub
 

@@ -55,7 +55,7 @@ Partial Friend Class Form_Sintesi
         RinfrescaAlbero()
 
         ' Three nodes must exist before the root, "sintesi" and "bacino" levels can be indexed.
-        ' The "bacino" node only fills the name box.
+        ' The "bacino" node loads the whole basin.
         If Trv.GetNodeCount(True) >= 3 Then
             Trv.SelectedNode = Trv.Nodes.Item(0).Nodes.Item(0).Nodes.Item(0)
             Dim node As TreeNode = Trv.Nodes.Item(0).Nodes.Item(0).Nodes.Item(0)
@@ -99,7 +99,7 @@ Partial Friend Class Form_Sintesi
         ' never raises.
         On Error Resume Next
         Dim i As Short
-        If Trv.SelectedNode.Name = "progetto" Then Exit Sub
+        If Trv.SelectedNode.Name = "Progetto" Then Exit Sub
         ' Val reads only the leading digits of a node key, so "3Sc" gives section 3; any key with
         ' no leading digits gives section 0.
         i = CShort(Val(Trv.SelectedNode.Name))
@@ -137,11 +137,12 @@ Partial Friend Class Form_Sintesi
         Dim nodex As TreeNode = eventArgs.Node
         _Text1_0.Text = nodex.Text
         i = -1
-        If nodex.Name = "progetto" Then
+        ' The basin node shows the whole basin (section 0), which Text1_Leave writes back to.
+        If nodex.Name = "bacino" Then
             i = 0
         Else
-            ' Only section nodes, keyed "<n>Sc", load data. Other nodes leave i at -1 and only
-            ' change the name box.
+            ' Section nodes are keyed "<n>Sc". Other nodes leave i at -1 and only change the
+            ' name box.
             If Microsoft.VisualBasic.Right(nodex.Name, 2) = "Sc" Then
                 i = CShort(Val(nodex.Name))
             End If
