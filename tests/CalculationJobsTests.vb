@@ -3,10 +3,6 @@ Imports hydrologicrisk
 Imports hydrologicrisk.Module_Grafica
 Imports C1.Win.Ribbon
 
-' The test classes share one process's windows and the Terrain library's licence state, so the
-' collections run one after another (windows on two threads at once stop Mono's X11 driver).
-<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
-
 ' The hydrological and hydraulic calculation jobs, each reached as the program reaches it (the
 ' drawing's dispatcher with an item carrying the command number, or the job's own form and
 ' buttons), on one small basin built here: a 2000 m square with spot heights, a straight main

@@ -249,9 +249,7 @@ Partial Friend Class Form_Disegno
         FgColor.Cols(2).ComboList = StringTable.GetString(35944)
 
 
-        ' The saved configuration is applied after the defaults, so it overrides them. Its arrays
-        ' are sized first, so they exist when no configuration file can be read.
-        Setup_Renamed.Initialize()
+        ' The saved configuration is applied after the defaults, so it overrides them.
         Apri_config(ReadPath(StringTable.GetString(35165)))
         Pinfo.SelectedIndex = 0
 
