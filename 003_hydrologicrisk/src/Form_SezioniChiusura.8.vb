@@ -100,9 +100,11 @@ Partial Friend Class Form_SezioniChiusura
 
     ''' <summary>
     ''' Builds the section of the type chosen on tab 0 around the bed point (Xpm, Ypm): 1 circular
-    ''' (radius), 2 rectangular (base, height), 3 trapezoidal (base, height, bank angle in degrees),
-    ''' 4 parabolic (focal distance); the banks rise by the freeboard above the shape. Every
-    ''' vertex is wet and a reference point.
+    ''' (radius, lower half circle), 2 rectangular (base, height), 3 trapezoidal (base, height, bank
+    ''' angle in degrees), 4 parabolic (focal distance, up to the focus). The banks then rise
+    ''' vertically by the freeboard: the first and last vertices are the tops of the freeboard and
+    ''' the vertices between them are the wet ones (Genera_Sezione takes no index past the
+    ''' next-to-last vertex). Every vertex is a reference point.
     ''' </summary>
     Private Sub CmdT_Click(eventSender As Object, eventArgs As EventArgs) Handles CmdT.Click
         Dim x As New List(Of Double), y As New List(Of Double)
@@ -119,31 +121,31 @@ Partial Friend Class Form_SezioniChiusura
             .DistFocale = ValR(_TxtT_7.Text)
             Select Case .Tipo
                 Case 1
-                    x.Add(Xpm - .Raggio) : y.Add(Ypm + .Raggio + .Franco)
+                    If .Raggio <= 0 Then Exit Sub
                     For i As Integer = 0 To 16
                         Dim a As Double = Math.PI * (1 + i / 16)
                         x.Add(Xpm + .Raggio * Math.Cos(a)) : y.Add(Ypm + .Raggio + .Raggio * Math.Sin(a))
                     Next
-                    x.Add(Xpm + .Raggio) : y.Add(Ypm + .Raggio + .Franco)
                 Case 2, 3
-                    Dim d As Double = If(.Tipo = 3 AndAlso .Inclinazione > 0 AndAlso .Inclinazione < 90, (.Altezza + .Franco) / Math.Tan(.Inclinazione * Math.PI / 180), 0)
+                    If .Base <= 0 OrElse .Altezza <= 0 Then Exit Sub
+                    Dim d As Double = If(.Tipo = 3 AndAlso .Inclinazione > 0 AndAlso .Inclinazione < 90, .Altezza / Math.Tan(.Inclinazione * Math.PI / 180), 0)
                     x.AddRange({Xpm - .Base / 2 - d, Xpm - .Base / 2, Xpm + .Base / 2, Xpm + .Base / 2 + d})
-                    y.AddRange({Ypm + .Altezza + .Franco, Ypm, Ypm, Ypm + .Altezza + .Franco})
+                    y.AddRange({Ypm + .Altezza, Ypm, Ypm, Ypm + .Altezza})
                 Case 4
                     If .DistFocale <= 0 Then Exit Sub
-                    Dim w As Double = 2 * Math.Sqrt(4 * .DistFocale * .Franco)
                     For i As Integer = 0 To 16
-                        Dim dx As Double = -w / 2 + w * i / 16
+                        Dim dx As Double = 2 * .DistFocale * (i / 8 - 1)
                         x.Add(Xpm + dx) : y.Add(Ypm + dx * dx / (4 * .DistFocale))
                     Next
             End Select
+            x.Insert(0, x(0)) : y.Insert(0, y(0) + .Franco)
+            x.Add(x(x.Count - 1)) : y.Add(y(y.Count - 1) + .Franco)
         End With
-        If x.Count < 3 Then Exit Sub
         ReDim VV(x.Count)
         Dim indici As New List(Of String)
         For i As Integer = 1 To x.Count
             VV(i).x = x(i - 1) : VV(i).Y = y(i - 1) : VV(i).z = 1
-            indici.Add(CStr(i))
+            If i > 1 And i < x.Count Then indici.Add(CStr(i))
         Next
         _Text1_3.Text = String.Join(aq.gk(15000), indici)
         Load_Fg2()
