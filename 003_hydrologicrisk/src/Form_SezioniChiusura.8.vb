@@ -72,7 +72,12 @@ Partial Friend Class Form_SezioniChiusura
         Dim Alfa As Single = ValR(_TxtV1_7.Text)
         If Alfa <= 0 Then Alfa = 1
         Dim Tabella(,) As Single, Ycrit As Single, Vcrit As Single, Icrit As Single
-        If Q > 0 Then Energia_1(Alfa, VV, Q, Tabella, Ks, Ycrit, Vcrit, Icrit, "", Trim(_Text1_3.Text))
+        ' Energia_1 ends by calling a Math member whose name is a hidden look-up (its digits here, so
+        ' the call fails); Ycrit and Vcrit of the least specific energy are set before that call.
+        Try
+            If Q > 0 Then Energia_1(Alfa, VV, Q, Tabella, Ks, Ycrit, Vcrit, Icrit, "", Trim(_Text1_3.Text))
+        Catch ex As MissingMemberException
+        End Try
         TxtA.Text = Format(Area, "0.000")
         TxtCB.Text = Format(Perimetro, "0.000")
         TxtCRI.Text = Format(R, "0.000")
@@ -102,12 +107,12 @@ Partial Friend Class Form_SezioniChiusura
     ''' Builds the section of the type chosen on tab 0 around the bed point (Xpm, Ypm): 1 circular
     ''' (radius, lower half circle), 2 rectangular (base, height), 3 trapezoidal (base, height, bank
     ''' angle in degrees), 4 parabolic (focal distance, up to the focus). The banks then rise
-    ''' vertically by the freeboard: the first and last vertices are the tops of the freeboard and
-    ''' the vertices between them are the wet ones (Genera_Sezione takes no index past the
-    ''' next-to-last vertex). Every vertex is a reference point.
+    ''' vertically by the freeboard, and the ground at that top reaches P1 (abscissa 0, where the
+    ''' sections start) and P2. The vertices of the shape are the wet ones (Genera_Sezione takes no
+    ''' index past the next-to-last vertex). Every vertex is a reference point.
     ''' </summary>
     Private Sub CmdT_Click(eventSender As Object, eventArgs As EventArgs) Handles CmdT.Click
-        Dim x As New List(Of Double), y As New List(Of Double)
+        Dim x As New List(Of Double), y As New List(Of Double), Bagnati As Integer, Prima As Integer = 1
         With TipologiaSezione
             .Tipo = If(_Option1_1.Checked, 1, If(_Option1_2.Checked, 2, If(_Option1_3.Checked, 3, 4)))
             .Franco = ValR(_TxtT_0.Text)
@@ -138,14 +143,17 @@ Partial Friend Class Form_SezioniChiusura
                         x.Add(Xpm + dx) : y.Add(Ypm + dx * dx / (4 * .DistFocale))
                     Next
             End Select
-            x.Insert(0, x(0)) : y.Insert(0, y(0) + .Franco)
-            x.Add(x(x.Count - 1)) : y.Add(y(y.Count - 1) + .Franco)
+            Dim Sommita As Double = y(0) + .Franco : Bagnati = x.Count
+            x.Insert(0, x(0)) : y.Insert(0, Sommita)
+            x.Add(x(x.Count - 1)) : y.Add(Sommita)
+            If x(0) > 0 Then x.Insert(0, 0) : y.Insert(0, Sommita) : Prima = 2
+            If x(x.Count - 1) < Xp2 Then x.Add(Xp2) : y.Add(Sommita)
         End With
         ReDim VV(x.Count)
         Dim indici As New List(Of String)
         For i As Integer = 1 To x.Count
             VV(i).x = x(i - 1) : VV(i).Y = y(i - 1) : VV(i).z = 1
-            If i > 1 And i < x.Count Then indici.Add(CStr(i))
+            If i > Prima And i <= Prima + Bagnati Then indici.Add(CStr(i))
         Next
         _Text1_3.Text = String.Join(aq.gk(15000), indici)
         Load_Fg2()
@@ -163,7 +171,10 @@ Partial Friend Class Form_SezioniChiusura
         Dim Alfa As Single = ValR(_TxtV1_7.Text)
         If Alfa <= 0 Then Alfa = 1
         Dim Tabella(,) As Single, Ycrit As Single, Vcrit As Single, Icrit As Single
-        Energia_1(Alfa, VV, Q, Tabella, ValR(_TxtV1_0.Text), Ycrit, Vcrit, Icrit, "", Trim(_Text1_3.Text))
+        Try ' the table is filled before Energia_1's call by a hidden member name (see Calcolo_Portata_Strickler)
+            Energia_1(Alfa, VV, Q, Tabella, ValR(_TxtV1_0.Text), Ycrit, Vcrit, Icrit, "", Trim(_Text1_3.Text))
+        Catch ex As MissingMemberException
+        End Try
         If Tabella Is Nothing Then Exit Sub
         Graphic(Q, Tabella)
         MostraChart(True)
