@@ -73,7 +73,7 @@ Partial Friend Class Form_SezioniChiusura
         ' The wet-section indices are cleared, and the tool switches to capturing new ones.
         PTool = StatoPulsantiL.CATTURAINDICI
     End Sub
-    Private Sub Command5_Click()
+    Private Sub Command2_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command2.Click
         MostraTabella(False)
     End Sub
     Private Sub Command9_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command9.Click

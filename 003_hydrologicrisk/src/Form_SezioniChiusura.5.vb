@@ -89,7 +89,7 @@ Partial Friend Class Form_SezioniChiusura
 
     Public Sub Load_Fg2()
         With Fg2
-            Flex_LetCellText(Fg2, 1, 1, Fg2.Rows.Count - 1, 3, "###.##")
+            Flex_LetCellText(Fg2, 1, 1, Fg2.Rows.Count - 1, 3, "")
             ' VV is 1-based and index 0 is unused. The grid must have at least UBound(VV) + 1
             ' rows.
             For i As Short = 1 To UBound(VV)

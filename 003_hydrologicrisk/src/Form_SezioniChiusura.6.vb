@@ -17,13 +17,13 @@ Partial Friend Class Form_SezioniChiusura
     ''' </summary>
     Private Sub Fg2_AfterEdit(eventSender As Object, eventArgs As C1.Win.FlexGrid.RowColEventArgs) Handles Fg2.AfterEdit
         If Fg2.Row > 1 Then
-            If Fg2.Item(Fg2.Row, 1) = "" Then
+            If CStr(Fg2.Item(Fg2.Row, 1)) = "" Then
                 Fg2.Item(Fg2.Row, 1) = Val(Fg2.Item(Fg2.Row - 1, 1)) + 1
             End If
         End If
         ' This is reached with an empty cell only when the edited row is 1 or above, where the
         ' step above does not apply.
-        If Fg2.Item(Fg2.Row, 1) = "" Then
+        If CStr(Fg2.Item(Fg2.Row, 1)) = "" Then
             Fg2.Item(Fg2.Row, 1) = Fg2.Item(Fg2.Row - 1, 1)
         End If
         Dim bl As Boolean
@@ -51,7 +51,7 @@ Partial Friend Class Form_SezioniChiusura
                 ' The last filled row is the one before the first row whose column 1 is empty. If
                 ' no such row exists, nriga stays 0.
                 For k = 1 To FG2.Rows.Count - 1
-                    If FG2.Item(k, 1) = "" Then
+                    If CStr(FG2.Item(k, 1)) = "" Then
                         nriga = k - 1
                         Exit For
                     End If
@@ -111,7 +111,7 @@ Partial Friend Class Form_SezioniChiusura
                     Next k
                     If RinumeraColonna = True Then
                         For i = 1 To nriga
-                            If Not FG2.Item(i, 1) = "" Then FG2.Item(i, 1) = i
+                            If Not CStr(FG2.Item(i, 1)) = "" Then FG2.Item(i, 1) = i
                         Next i
                     End If
                 Else
@@ -176,8 +176,7 @@ Partial Friend Class Form_SezioniChiusura
     End Sub
 
     Public Sub mnudxf_Click(eventSender As Object, eventArgs As System.EventArgs) Handles mnudxf.Click
-
-
+        Export_DXF()
     End Sub
 
     Public Sub mnueliminaquote_Click(eventSender As Object, eventArgs As System.EventArgs) Handles mnueliminaquote.Click

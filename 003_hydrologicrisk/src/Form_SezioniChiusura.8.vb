@@ -191,3 +191,83 @@ Partial Friend Class Form_SezioniChiusura
         End If
     End Sub
 End Class
+
+Partial Friend Class Form_SezioniChiusura
+
+    ''' <summary>
+    ''' Ends what Canvas_MouseDown/MouseMove began: the box of the wet-vertex capture gives the
+    ''' indices of the vertices inside it (joined as Genera_Sezione splits them); a delete removes
+    ''' the vertex found under the cursor; a vertex move lets go of its vertex.
+    ''' </summary>
+    Private Sub Canvas_MouseUp(eventSender As Object, eventArgs As MouseEventArgs) Handles Canvas.MouseUp
+        Select Case PTool
+            Case StatoPulsantiL.CATTURAINDICI
+                If zum <> 2 Then Exit Sub
+                Dim indici As New List(Of String)
+                For i As Integer = 1 To UBound(VV)
+                    If VV(i).x >= Math.Min(Xzoom1, xzoom2) And VV(i).x <= Math.Max(Xzoom1, xzoom2) And VV(i).Y >= Math.Min(Yzoom1, yzoom2) And VV(i).Y <= Math.Max(Yzoom1, yzoom2) Then indici.Add(CStr(i))
+                Next
+                _Text1_3.Text = String.Join(aq.gk(15000), indici)
+                Esci_comando()
+            Case StatoPulsantiL.CANCELLA
+                If Jpunto <= 0 Or Jpunto > UBound(VV) Then Exit Sub
+                For i As Integer = Jpunto To UBound(VV) - 1
+                    VV(i) = VV(i + 1)
+                Next
+                ReDim Preserve VV(UBound(VV) - 1)
+                Jpunto = 0
+                Load_Fg2()
+                Redraw1()
+            Case StatoPulsantiL.modifica
+                Jpunto = 0
+        End Select
+    End Sub
+
+    ''' <summary>
+    ''' The vertex numbers on the drawing follow the box (Draw_Section reads VisNumerazioneVertici).
+    ''' </summary>
+    Private Sub CheckBoxVisVertici_CheckStateChanged(eventSender As Object, eventArgs As EventArgs) Handles CheckBoxVisVertici.CheckStateChanged
+        Redraw1()
+    End Sub
+
+    ''' <summary>
+    ''' Debug-only (shown when VERSION is T_DEBUG): the check of this section in a report window.
+    ''' </summary>
+    Private Sub Command11_Click(eventSender As Object, eventArgs As EventArgs) Handles Command11.Click
+        Salva_SezioneCorrente(1, SezCorrente)
+        cStampa = New Geostru.Report.ClassPrintReport
+        cStampa.showForm(FormWindowState.Maximized)
+        Stampa_Verifica_Sezione(cStampa.getTxTextControl(), SezCorrente)
+    End Sub
+
+    ''' <summary>
+    ''' Ins inserts empty rows at the selection (filled in by Fg2_AfterEdit), Del removes the
+    ''' selected rows (FgX_KeyDown); after a Del the section is read back from the grid and redrawn.
+    ''' </summary>
+    Private Sub Fg2_KeyDown(eventSender As Object, eventArgs As KeyEventArgs) Handles Fg2.KeyDown
+        FgX_KeyDown(Fg2, CShort(eventArgs.KeyCode), CShort(eventArgs.Modifiers \ &H10000), True)
+        If eventArgs.KeyCode = Keys.Delete Then
+            Save_Fg2()
+            Zoomcenter(0)
+            Redraw1()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' As Fg2, but column 1 holds the return periods and keeps its numbers.
+    ''' </summary>
+    Private Sub FgQV_KeyDown(eventSender As Object, eventArgs As KeyEventArgs) Handles FgQV.KeyDown
+        FgX_KeyDown(FgQV, CShort(eventArgs.KeyCode), CShort(eventArgs.Modifiers \ &H10000), False)
+    End Sub
+
+    ''' <summary>
+    ''' The canvas keys in the form of Canvas_KeyDown and Canvas_KeyPress (Esc ends the tool).
+    ''' </summary>
+    Private Sub Canvas_KeyDownEvent(eventSender As Object, eventArgs As KeyEventArgs) Handles Canvas.KeyDown
+        Canvas_KeyDown(CShort(eventArgs.KeyCode), CShort(eventArgs.Modifiers \ &H10000))
+    End Sub
+
+    Private Sub Canvas_KeyPressEvent(eventSender As Object, eventArgs As KeyPressEventArgs) Handles Canvas.KeyPress
+        Canvas_KeyPress(CShort(AscW(eventArgs.KeyChar)))
+    End Sub
+End Class
