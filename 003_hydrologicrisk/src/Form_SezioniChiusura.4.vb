@@ -96,6 +96,7 @@ Partial Friend Class Form_SezioniChiusura
             Call Salva_SezioneCorrente(Ib, SezCorrente)
             StringActionToPerform = "a_" : Call Setup_Sezioni(StringActionToPerform)
             Call VerificaIdraulica_M(1)
+            FRM_SEZCHIUSURA_Activated() ' the results grid shows the check
             Call Redraw1()
             Exit Sub
         End If
@@ -104,6 +105,7 @@ Partial Friend Class Form_SezioniChiusura
             Call Salva_SezioneCorrente(Ib, SezCorrente)
             StringActionToPerform = "a_" : Call Setup_Sezioni(StringActionToPerform)
             Call VerificaIdraulica_M(0)
+            FRM_SEZCHIUSURA_Activated() ' the results grid shows the check
             Call Redraw1()
             Exit Sub
         End If

@@ -197,7 +197,8 @@ Partial Friend Class Form_SezioniChiusura
     ''' <summary>
     ''' Ends what Canvas_MouseDown/MouseMove began: the box of the wet-vertex capture gives the
     ''' indices of the vertices inside it (joined as Genera_Sezione splits them); a delete removes
-    ''' the vertex found under the cursor; a vertex move lets go of its vertex.
+    ''' the vertex found under the cursor; a vertex move lets go of its vertex and writes it back
+    ''' to the grid.
     ''' </summary>
     Private Sub Canvas_MouseUp(eventSender As Object, eventArgs As MouseEventArgs) Handles Canvas.MouseUp
         Select Case PTool
@@ -219,6 +220,7 @@ Partial Friend Class Form_SezioniChiusura
                 Load_Fg2()
                 Redraw1()
             Case StatoPulsantiL.modifica
+                If Jpunto > 0 Then Load_Fg2() ' the grid takes the moved vertex in the grid's own format
                 Jpunto = 0
         End Select
     End Sub
