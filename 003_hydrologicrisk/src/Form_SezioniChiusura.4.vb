@@ -73,7 +73,7 @@ Partial Friend Class Form_SezioniChiusura
         ' The wet-section indices are cleared, and the tool switches to capturing new ones.
         PTool = StatoPulsantiL.CATTURAINDICI
     End Sub
-    Private Sub Command5_Click()
+    Private Sub Command2_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command2.Click
         MostraTabella(False)
     End Sub
     Private Sub Command9_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command9.Click
@@ -96,6 +96,7 @@ Partial Friend Class Form_SezioniChiusura
             Call Salva_SezioneCorrente(Ib, SezCorrente)
             StringActionToPerform = "a_" : Call Setup_Sezioni(StringActionToPerform)
             Call VerificaIdraulica_M(1)
+            FRM_SEZCHIUSURA_Activated() ' the results grid shows the check
             Call Redraw1()
             Exit Sub
         End If
@@ -104,6 +105,7 @@ Partial Friend Class Form_SezioniChiusura
             Call Salva_SezioneCorrente(Ib, SezCorrente)
             StringActionToPerform = "a_" : Call Setup_Sezioni(StringActionToPerform)
             Call VerificaIdraulica_M(0)
+            FRM_SEZCHIUSURA_Activated() ' the results grid shows the check
             Call Redraw1()
             Exit Sub
         End If

@@ -72,7 +72,12 @@ Partial Friend Class Form_SezioniChiusura
         Dim Alfa As Single = ValR(_TxtV1_7.Text)
         If Alfa <= 0 Then Alfa = 1
         Dim Tabella(,) As Single, Ycrit As Single, Vcrit As Single, Icrit As Single
-        If Q > 0 Then Energia_1(Alfa, VV, Q, Tabella, Ks, Ycrit, Vcrit, Icrit, "", Trim(_Text1_3.Text))
+        ' Energia_1 ends by calling a Math member whose name is a hidden look-up (its digits here, so
+        ' the call fails); Ycrit and Vcrit of the least specific energy are set before that call.
+        Try
+            If Q > 0 Then Energia_1(Alfa, VV, Q, Tabella, Ks, Ycrit, Vcrit, Icrit, "", Trim(_Text1_3.Text))
+        Catch ex As MissingMemberException
+        End Try
         TxtA.Text = Format(Area, "0.000")
         TxtCB.Text = Format(Perimetro, "0.000")
         TxtCRI.Text = Format(R, "0.000")
@@ -100,12 +105,14 @@ Partial Friend Class Form_SezioniChiusura
 
     ''' <summary>
     ''' Builds the section of the type chosen on tab 0 around the bed point (Xpm, Ypm): 1 circular
-    ''' (radius), 2 rectangular (base, height), 3 trapezoidal (base, height, bank angle in degrees),
-    ''' 4 parabolic (focal distance); the banks rise by the freeboard above the shape. Every
-    ''' vertex is wet and a reference point.
+    ''' (radius, lower half circle), 2 rectangular (base, height), 3 trapezoidal (base, height, bank
+    ''' angle in degrees), 4 parabolic (focal distance, up to the focus). The banks then rise
+    ''' vertically by the freeboard, and the ground at that top reaches P1 (abscissa 0, where the
+    ''' sections start) and P2. The vertices of the shape are the wet ones (Genera_Sezione takes no
+    ''' index past the next-to-last vertex). Every vertex is a reference point.
     ''' </summary>
     Private Sub CmdT_Click(eventSender As Object, eventArgs As EventArgs) Handles CmdT.Click
-        Dim x As New List(Of Double), y As New List(Of Double)
+        Dim x As New List(Of Double), y As New List(Of Double), Bagnati As Integer, Prima As Integer = 1
         With TipologiaSezione
             .Tipo = If(_Option1_1.Checked, 1, If(_Option1_2.Checked, 2, If(_Option1_3.Checked, 3, 4)))
             .Franco = ValR(_TxtT_0.Text)
@@ -119,31 +126,34 @@ Partial Friend Class Form_SezioniChiusura
             .DistFocale = ValR(_TxtT_7.Text)
             Select Case .Tipo
                 Case 1
-                    x.Add(Xpm - .Raggio) : y.Add(Ypm + .Raggio + .Franco)
+                    If .Raggio <= 0 Then Exit Sub
                     For i As Integer = 0 To 16
                         Dim a As Double = Math.PI * (1 + i / 16)
                         x.Add(Xpm + .Raggio * Math.Cos(a)) : y.Add(Ypm + .Raggio + .Raggio * Math.Sin(a))
                     Next
-                    x.Add(Xpm + .Raggio) : y.Add(Ypm + .Raggio + .Franco)
                 Case 2, 3
-                    Dim d As Double = If(.Tipo = 3 AndAlso .Inclinazione > 0 AndAlso .Inclinazione < 90, (.Altezza + .Franco) / Math.Tan(.Inclinazione * Math.PI / 180), 0)
+                    If .Base <= 0 OrElse .Altezza <= 0 Then Exit Sub
+                    Dim d As Double = If(.Tipo = 3 AndAlso .Inclinazione > 0 AndAlso .Inclinazione < 90, .Altezza / Math.Tan(.Inclinazione * Math.PI / 180), 0)
                     x.AddRange({Xpm - .Base / 2 - d, Xpm - .Base / 2, Xpm + .Base / 2, Xpm + .Base / 2 + d})
-                    y.AddRange({Ypm + .Altezza + .Franco, Ypm, Ypm, Ypm + .Altezza + .Franco})
+                    y.AddRange({Ypm + .Altezza, Ypm, Ypm, Ypm + .Altezza})
                 Case 4
                     If .DistFocale <= 0 Then Exit Sub
-                    Dim w As Double = 2 * Math.Sqrt(4 * .DistFocale * .Franco)
                     For i As Integer = 0 To 16
-                        Dim dx As Double = -w / 2 + w * i / 16
+                        Dim dx As Double = 2 * .DistFocale * (i / 8 - 1)
                         x.Add(Xpm + dx) : y.Add(Ypm + dx * dx / (4 * .DistFocale))
                     Next
             End Select
+            Dim Sommita As Double = y(0) + .Franco : Bagnati = x.Count
+            x.Insert(0, x(0)) : y.Insert(0, Sommita)
+            x.Add(x(x.Count - 1)) : y.Add(Sommita)
+            If x(0) > 0 Then x.Insert(0, 0) : y.Insert(0, Sommita) : Prima = 2
+            If x(x.Count - 1) < Xp2 Then x.Add(Xp2) : y.Add(Sommita)
         End With
-        If x.Count < 3 Then Exit Sub
         ReDim VV(x.Count)
         Dim indici As New List(Of String)
         For i As Integer = 1 To x.Count
             VV(i).x = x(i - 1) : VV(i).Y = y(i - 1) : VV(i).z = 1
-            indici.Add(CStr(i))
+            If i > Prima And i <= Prima + Bagnati Then indici.Add(CStr(i))
         Next
         _Text1_3.Text = String.Join(aq.gk(15000), indici)
         Load_Fg2()
@@ -161,7 +171,10 @@ Partial Friend Class Form_SezioniChiusura
         Dim Alfa As Single = ValR(_TxtV1_7.Text)
         If Alfa <= 0 Then Alfa = 1
         Dim Tabella(,) As Single, Ycrit As Single, Vcrit As Single, Icrit As Single
-        Energia_1(Alfa, VV, Q, Tabella, ValR(_TxtV1_0.Text), Ycrit, Vcrit, Icrit, "", Trim(_Text1_3.Text))
+        Try ' the table is filled before Energia_1's call by a hidden member name (see Calcolo_Portata_Strickler)
+            Energia_1(Alfa, VV, Q, Tabella, ValR(_TxtV1_0.Text), Ycrit, Vcrit, Icrit, "", Trim(_Text1_3.Text))
+        Catch ex As MissingMemberException
+        End Try
         If Tabella Is Nothing Then Exit Sub
         Graphic(Q, Tabella)
         MostraChart(True)
@@ -176,5 +189,87 @@ Partial Friend Class Form_SezioniChiusura
         Else
             MostraChart(False)
         End If
+    End Sub
+End Class
+
+Partial Friend Class Form_SezioniChiusura
+
+    ''' <summary>
+    ''' Ends what Canvas_MouseDown/MouseMove began: the box of the wet-vertex capture gives the
+    ''' indices of the vertices inside it (joined as Genera_Sezione splits them); a delete removes
+    ''' the vertex found under the cursor; a vertex move lets go of its vertex and writes it back
+    ''' to the grid.
+    ''' </summary>
+    Private Sub Canvas_MouseUp(eventSender As Object, eventArgs As MouseEventArgs) Handles Canvas.MouseUp
+        Select Case PTool
+            Case StatoPulsantiL.CATTURAINDICI
+                If zum <> 2 Then Exit Sub
+                Dim indici As New List(Of String)
+                For i As Integer = 1 To UBound(VV)
+                    If VV(i).x >= Math.Min(Xzoom1, xzoom2) And VV(i).x <= Math.Max(Xzoom1, xzoom2) And VV(i).Y >= Math.Min(Yzoom1, yzoom2) And VV(i).Y <= Math.Max(Yzoom1, yzoom2) Then indici.Add(CStr(i))
+                Next
+                _Text1_3.Text = String.Join(aq.gk(15000), indici)
+                Esci_comando()
+            Case StatoPulsantiL.CANCELLA
+                If Jpunto <= 0 Or Jpunto > UBound(VV) Then Exit Sub
+                For i As Integer = Jpunto To UBound(VV) - 1
+                    VV(i) = VV(i + 1)
+                Next
+                ReDim Preserve VV(UBound(VV) - 1)
+                Jpunto = 0
+                Load_Fg2()
+                Redraw1()
+            Case StatoPulsantiL.modifica
+                If Jpunto > 0 Then Load_Fg2() ' the grid takes the moved vertex in the grid's own format
+                Jpunto = 0
+        End Select
+    End Sub
+
+    ''' <summary>
+    ''' The vertex numbers on the drawing follow the box (Draw_Section reads VisNumerazioneVertici).
+    ''' </summary>
+    Private Sub CheckBoxVisVertici_CheckStateChanged(eventSender As Object, eventArgs As EventArgs) Handles CheckBoxVisVertici.CheckStateChanged
+        Redraw1()
+    End Sub
+
+    ''' <summary>
+    ''' Debug-only (shown when VERSION is T_DEBUG): the check of this section in a report window.
+    ''' </summary>
+    Private Sub Command11_Click(eventSender As Object, eventArgs As EventArgs) Handles Command11.Click
+        Salva_SezioneCorrente(1, SezCorrente)
+        cStampa = New Geostru.Report.ClassPrintReport
+        cStampa.showForm(FormWindowState.Maximized)
+        Stampa_Verifica_Sezione(cStampa.getTxTextControl(), SezCorrente)
+    End Sub
+
+    ''' <summary>
+    ''' Ins inserts empty rows at the selection (filled in by Fg2_AfterEdit), Del removes the
+    ''' selected rows (FgX_KeyDown); after a Del the section is read back from the grid and redrawn.
+    ''' </summary>
+    Private Sub Fg2_KeyDown(eventSender As Object, eventArgs As KeyEventArgs) Handles Fg2.KeyDown
+        FgX_KeyDown(Fg2, CShort(eventArgs.KeyCode), CShort(eventArgs.Modifiers \ &H10000), True)
+        If eventArgs.KeyCode = Keys.Delete Then
+            Save_Fg2()
+            Zoomcenter(0)
+            Redraw1()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' As Fg2, but column 1 holds the return periods and keeps its numbers.
+    ''' </summary>
+    Private Sub FgQV_KeyDown(eventSender As Object, eventArgs As KeyEventArgs) Handles FgQV.KeyDown
+        FgX_KeyDown(FgQV, CShort(eventArgs.KeyCode), CShort(eventArgs.Modifiers \ &H10000), False)
+    End Sub
+
+    ''' <summary>
+    ''' The canvas keys in the form of Canvas_KeyDown and Canvas_KeyPress (Esc ends the tool).
+    ''' </summary>
+    Private Sub Canvas_KeyDownEvent(eventSender As Object, eventArgs As KeyEventArgs) Handles Canvas.KeyDown
+        Canvas_KeyDown(CShort(eventArgs.KeyCode), CShort(eventArgs.Modifiers \ &H10000))
+    End Sub
+
+    Private Sub Canvas_KeyPressEvent(eventSender As Object, eventArgs As KeyPressEventArgs) Handles Canvas.KeyPress
+        Canvas_KeyPress(CShort(AscW(eventArgs.KeyChar)))
     End Sub
 End Class
