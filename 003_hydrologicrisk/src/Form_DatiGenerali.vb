@@ -362,7 +362,7 @@ Partial Friend Class Form_DatiGenerali
         Dim psi As ProcessStartInfo
         psi = New ProcessStartInfo(ClassPub.HelpFile)
         psi.UseShellExecute = True
-        Process.Start(psi)
+        ApriConShell(psi.FileName)
     End Sub
 
 End Class

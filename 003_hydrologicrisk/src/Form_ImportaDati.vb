@@ -521,6 +521,6 @@ Public Class Form_ImportaDati
     Private Sub B_DormetoMaps_Click(sender As Object, e As EventArgs) Handles B_DormetoMaps.Click
         Dim psi As New Diagnostics.ProcessStartInfo("https://www.mapservice.example/maps/")
         psi.UseShellExecute = True
-        Diagnostics.Process.Start(psi)
+        ApriConShell(psi.FileName)
     End Sub
 End Class

@@ -542,8 +542,7 @@ L2:
     End Sub
     Private Sub PushHelp_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles PushHelp.Click
         '-------------------------------
-        System.Diagnostics.Process.Start(New System.Diagnostics.ProcessStartInfo(ClassPub.HelpFile) With {
-                                         .UseShellExecute = True})
+        ApriConShell(ClassPub.HelpFile)
 
 
     End Sub
