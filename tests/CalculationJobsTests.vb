@@ -1,4 +1,3 @@
-Imports System.Windows.Forms
 Imports hydrologicrisk
 Imports hydrologicrisk.Module_Grafica
 Imports C1.Win.Ribbon

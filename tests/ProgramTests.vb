@@ -1,4 +1,3 @@
-Imports System.Windows.Forms
 
 <Collection("Program")>
 Public Class ProgramTests

@@ -1,5 +1,3 @@
-Imports System.IO
-Imports System.Windows.Forms
 Imports hydrologicrisk
 
 ' Report, language, help, registration and status-bar jobs (issue 13), reached as the program joins

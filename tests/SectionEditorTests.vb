@@ -1,5 +1,3 @@
-Imports System.Reflection
-Imports System.Windows.Forms
 Imports hydrologicrisk
 
 ' The closing-section editor (Form_SezioniChiusura), opened as the drawing opens it: a basin with

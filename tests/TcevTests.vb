@@ -1,7 +1,3 @@
-Imports System.Drawing
-Imports System.Globalization
-Imports System.Threading
-Imports System.Windows.Forms
 Imports TCEV.Dialogs
 Imports TCEV.Enums
 Imports TCEV.TcevEventArgs
@@ -46,14 +42,14 @@ Public Class TcevTests
     ''' <summary>Runs a (possibly background) estimate and returns its final SoluzioneNumerica; counts Progress events.</summary>
     Private Shared Function Stima(t As TCEV.Tcev, avvio As Action, Optional ByRef avanzamenti As Integer = 0) As SoluzioneNumericaEventArgs
         ' Without a context the workers report on the thread pool, so the test thread can wait for them.
-        SynchronizationContext.SetSynchronizationContext(Nothing)
-        Dim fine As New ManualResetEventSlim(False)
+        Threading.SynchronizationContext.SetSynchronizationContext(Nothing)
+        Dim fine As New Threading.ManualResetEventSlim(False)
         Dim ultimo As SoluzioneNumericaEventArgs = Nothing
         Dim conta As Integer = 0
         AddHandler t.SoluzioneNumerica, Sub(s, e)
                                             If e.StatoRicerca <> StatoSoluzione.InProgress AndAlso e.TipoFunzione >= TipoFunzione.StimaGumbel Then ultimo = e
                                         End Sub
-        AddHandler t.Progress, Sub(s, e) Interlocked.Increment(conta)
+        AddHandler t.Progress, Sub(s, e) Threading.Interlocked.Increment(conta)
         AddHandler t.StimaCompletata, Sub(s, e) fine.Set()
         AddHandler t.StimaGumbelCompletata, Sub(s, e) fine.Set()
         AddHandler t.StimaFallita, Sub(s, e) fine.Set()

@@ -1,4 +1,3 @@
-Imports System.IO
 
 ''' <summary>
 ''' The program's update flow over the update service (ClassPub.Aggiornamenti): it offers what the

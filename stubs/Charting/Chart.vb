@@ -2,8 +2,6 @@
 ' build throws NotImplementedException for what the program calls. Draws line series on the first
 ' chart area's axes (linear or logarithmic, with titles and label format), the chart's titles and a
 ' legend; Printing.PrintPaint draws the same into any Graphics. Written from the program's callers.
-Imports System.Collections.ObjectModel
-Imports System.ComponentModel
 
 Namespace System.Windows.Forms.DataVisualization.Charting
 

@@ -2,9 +2,6 @@
 ' here. A painted WinForms control with fixed and scrollable rows and columns, a text box or combo
 ' box editor, check boxes, cell buttons, merged header cells, selection, printing and XML export.
 ' Written from the program's callers (and its Flex_* helpers); only the members they use.
-Imports System.ComponentModel
-Imports System.Collections
-Imports System.Drawing.Printing
 
 Namespace C1.Win.FlexGrid
 

@@ -1,6 +1,5 @@
 ' Stand-in for the ComponentOne FlexGrid helper types (C1.Win.FlexGrid: rows, columns, styles, events
 ' and enums) that cannot be had here. Written from the program's callers; see C1FlexGrid.vb.
-Imports System.Collections
 
 Namespace C1.Win.FlexGrid.Util.BaseControls
     Public Enum BorderStyleEnum

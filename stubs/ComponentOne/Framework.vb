@@ -1,6 +1,5 @@
 ' Stand-in for the ComponentOne icon types (C1.Framework.C1Icon, C1BitmapIcon, C1IconSet) that the
 ' ribbon's items hold, which cannot be had here. Written from the program's callers.
-Imports System.Collections.ObjectModel
 
 Namespace C1.Framework
 

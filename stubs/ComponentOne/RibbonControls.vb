@@ -4,7 +4,6 @@
 ' status bar shows its left and right panes. Clicking an item raises its Click; menus, split buttons
 ' and the application menu open as drop-down menus; text and combo boxes are real controls.
 ' Written from the program's callers.
-Imports System.ComponentModel
 
 Namespace C1.Win.Ribbon
 

@@ -2,8 +2,6 @@
 ' RibbonToggleButton, RibbonComboBox, RibbonTextBox, RibbonGroup, RibbonTab, RibbonApplicationMenu,
 ' RibbonQat, ...), which cannot be had here. Written from the program's callers. The items are shown
 ' by C1Ribbon and C1StatusBar (RibbonControls.vb).
-Imports System.Collections.ObjectModel
-Imports System.ComponentModel
 Imports C1.Framework
 
 Namespace C1.Win.Ribbon

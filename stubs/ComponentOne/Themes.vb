@@ -1,6 +1,5 @@
 ' Stand-in for the ComponentOne theme controller (C1.Win.Themes.C1ThemeController), which cannot be
 ' had here. No theme is applied: the controls keep their own look.
-Imports System.ComponentModel
 
 Namespace C1.Win.Themes
 

@@ -1,8 +1,6 @@
 ' Stand-in for the maker's report library (Geostru.Report.ClassPrintReport): writes formatted
 ' paragraphs, tab stops and tables into a TXTextControl.TextControl, keeps the bookmarks and their
 ' index, and shows the report window (bookmark tree beside the text, Save as RTF, Print, Print preview).
-Imports System.Drawing.Printing
-Imports System.IO
 Imports TXTextControl
 
 Namespace Geostru.Report

@@ -3,9 +3,6 @@
 ' (cells with text, colours, alignment and borders); the control paints it, selects and copies whole
 ' paragraphs and tables, prints it page by page through System.Drawing.Printing with the page margins,
 ' headers and footers, and writes and reads it as RTF. Only the members the program calls are public.
-Imports System.Drawing.Printing
-Imports System.Globalization
-Imports System.Text
 
 Namespace TXTextControl
     Public Enum EditMode

@@ -1,7 +1,6 @@
 ' Stand-in for the maker's translation library (Geostru.Translation.ClassTranslate). It holds no
 ' translation table: Lr gives back the text it is passed, or the id's digits when that is empty, and
 ' forms keep their own texts. The language list holds the one language the stand-in has.
-Imports System.Globalization
 
 Namespace Geostru.Translation
     Public Class ClassTranslate

@@ -2,7 +2,6 @@
 ' check, and BarraNavigazione, the status-bar command box; namespaces Geostru.Utility and
 ' Geostru.Updater). Nothing goes to the network: the check finds no update and sets no warning, and
 ' the command box knows no commands of its own, leaving them all to the program.
-Imports System.IO
 
 Namespace Geostru.Updater
     Public Class UpdateService

@@ -1,7 +1,6 @@
 ' Stand-in for the maker's CAD library (Geostru.xDirectCad): the Canvas control. It shows its
 ' DirectCAD drawing and the temporary objects, zooms (commands, wheel, window) and raises the
 ' control's mouse and key events to the form.
-Imports System.Drawing.Drawing2D
 Imports Geostru.xDirectCad.GeoStruCad
 Imports Geostru.xDirectCad.GeoStruCad.Objects
 

@@ -1,8 +1,6 @@
 ' Stand-in for the maker's CAD library (Geostru.xDirectCad): the drawing document DirectCAD.
 ' Not the CAD system: it keeps the drawing's objects, their view (world units to pixels), paints
 ' them with GDI+ and writes them to a DXF file.
-Imports System.Drawing.Drawing2D
-Imports System.Globalization
 Imports Geostru.xDirectCad.GeoStruCad.Objects
 
 Namespace Geostru.xDirectCad.GeoStruCad

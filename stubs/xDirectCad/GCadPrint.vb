@@ -2,7 +2,6 @@
 ' DirectCAD drawing. The whole drawing is fitted into the page margins; the page is shown as an
 ' image drawn by the same PrintPage handler (so it shows with no printer installed) and printed
 ' through the framework's printing (PrintDocument, PrintDialog, PageSetupDialog).
-Imports System.Drawing.Printing
 Imports Geostru.xDirectCad.GeoStruCad
 Imports Geostru.xDirectCad.PrintValues
 

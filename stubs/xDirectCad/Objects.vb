@@ -1,6 +1,5 @@
 ' Stand-in for the maker's CAD library (Geostru.xDirectCad): the drawing objects (GCad*) that
 ' DirectCAD keeps. Each one paints itself with GDI+ in world coordinates and writes itself to DXF.
-Imports System.Drawing.Drawing2D
 
 Namespace Geostru.xDirectCad.GeoStruCad.Objects
     Public Enum EnumQuoteType
