@@ -15,7 +15,7 @@ Partial Friend Class Form_PortataRazionale
         Fg2.Cols.Count = 5 + 2 * nt
         Fg2.Rows.Count = UBound(Bacino(1).SezioniChiusura) + 2
         Fg2(0, 1) = Lr(50114, "Nome")
-        Fg2(0, 2) = Lr(50251, "Area") & " [km²]"
+        Fg2(0, 2) = Lr(50251, "") & " [km²]"
         Fg2(0, 3) = "Tc [ore]"
         Fg2(0, 4) = "C"
         For j As Integer = 1 To nt
