@@ -1,6 +1,3 @@
-Option Strict On
-Option Explicit On
-
 Namespace My
 
     ' The VB application framework: MDIForm1 is the main window, and the program ends when it closes.
