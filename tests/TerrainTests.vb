@@ -364,7 +364,7 @@ Public Class TerrainTests
                 Assert.Equal(p.Elevation, x, 6)
             Next
         Next
-        Assert.Equal(lv.Count, m.InterpolateCurveLevel(1, -999, 2, TriangleMesh.clCurveMode.Smooth).Count)
+        Assert.Equal(lv.Count, m.InterpolateCurveLevel(1, -999, 2, TriangleMesh.clCurveMode.CL_BSPLINE).Count)
         lv = New Collection
         For e = 1 To 3
             Dim l = Ring(cEnumModel.tdCurveLevel, e, 0, e, 10)

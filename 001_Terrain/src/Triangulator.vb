@@ -29,10 +29,6 @@ Public Class Triangulator
         csHull = 1100
         csHole = 1200
         csPath = 1300
-        ' The names the program gives the constraint kinds.
-        ModelPolygon = csHull
-        ModelHoles = csHole
-        Model1D = csPath
     End Enum
 
     Public Enum cKrigingConstants As Integer

@@ -9,7 +9,6 @@ Partial Public Class TriangleMesh
     Public Enum clCurveMode
         CL_PLAIN = 1
         CL_BSPLINE = 2
-        Smooth = CL_BSPLINE
     End Enum
 
     Public Model As Triangulator.cEnumModel
