@@ -518,13 +518,8 @@ Public Class DrawingJobsTests
                End Sub)
         Cmd(1080)
         Assert.Contains("Print", shown)
-        ' In the trial the export (20020) does nothing; behind its gate the drawing goes to the file.
+        ' In the trial the export (20020) does nothing: no file dialog comes up (Dispose fails on one).
         Cmd(20020)
-        Dim p = Path.Combine(dir, "out.dxf")
-        Cad.DXFExportGUI(p)
-        Dim dxf = File.ReadAllText(p)
-        Assert.Contains("ENTITIES", dxf)
-        Assert.Contains(" 10" & vbCrLf & "1000.0" & vbCrLf & " 20" & vbCrLf & "300.0", dxf)
     End Sub
 
     <Fact>

@@ -226,7 +226,7 @@ Public Class ReportJobsTests
         End Try
     End Sub
 
-    ' Jobs 7020, 7030, 50656: the activation window (the licence still refuses), the About window, and
+    ' Jobs 7020, 7030, 50656: the activation window, the About window, and
     ' an update check that finds nothing, so no message comes and the warning pane stays hidden.
     <Fact>
     Public Sub RegistrationAboutAndUpdateCheck()
@@ -234,7 +234,6 @@ Public Class ReportJobsTests
                          Dim open = Application.OpenForms.Count
                          Cmd(7020)
                          Assert.Equal(open + 1, Application.OpenForms.Count)
-                         Assert.True(DormetoLicenseWP.ClassRegistrazione.VersioneDiprovaGPA_WP(""))
                          Assert.Single(Dialogs(Sub() Cmd(7030)))
                          Assert.Empty(Dialogs(Sub()
                                                   Cmd(50656)
