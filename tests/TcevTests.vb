@@ -301,7 +301,7 @@ Public Class TcevTests
             u.MomentiRadioButton.Checked = True
             u.StartToolStripButton.PerformClick()
             Assert.Equal(u.StatTcev.Alfa.ToString("0.0000", Punto), u.AlfaTextBox.Text)
-            Assert.Equal("Soluzione raggiunta", u.Avanzamento1.MessaggioLabel.Text)
+            Assert.Equal("Solution found", u.Avanzamento1.MessaggioLabel.Text)
             Assert.Equal("Ultima stima valida: Gumbel metodo dei momenti", u.ToolStripStatusLabel1.Text)
         Finally
             f.Close()
@@ -377,7 +377,7 @@ Public Class TcevTests
         AddHandler t.StimaFallita, Sub(s, e) fallita = e
         t.SetMaxIterazioni(1000)
         Dim r = Stima(t, Sub() t.StimaTcevLiv0())
-        Assert.Equal({StatoSoluzione.MaxIterReached.ToString(), "Raggiunto il numero massimo di iterazioni"}, {r.StatoRicerca.ToString(), r.Messaggio})
+        Assert.Equal({StatoSoluzione.MaxIterReached.ToString(), "Max iterations reached"}, {r.StatoRicerca.ToString(), r.Messaggio})
         Assert.Equal(1001, r.Iterazioni)
         Assert.Equal(StatoSoluzione.MaxIterReached, fallita.Motivo)
         Assert.False(t.ParametriStimati)
@@ -388,7 +388,7 @@ Public Class TcevTests
                          t.StimaTcevLiv0()
                          t.CancelStimaTcevLiv0()
                      End Sub)
-        Assert.Equal({StatoSoluzione.Cancelled.ToString(), "Iterazione annullata"}, {r.StatoRicerca.ToString(), r.Messaggio})
+        Assert.Equal({StatoSoluzione.Cancelled.ToString(), "Iteration cancel"}, {r.StatoRicerca.ToString(), r.Messaggio})
         Assert.True(r.Iterazioni < 100000)
         Assert.True(Double.IsNaN(t.T1))
     End Sub
