@@ -389,6 +389,29 @@ Public Class TerrainTests
         Next
     End Sub
 
+    ' Slope lines of the plane z = 100 + 0.5x + 0.2y (5 x 4 grid) start on their contour, at its
+    ' elevation, each once; none starts at the origin, past a contour's end or after a repeated point.
+    <Fact>
+    Public Sub GenerateSlope_LinesStartOnTheirContours()
+        Dim p As New PointList
+        For i = 0 To 4
+            For j = 0 To 3
+                p.AddVertex(i * 10, j * 10, 100 + 5 * i + 2 * j)
+            Next
+        Next
+        Dim m = Tin(p)
+        Dim sl = m.GenerateSlope(m.InterpolateCurveLevel(1, 100.5), 10)
+        Assert.True(sl.Count > 0)
+        Dim starts As New HashSet(Of String)
+        Dim x, y, z As Double
+        For Each l As PointList In sl
+            l.GetPoint(1, x, y, z)
+            Assert.Equal(m.InterpolateZ(x, y, -1), z, 6)
+            Assert.Equal(0.5, z - Int(z), 6)
+            Assert.True(starts.Add(x.ToString("0.000") & " " & y.ToString("0.000")))
+        Next
+    End Sub
+
     ' Job 15: the sides of two triangles sharing one (listed once per triangle), and the
     ' boundary they make.
     <Fact>
@@ -428,6 +451,16 @@ Public Class TerrainTests
         Assert.Equal("plane", c("Name"))
         c.Translate(0, 0, 5)
         Assert.Equal(m.InterpolateZ(5.5, 5.5, 0) + 5, c.InterpolateZ(5.5, 5.5, 0), 6)
+    End Sub
+
+    ' Removing a triangle moves the later triangles' properties down with them.
+    <Fact>
+    Public Sub RemoveTriangle_LaterTrianglesKeepTheirProperties()
+        Dim m = Plane()
+        m.TriProperty(2, "k") = "two" : m.TriProperty(3, "k") = "three"
+        m.RemoveTriangle(1)
+        Assert.Equal("two", m.TriProperty(1, "k"))
+        Assert.Equal("three", m.TriProperty(2, "k"))
     End Sub
 
     ' Job 17: volume above a base, 3-D area and cut and fill against a plane.
@@ -510,6 +543,12 @@ Public Class TerrainTests
         Dim n = m.TriangleCount
         m.ButterflySubdivision(1)
         Assert.Equal(4 * n, m.TriangleCount)
+    End Sub
+
+    ' A square resampling in 4 x 4 cells takes every cell, the last corner one too.
+    <Fact>
+    Public Sub GetSquareQuadMesh_TakesTheLastCell()
+        Assert.Equal(16, Tin(Grid(5, 10, Function(u, v) u)).GetSquareQuadMesh(4, 0).QuadCount)
     End Sub
 
     ' Job 21: Voronoi cells of a mesh and the gradient arrows of z = x + 2y.

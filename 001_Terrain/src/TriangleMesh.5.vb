@@ -429,7 +429,7 @@ Partial Public Class TriangleMesh
 
 			End If
 
-		Loop While RightBottom + 1 < PointCount
+		Loop While RightBottom < PointCount
 
 		QuadMeshE = qm
 		qm = Nothing

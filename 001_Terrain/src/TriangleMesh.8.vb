@@ -43,7 +43,7 @@ Partial Public Class TriangleMesh
     End Function
 
     ''' <summary>
-    ''' Removes triangle Index; the later ones move down by one. The vertices stay (Reindex or
+    ''' Removes triangle Index; the later ones move down by one with their properties. The vertices stay (Reindex or
     ''' RemoveUnusedPoints drop the unused ones).
     ''' </summary>
     Public Sub RemoveTriangle(ByRef Index As Integer)
@@ -52,6 +52,7 @@ Partial Public Class TriangleMesh
         For i = Index To TriangleCount - 1
             Tr(i) = Tr(i + 1)
         Next
+        RemoveProperty(Index)
         TriangleCount = TriangleCount - 1
         ReDim Preserve Tr(TriangleCount)
     End Sub
@@ -195,10 +196,15 @@ Partial Public Class TriangleMesh
                                  ByRef LstLiv(,) As Double, ByRef DirEst As Boolean, ByRef DeltaZ As Double,
                                  ByRef pA As Coord, ByRef SL As Collection, ByRef IndexPrec As Integer,
                                  ByRef iLiv1 As Integer, ByRef pC As Coord, ByRef Levels As Collection)
-        Dim L As Double, Line As PointList, Dir As Coord
+        Dim L As Double, Line As PointList, Dir As Coord, zLiv As Double
         L = cdist(A1, A2)
         If L = 0 Then Exit Sub
-        pA = A2
+        ' A1-A2 lies on the level of the row just below IndexPrec (the rows are sorted by
+        ' elevation). Past that level's end, or after a repeated last point (which leaves A2 at the
+        ' origin), A2 is not on the level and no line starts there.
+        zLiv = LstLiv(IndexPrec - 1, 1)
+        If Not OnLevel(A2, zLiv, Levels) Then Exit Sub
+        pA = A2 : pA.z = zLiv
         pM.X = -(A2.Y - A1.Y) / L : pM.Y = (A2.X - A1.X) / L
         Dir = pM
         If Not RayToLevel(pA, pM, LstLiv(IndexPrec, 1), Levels, pB, Dir) Then Exit Sub
@@ -214,6 +220,23 @@ Partial Public Class TriangleMesh
         If RayOnLevel(pB, pM, LstLiv(iLiv1, 1), Levels, pC, Dir) Then Line.AddVertex(pC.X, pC.Y, LstLiv(iLiv1, 1), 0)
         SL.Add(Line)
     End Sub
+
+    ''' <summary>
+    ''' True when P lies in plan on a segment of a level at height z (within mZero).
+    ''' </summary>
+    Private Function OnLevel(ByRef P As Coord, ByVal z As Double, ByRef Levels As Collection) As Boolean
+        Dim i, j As Integer, Lv As PointList, a, b As Coord
+        For i = 1 To Levels.Count
+            Lv = Levels(i)
+            If Math.Abs(Lv.Elevation - z) < mZero Then
+                For j = 1 To Lv.Count - 1
+                    Lv.GetPoint(j, a.X, a.Y, a.z, 0)
+                    Lv.GetPoint(j + 1, b.X, b.Y, b.z, 0)
+                    If cdist(a, P) + cdist(P, b) - cdist(a, b) < mZero Then OnLevel = True
+                Next
+            End If
+        Next
+    End Function
 
     ''' <summary>
     ''' Nearest crossing, either way along the line through P with direction u, with a level at
