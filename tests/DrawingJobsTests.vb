@@ -424,10 +424,22 @@ Public Class DrawingJobsTests
         Cmd(4140)
         Click(400, -80)
         Assert.Equal(5, UBound(B().ACoord))
+        ' A cut into a channel keeps the heights of its vertices.
+        Cmd(4170)
+        Click(475, 300)
+        Assert.Equal(6, UBound(B().ACoord))
+        Assert.Equal({260.0, 190, 150, 130}, {B().ACoord(1).z, B().ACoord(2).z, B().ACoord(4).z, B().ACoord(5).z})
         Forms.MDIForm1.RCB_InputVertici.SelectedIndex = 2
         Cmd(4140)
         Click(700, 350)
         Assert.Equal(1, UBound(B().AsteSecondarieCoord(1).Mcoord))
+        Cmd(4140)
+        Click(700, 150)
+        B().AsteSecondarieCoord(1).Mcoord(1).z = 240 : B().AsteSecondarieCoord(1).Mcoord(2).z = 180
+        Cmd(4170)
+        Click(700, 250)
+        Assert.Equal(3, UBound(B().AsteSecondarieCoord(1).Mcoord))
+        Assert.Equal({240.0, 180}, {B().AsteSecondarieCoord(1).Mcoord(1).z, B().AsteSecondarieCoord(1).Mcoord(3).z})
 
         Cmd(4180)
         Click(300, 500)

@@ -292,6 +292,7 @@ Partial Friend Class Form_Disegno
 					For j = 1 To Nve
 						Bacino(1).ACoord(j).x = xxv(j)
 						Bacino(1).ACoord(j).Y = yyv(j)
+						Bacino(1).ACoord(j).z = zzv(j)
 					Next j
 					R_Triangulate = True
 					Redraw1()
@@ -329,6 +330,7 @@ Partial Friend Class Form_Disegno
 					For j = 1 To Nve
 						Bacino(1).AsteSecondarieCoord(IndiceAstaSecondaria).Mcoord(j).x = xxv(j)
 						Bacino(1).AsteSecondarieCoord(IndiceAstaSecondaria).Mcoord(j).Y = yyv(j)
+						Bacino(1).AsteSecondarieCoord(IndiceAstaSecondaria).Mcoord(j).z = zzv(j)
 					Next j
 					Redraw1()
 					Put_FileTemp(MDIForm1.File1)
