@@ -368,7 +368,7 @@
         Me.CmpParametri.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.CmpParametri.Font = New System.Drawing.Font("Arial", 8.0!)
         Me.CmpParametri.ForeColor = System.Drawing.SystemColors.WindowText
-        Me.CmpParametri.Items.AddRange(New Object() {"Sparr+Cen", "Nash"})
+        Me.CmpParametri.Items.AddRange(New Object() {"Nash", "Sparr+Cen"})
         Me.CmpParametri.Location = New System.Drawing.Point(8, 18)
         Me.CmpParametri.Name = "CmpParametri"
         Me.CmpParametri.RightToLeft = System.Windows.Forms.RightToLeft.No

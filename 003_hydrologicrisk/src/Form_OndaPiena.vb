@@ -124,7 +124,7 @@ Friend Class Form_OndaPiena
 	
 	Private Sub CmpParametri_SelectedIndexChanged(eventSender As System.Object, eventArgs As System.EventArgs) Handles CmpParametri.SelectedIndexChanged
 		Dim AA As Single
-		Dim Ib As Integer
+		Dim Ib As Single
 		Dim Pm As Single
 		Dim LL As Single
 		Dim K As Single
