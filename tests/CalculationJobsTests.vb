@@ -449,6 +449,7 @@ Public Class CalculationJobsTests
 
     ' Section at y = 1000 (1.1 km², channel slope 160/1000 = 16 %), McSparran-Cenedella K, n; the
     ' hydrographs of the return periods differ only by the rain law's a (same n): Q100/Q10 = 56.1/41.28.
+    ' Then Nash, listed under its own name.
     <Fact>
     Public Sub OndaPiena_HydrographOfChosenSectionAndSubBasinView()
         Analisi()
@@ -469,6 +470,12 @@ Public Class CalculationJobsTests
             Dim q100 = Enumerable.Range(1, f.FG2.Rows.Count - 1).Max(Function(r) ValR(f.FG2(r, 2)))
             Assert.True(q10 > 1)
             Assert.Equal(56.1 / 41.28, q100 / q10, 2)
+            ' Nash, chosen by its name, with a basin slope of 0.2 (20 %): A = 1.1 km² = 0.4249 mi²,
+            ' L = 1 km = 0.6215 mi, tp = 27.6·A^0.3·20^-0.3 = 8.691, tl = 0.41·L^-0.1 = 0.4300,
+            ' K = tl·tp = 3.737, n = 1/tl = 2.326.
+            Bacino(1).SezioniChiusura(1).PendenzaBacino = 0.2
+            f.CmpParametri.SelectedIndex = f.CmpParametri.Items.IndexOf("Nash")
+            Assert.Equal({"3.74", "2.33"}, {f.TXTK.Text, f.TXTN.Text})
         Finally
             hydrologicrisk.My.MyProject.Forms.MDIForm1.ClosableTabControl1.CloseForm(f)
         End Try
@@ -571,8 +578,13 @@ Public Class CalculationJobsTests
         Try
             Fd.Redraw1()
             Assert.Equal(senza + 3, conta())
+            ' Smoothed, each outline of 2 sections (5 points) is drawn through 50 points of a B-spline.
+            Setup_Renamed.AreeEsondateSpline = 1
+            Fd.Redraw1()
+            Dim campoX = GetType(Geostru.xDirectCad.GeoStruCad.Objects.GCadPoligon).GetField("X", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            Assert.Equal(3, Fd.P.ActiveDocument.GetObjectList().OfType(Of Geostru.xDirectCad.GeoStruCad.Objects.GCadPoligon)().Count(Function(p) campoX.GetValue(p).Length = 50))
         Finally
-            Setup_Renamed.EsondazioneVisibile = 0
+            Setup_Renamed.EsondazioneVisibile = 0 : Setup_Renamed.AreeEsondateSpline = 0
         End Try
         Esegui(5320)
         Try

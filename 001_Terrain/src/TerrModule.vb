@@ -4,7 +4,7 @@ Option Explicit On
 Imports System.Runtime.InteropServices
 Imports Dormeto.Terrain
 
-Module TerrModule
+Public Module TerrModule
     Public Const KEY_REG As String = "TERRAIN"
     ''' <summary>
     ''' First word of the text files that list unconnected faces, as QuadMesh.SaveToTXT writes it.

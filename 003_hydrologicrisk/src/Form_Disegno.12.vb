@@ -138,12 +138,27 @@ Partial Class Form_Disegno
                     _DrawBezier = True
                 End If
                 If _DrawBezier Then
-                    dwPolyLineBase1(CAD, X, Y, B, System.Drawing.ColorTranslator.FromOle(color))
+                    Dim Xd() As Double = X, Yd() As Double = Y, Nd As Integer = B
+                    ' With the smooth-outline flag, outline and fill go through a B-spline of the
+                    ' points, sampled ten times as densely.
+                    If Setup_Renamed.AreeEsondateSpline = 1 Then
+                        Dim Pts(B - 1), Crv(10 * B - 1) As Terrain.TerrModule.XY
+                        For k As Integer = 1 To B
+                            Pts(k - 1).X = X(k) : Pts(k - 1).Y = Y(k)
+                        Next
+                        Terrain.TerrModule.B_Spline(Pts, 3, Crv)
+                        Nd = 10 * B
+                        ReDim Xd(Nd), Yd(Nd)
+                        For k As Integer = 1 To Nd
+                            Xd(k) = Crv(k - 1).X : Yd(k) = Crv(k - 1).Y
+                        Next
+                    End If
+                    dwPolyLineBase1(CAD, Xd, Yd, Nd, System.Drawing.ColorTranslator.FromOle(color))
 
                     ' The fill is drawn over the same points and colour as the outline, only when
                     ' the setup flag is 1.
                     If Setup_Renamed.EsondazioneFill = 1 Then
-                        Call dwPolyGonBase1(CAD, X, Y, B, ColorTranslator.FromOle(color), ColorTranslator.FromOle(color))
+                        Call dwPolyGonBase1(CAD, Xd, Yd, Nd, ColorTranslator.FromOle(color), ColorTranslator.FromOle(color))
                     End If
                 End If
 
