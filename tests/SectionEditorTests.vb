@@ -223,8 +223,9 @@ Public Class SectionEditorTests
 
     ' ---- 3. Flows (tab 2) ----
 
-    ' Computed and assigned discharges and the udometric value come from the section; without rain
-    ' data the rain-law warning shows and opens the rain-law form.
+    ' Computed and assigned discharges and the udometric value come from the section, in columns
+    ' beside the grids' scroll bars; without rain data the rain-law warning shows and opens the
+    ' rain-law form.
     <Fact>
     Public Sub FlowsAndTheRainLawWarning()
         Bacino(1).SezioniChiusura(1).QRazionale(2).QPiena = 12.5
@@ -234,6 +235,10 @@ Public Class SectionEditorTests
         ed.Frame1.SelectedIndex = 2
         Assert.Equal({"50", "12.5", "14", "9"}, {CStr(ed.FgQ(2, 1)), CStr(ed.FgQ(2, 2)), CStr(ed.FgQV(2, 2)), ed.TxtQmaxC.Text})
         Assert.True(ed.B_WarningLeggePioggia.Visible)
+        ' The flow columns, sized while the form loaded, end left of the grids' scroll bars.
+        For Each g In {ed.FgQ, ed.FgQV}
+            Assert.InRange(g.Cols(1).Width + g.Cols(2).Width, 1, g.Controls.OfType(Of VScrollBar)().Single(Function(v) v.Visible).Left)
+        Next
         Assert.False(ed.B_WarningVerificheIdrauliche.Enabled)
         Dim opened As String = Nothing
         Reply(Sub(d)
@@ -465,8 +470,8 @@ Public Class SectionEditorTests
         Assert.Contains("POLYLINE", IO.File.ReadAllText(file))
     End Sub
 
-    ' Print preview (1080) opens the preview of the section; close (1100) saves the section into the
-    ' basin and removes the tab; with fewer than two points the close asks, and No keeps the tab.
+    ' Print preview (1080) opens the preview of the section; close (1100) saves the section (its
+    ' river-bed description too) into the basin and removes the tab; with fewer than two points the close asks, and No keeps the tab.
     <Fact>
     Public Sub PrintPreviewAndClose()
         Dim preview As String = Nothing
@@ -480,9 +485,11 @@ Public Class SectionEditorTests
         Command(1100)
         Assert.Equal(2, mdi.ClosableTabControl1.TabCount)
         Rectangle("10", "2")
+        ed.TxtDescrizioneAlveo.Text = "Ghiaia"
         Command(1100)
         Assert.Equal(1, mdi.ClosableTabControl1.TabCount)
         Assert.Equal(8, UBound(Bacino(1).SezioniChiusura(1).Sezione.Coordinate))
+        Assert.Equal("Ghiaia", Bacino(1).SezioniChiusura(1).Sezione.DescrizioneAlveo)
     End Sub
 
     ' Command11 (debug builds only): the check of this section, saved first, in a report window.

@@ -371,6 +371,7 @@ Partial Friend Class Form_SezioniChiusura
             .Sezione.RaggioIdraulico = ValR(TxtCRI.Text)
             .Sezione.AltezzaAcqua = ValR(Text3.Text)
             .Sezione.NomeAutore = Lr(50602, "")
+            .Sezione.DescrizioneAlveo = TxtDescrizioneAlveo.Text
             .Sezione.Ks = ValR(_TxtV1_0.Text)
             .Sezione.PendenzaAlveo = ValR(_TxtV1_1.Text)
             .Sezione.MotoUniforme.Vm = ValR(_TxtV1_2.Text)

@@ -24,6 +24,8 @@ Namespace C1.Win.FlexGrid
         Private ReadOnly _text As New EditBox()
         Private ReadOnly _combo As New EditCombo()
         Private ReadOnly _vs As New VScrollBar(), _hs As New HScrollBar()
+        ' Whether each bar is to be shown; a bar's own Visible stays False until the grid is.
+        Private _vsOn, _hsOn As Boolean
         Private _dragging As Boolean
         Private _columnInfo As String = ""
 
@@ -193,7 +195,7 @@ Namespace C1.Win.FlexGrid
         End Property
         Public ReadOnly Property ScrollBarsVisible As ScrollBars
             Get
-                Return If(_vs.Visible, ScrollBars.Vertical, ScrollBars.None) Or If(_hs.Visible, ScrollBars.Horizontal, ScrollBars.None)
+                Return If(_vsOn, ScrollBars.Vertical, ScrollBars.None) Or If(_hsOn, ScrollBars.Horizontal, ScrollBars.None)
             End Get
         End Property
 #End Region
@@ -297,8 +299,8 @@ Namespace C1.Win.FlexGrid
         Friend Sub LayoutChanged()
             If Rows Is Nothing OrElse Cols Is Nothing Then Return
             For pass = 1 To 2
-                SetBar(_vs, Rows.Count, Rows.Fixed, AddressOf RowSize, AreaSize.Height, _topRow)
-                SetBar(_hs, Cols.Count, Cols.Fixed, AddressOf ColSize, AreaSize.Width, _leftCol)
+                _vsOn = SetBar(_vs, Rows.Count, Rows.Fixed, AddressOf RowSize, AreaSize.Height, _topRow)
+                _hsOn = SetBar(_hs, Cols.Count, Cols.Fixed, AddressOf ColSize, AreaSize.Width, _leftCol)
             Next
             _topRow = If(_vs.Visible, Math.Min(_topRow, _vs.Maximum - _vs.LargeChange + 1), Rows.Fixed)
             _leftCol = If(_hs.Visible, Math.Min(_leftCol, _hs.Maximum - _hs.LargeChange + 1), Cols.Fixed)
@@ -307,7 +309,7 @@ Namespace C1.Win.FlexGrid
             Invalidate()
         End Sub
 
-        Private Sub SetBar(bar As ScrollBar, count As Integer, fixedN As Integer, size As Func(Of Integer, Integer), room As Integer, first As Integer)
+        Private Function SetBar(bar As ScrollBar, count As Integer, fixedN As Integer, size As Func(Of Integer, Integer), room As Integer, first As Integer) As Boolean
             Dim fixedSum = 0, total = 0, fit = 0
             For i = 0 To count - 1
                 If i < fixedN Then fixedSum += size(i) Else total += size(i)
@@ -318,14 +320,15 @@ Namespace C1.Win.FlexGrid
                 If acc > avail Then Exit For
                 fit += 1
             Next
-            bar.Visible = total > avail AndAlso count > fixedN
-            If Not bar.Visible Then Return
+            SetBar = total > avail AndAlso count > fixedN
+            bar.Visible = SetBar
+            If Not SetBar Then Exit Function
             bar.Minimum = fixedN
             bar.Maximum = count - 1
             bar.LargeChange = Math.Max(1, fit)
             bar.SmallChange = 1
             bar.Value = Math.Max(fixedN, Math.Min(first, count - 1))
-        End Sub
+        End Function
 
         Private ReadOnly Property AreaSize As Size
             Get
