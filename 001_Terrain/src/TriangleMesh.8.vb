@@ -43,8 +43,8 @@ Partial Public Class TriangleMesh
     End Function
 
     ''' <summary>
-    ''' Removes triangle Index; the later ones move down by one with their properties. The vertices stay (Reindex or
-    ''' RemoveUnusedPoints drop the unused ones).
+    ''' Removes triangle Index; the later ones move down by one with their properties. The
+    ''' vertices stay (Reindex or RemoveUnusedPoints drop the unused ones).
     ''' </summary>
     Public Sub RemoveTriangle(ByRef Index As Integer)
         Dim i As Integer
