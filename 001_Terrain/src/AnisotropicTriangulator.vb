@@ -176,8 +176,8 @@ Imports System.Runtime.InteropServices
         b = (zB - zC) * (vIm(1).X - vIm(3).X) - (vIm(2).X - vIm(3).X) * (zA - zC)
         ' c is twice the signed XY area of the triangle, zero when the corners are collinear.
         c = (vIm(2).X - vIm(3).X) * (vIm(1).Y - vIm(3).Y) - (vIm(2).Y - vIm(3).Y) * (vIm(1).X - vIm(3).X)
-        d = zA - (a * (pc.X - vIm(1).X) + b * (pc.Y - vIm(1).Y))
-        z = TerrModule.Div(d, c)
+        d = a * (pc.X - vIm(1).X) + b * (pc.Y - vIm(1).Y)
+        z = zA - TerrModule.Div(d, c)
 
     End Sub
 
@@ -579,13 +579,13 @@ Imports System.Runtime.InteropServices
 
         ' v0 and v1 are ByRef, so the caller's variables are swapped too; both callers set the
         ' segments before calling.
-        If v1 < inputVertexNum Then
+        If v1 <= inputVertexNum Then
             t = v0
             v0 = v1
             v1 = t
         End If
 
-        If v0 < inputVertexNum Then
+        If v0 <= inputVertexNum Then
             '* /* v0 is a PSLG vertex; split the segment according to the
             '* /* isotropic rule */
             Transform(ETx, vertexArray(v0).X, vertexArray(v0).Y)
@@ -834,12 +834,14 @@ Imports System.Runtime.InteropServices
 
         Dim t, e, v0, v1, v As Integer
         Dim segmentChange As Boolean
+        Dim passStart As Integer
 
         LastErrorCode = Triangulator.cExitCodes.ecNoErrors
 
         Do
             segmentChange = False
             t = 0
+            passStart = vertexNum
 
             ' segmentNum is re-read on each test, so halves appended during this pass are handled
             ' in the same pass.
@@ -868,7 +870,8 @@ Imports System.Runtime.InteropServices
                 End If
             End While
 
-            If vertexNum = MaxVertex Then
+            ' A pass that changed segments without adding any vertex has hit the vertex limit.
+            If segmentChange And vertexNum = passStart Then
                 MsgBox("")
                 watertight = False
                 Exit Sub
@@ -1189,13 +1192,13 @@ Imports System.Runtime.InteropServices
     End Function
 
     ''' <summary>
-    ''' Returns 0 once the new count reaches MaxVertex; callers stop on 0.
+    ''' Returns 0 and adds nothing when the new count would reach MaxVertex; callers stop on 0.
     ''' </summary>
     Private Function NewVertex() As Integer
 
-        vertexNum = vertexNum + 1
-        ReDim Preserve vertexArray(vertexNum)
-        If vertexNum < MaxVertex Then
+        If vertexNum + 1 < MaxVertex Then
+            vertexNum = vertexNum + 1
+            ReDim Preserve vertexArray(vertexNum)
             NewVertex = vertexNum
         End If
     End Function
@@ -1251,7 +1254,7 @@ Imports System.Runtime.InteropServices
         Dim badTriangle As Integer
         Dim v As pMesh.vertex
 
-        Do While vertexNum < MaxVertex
+        Do While vertexNum + 1 < MaxVertex
 
             dist = 1.0E+30
             For t = 1 To triangleNum
@@ -1375,11 +1378,11 @@ Imports System.Runtime.InteropServices
                     ' 16 gives r = 3.
                     r = Math.Sqrt(Math.Sqrt(xsi * xsi + ys * ys)) + 1
                     rx = 1 / r
-                    Eigen(Dt1, xsi, ys, rx, r)
+                    Eigen(Dt1, (xsi), (ys), rx, r)
                 Case "INVRADIALSPRING"
                     r = Math.Sqrt(Math.Sqrt(xsi * xsi + ys * ys)) + 1
                     rx = 1 / r
-                    Eigen(Dt1, xsi, ys, r, rx)
+                    Eigen(Dt1, (xsi), (ys), r, rx)
                 Case "YDIRSPRING"
                     ' Isotropic scale. Example: scaled y = 0 gives 2.5, and y = 0.6 gives 1.
                     r = 1.0 / (Math.Abs(ys) + 0.4)
@@ -1482,7 +1485,7 @@ Imports System.Runtime.InteropServices
         '* /* the consecutive vertices v0, v1, and v2, and it has two segments  */
         '* /* (one incident upon v0 and one incident upon v2) adjoining it.     */
 
-        SegmentBoundedAngle = v1 < inputVertexNum And FindSegment(v0, v1) <> 0 And FindSegment(v1, v2) <> 0
+        SegmentBoundedAngle = v1 <= inputVertexNum And FindSegment(v0, v1) <> 0 And FindSegment(v1, v2) <> 0
     End Function
 
     Private Sub SetEdge(ByRef e As Integer, ByRef v0 As Integer, ByRef v1 As Integer, ByRef t0 As Integer, ByRef t1 As Integer)
@@ -1672,7 +1675,10 @@ Imports System.Runtime.InteropServices
 
         vertexArray = Nothing
         vertexNum = 0
-        MaxVertex = MaxVert
+        segmentArray = Nothing
+        segmentNum = 0
+        ' Input vertices are never limited; MaxVert applies from segment recovery on.
+        MaxVertex = Integer.MaxValue
         gradingFlag = Grading
 
         GenerateAs3D = Is3DTriangulation
@@ -1778,6 +1784,8 @@ Imports System.Runtime.InteropServices
                 SetVertex(vf, x, y, z)
             End If
         Next
+
+        MaxVertex = MaxVert
 
         If boundary Then
             cCon.Remove(cCon.Count)
