@@ -472,16 +472,22 @@ Partial Module Butterfly
     End Sub
 
     ''' <summary>
-    ''' Appends one corner holding only the vertex index. Every other field starts at its default,
-    ''' so topology must be rebuilt by mFindO before the next pass. An index of 0 means a midpoint
+    ''' Appends one corner holding the vertex index, with n, P and f set from its place in the
+    ''' triple. Every other field starts at its default, so o, L and R must be rebuilt by mFindO
+    ''' before the next pass. An index of 0 means a midpoint
     ''' or vertex was never assigned, and execution halts.
     ''' </summary>
     Private Sub GoSub_AddC(ByRef xy As Integer, ByRef nl As Integer, ByRef vNewCorners() As wLink)
 
+        Dim k As Integer
         If xy = 0 Then Stop
         nl += 1
         ReDim Preserve vNewCorners(nl)
         vNewCorners(nl).v = xy
+        k = (nl - 1) Mod 3
+        vNewCorners(nl).n = If(k = 2, nl - 2, nl + 1)
+        vNewCorners(nl).P = If(k = 0, nl + 2, nl - 1)
+        vNewCorners(nl).f = True
 
     End Sub
 
