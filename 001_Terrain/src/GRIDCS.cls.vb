@@ -109,12 +109,16 @@ Friend Class cCubicSurface
         Dim j As Integer
         Dim ki As Integer
         Dim kj As Integer
+        Dim TI As Integer
+        Dim TJ As Integer
 
 
         NI = SPS_NI
         NJ = SPS_NJ
         RESOLUTIONI = SPS_RESOLUTIONI
         RESOLUTIONJ = SPS_RESOLUTIONJ
+        TI = Math.Min(3, NI + 1)
+        TJ = Math.Min(3, NJ + 1)
 
         ReDim P(NI + 1, NJ + 1)
         ReDim UI(NI + 3 + 1)
@@ -134,13 +138,13 @@ Friend Class cCubicSurface
 
         NKNTJ = RESOLUTIONI - 1
         NKNTI = RESOLUTIONJ - 1
-        ' The parameter advances from 0 to the top knot NI-1 over RESOLUTIONI-1 steps. Example NI
+        ' The parameter advances from 0 to the top knot NI-TI+2 over RESOLUTIONI-1 steps. Example NI
         ' = 4, RESOLUTIONI = 7 gives a step of 0.5.
-        SOSTA = (NI - 3 + 2) / NKNTJ
-        GALOP = (NJ - 3 + 2) / NKNTI
+        SOSTA = (NI - TI + 2) / NKNTJ
+        GALOP = (NJ - TJ + 2) / NKNTI
 
-        SpLineKnots(UI, NI, 3)
-        SpLineKnots(UJ, NJ, 3)
+        SpLineKnots(UI, NI, TI)
+        SpLineKnots(UJ, NJ, TJ)
 
         n = 1
         GoSub_SendET(n)
@@ -155,9 +159,9 @@ Friend Class cCubicSurface
                 S(I, j).Z = 0
                 For ki = 0 To NI Step 1
                     For kj = 0 To NJ Step 1
-                        n = 3
+                        n = TI
                         Dim si As Double = SPLineBlend(ki, n, UI, ni1)
-                        n = 3
+                        n = TJ
                         Dim sj As Double = SPLineBlend(kj, n, UJ, nj1)
                         S(I, j).X = S(I, j).X + P(ki, kj).X * si * sj
                         S(I, j).Y = S(I, j).Y + P(ki, kj).Y * si * sj
@@ -181,7 +185,7 @@ Friend Class cCubicSurface
             S(I, RESOLUTIONJ - 1).Y = 0
             S(I, RESOLUTIONJ - 1).Z = 0
             For ki = 0 To NI Step 1
-                n = 3
+                n = TI
                 Dim si As Double = SPLineBlend(ki, n, UI, ni1)
                 S(I, RESOLUTIONJ - 1).X = S(I, RESOLUTIONJ - 1).X + P(ki, NJ).X * si
                 S(I, RESOLUTIONJ - 1).Y = S(I, RESOLUTIONJ - 1).Y + P(ki, NJ).Y * si
@@ -202,7 +206,7 @@ Friend Class cCubicSurface
             S(RESOLUTIONI - 1, j).Y = 0
             S(RESOLUTIONI - 1, j).Z = 0
             For kj = 0 To NJ Step 1
-                n = 3
+                n = TJ
                 Dim sj As Double = SPLineBlend(kj, n, UJ, nj1)
                 S(RESOLUTIONI - 1, j).X = S(RESOLUTIONI - 1, j).X + P(NI, kj).X * sj
                 S(RESOLUTIONI - 1, j).Y = S(RESOLUTIONI - 1, j).Y + P(NI, kj).Y * sj
