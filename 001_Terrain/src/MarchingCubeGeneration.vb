@@ -17,6 +17,7 @@ Module MarchingCubeGeneration
     End Structure
     Public Triangles(400000) As MC_Triangle
     Public NumberOfTriangles As Integer
+    Private CapacityFull As Boolean
     ''' <summary>
     ''' Strictly greater, so a value equal to Limit counts as below the surface.
     ''' </summary>
@@ -114,6 +115,7 @@ Module MarchingCubeGeneration
         grid.Initialize()
         If TopologyReadFromFile = False Then Call ReadMarchingTopology(TrinagleTopology, EdgeTopology) : TopologyReadFromFile = True
         NumberOfTriangles = 0
+        CapacityFull = False
 
         ' Each cube also reads index+1, so the loops stop one short of each count.
         For i = 1 To VoxelDescription(1) - 1
@@ -166,11 +168,15 @@ NextCube:
     Public Sub SetTriangle(ByRef NumberOfTriangles As Integer, ByRef Triangles() As MC_Triangle, ByRef b1 As Short, ByRef b2 As Short, ByRef b3 As Short, ByRef Pruseciky() As Coord)
         ' The count is raised before storing, so triangles start at slot 1 and the 400000 cap
         ' matches the array's upper bound.
-        NumberOfTriangles = NumberOfTriangles + 1
-        If NumberOfTriangles > 400000 Then
-            MsgBox("Maximum capacity of triangles")
-            Stop
+        If NumberOfTriangles >= 400000 Then
+            If Not CapacityFull Then
+                CapacityFull = True
+                MsgBox("Maximum capacity of triangles")
+                Stop
+            End If
+            Exit Sub
         End If
+        NumberOfTriangles = NumberOfTriangles + 1
         Triangles(NumberOfTriangles).Initialize()
         Triangles(NumberOfTriangles).P(0) = Pruseciky(b1)
         Triangles(NumberOfTriangles).P(1) = Pruseciky(b2)
