@@ -281,6 +281,8 @@ Public Class SolidMesh
                             Call ms.Initialise(ptIn, Borders)
                             um = ms.GetTriangleMesh()
                             If ms.LastErrorCode <> Triangulator.cExitCodes.ecNoErrors Then
+                                LastErrorCode = ms.LastErrorCode
+                                Continue For
                             End If
                         Else
                             AniTri = New AnisotropicTriangulator
