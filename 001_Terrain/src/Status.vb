@@ -41,7 +41,7 @@ Public Class Status
                     End If
                 End If
 
-                dTime = Timer + Delay
+                dTime = Timer
             End If
         End If
     End Sub
