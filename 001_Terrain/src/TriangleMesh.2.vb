@@ -7,22 +7,22 @@ Partial Public Class TriangleMesh
     Public Sub SaveToBinary(ByRef File As String)
         Dim I As Integer, Tmp() As TriMin
         Dim FF As Integer
+        If TriangleCount > 0 Then
+            ' When the first triangle has all three vertex indices at 0, the triangles carry no
+            ' vertex references, so nothing is written and ecMissingData is set. This check runs
+            ' before any earlier file at this path is deleted, so that file is kept.
+            If Tr(1).A.t = 0 And Tr(1).b.t = 0 And Tr(1).C.t = 0 Then
+                LastErrorCode = Triangulator.cExitCodes.ecMissingData
+                Exit Sub
+            End If
+        End If
+
         On Error Resume Next
         ' Opening an existing file in Binary mode does not shorten it, so the old file is deleted
         ' first; otherwise a smaller save would leave stale bytes at the end. A missing or locked
         ' file is ignored here.
         If (FileExists(File)) Then Kill(File)
         On Error GoTo 0
-
-        If TriangleCount > 0 Then
-            ' When the first triangle has all three vertex indices at 0, the triangles carry no
-            ' vertex references, so nothing is written and ecMissingData is set. By this point any
-            ' earlier file at this path has already been deleted.
-            If Tr(1).A.t = 0 And Tr(1).b.t = 0 And Tr(1).C.t = 0 Then
-                LastErrorCode = Triangulator.cExitCodes.ecMissingData
-                Exit Sub
-            End If
-        End If
         FF = FreeFile()
         FileOpen(FF, File, OpenMode.Binary)
         ' The reader must take these fields back in exactly this order and with the same types,
@@ -229,8 +229,8 @@ Partial Public Class TriangleMesh
             ' along an edge still go on to the full test.
             If Not (b2.Min.X > B1.Max.X Or b2.max.x < B1.Min.X Or b2.min.y > B1.Max.Y Or b2.max.y < B1.Min.Y) Then
                 'I triangoli sono "incrociati"
-                For i2 = 0 To 3
-                    For i3 = 0 To 3
+                For i2 = 0 To 2
+                    For i3 = 0 To 2
                         ' Exit For counts each point at most once, even if it matches more than
                         ' one point of the other outline.
                         If Equal(p21(i2), p22(i3), False) Then Ud += 1 : Exit For
@@ -244,6 +244,7 @@ Partial Public Class TriangleMesh
                         GoSub_AddLinea(RetPL, P0, P3, Retl)
                     Next i2
                     P0 = p21(2) : P3 = p21(0) : GoSub_AddLinea(RetPL, P0, P3, Retl)
+                    RetPlist = Retl
                     Exit Sub
                 End If
                 ' First pass: the edges of the given triangle are clipped against face TriIdx, and
