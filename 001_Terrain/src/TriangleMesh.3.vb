@@ -704,11 +704,11 @@ Prossimo:
         PrintLine(h)
 
         s = "Shape {"
-        s = s & " geometry  IndexedFaceSet {   # object defn.:" & FN
-        s = s & "         coord Coordinate {   # list for point definition"
-        s = s & "          point ["
-        s = s & "            ( "
-        s = s & "            ),"
+        s = s & vbCrLf & " geometry  IndexedFaceSet {   # object defn.:" & FN
+        s = s & vbCrLf & "         coord Coordinate {   # list for point definition"
+        s = s & vbCrLf & "          point ["
+        s = s & vbCrLf & "            ( "
+        s = s & vbCrLf & "            ),"
 
         PrintLine(h, s)
 
@@ -733,7 +733,7 @@ Prossimo:
 
             ' Indices are 1-based here and 0-based in VRML. Writing B, A, C reverses each face's
             ' winding against the stored order.
-            s = CStr(ii(2) - 1) & ", " & CStr(ii(1) - 1) & ", " & CStr(ii(3) - 1) & ","
+            s = CStr(ii(2) - 1) & ", " & CStr(ii(1) - 1) & ", " & CStr(ii(3) - 1) & ", -1,"
             PrintLine(h, s)
         Next
 
