@@ -472,7 +472,7 @@ Partial Public Class TriangleMesh
         prec = 1
         ' Coordinates are rounded to one decimal before the trapezoid sum.
         u.X = Math.Round(u.X, prec) : u.Y = Math.Round(u.Y, prec) : u.z = Math.Round(u.z, prec)
-        xb = Math.Round(xb, prec) : yb = Math.Round(yb, prec) : zb = Math.Round(zb, prec)
+        xb = Math.Round(t.b.X, prec) : yb = Math.Round(t.b.Y, prec) : zb = Math.Round(t.b.z, prec)
         w.X = Math.Round(w.X, prec) : w.Y = Math.Round(w.Y, prec) : w.z = Math.Round(w.z, prec)
         area = area + (u.Y + yb) * (u.X - xb) / 2.0
         area = area + (yb + w.Y) * (xb - w.X) / 2.0
