@@ -302,6 +302,7 @@ Public Class Triangulator
 
         '' Open input WRL VRML 1.0 file.
         fnumb = FreeFile()
+        Try
         FileOpen(fnumb, file_wrl, OpenMode.Input)
 
         '' Read in datas to valid portion of "IndexedFaceSet" object.
@@ -525,6 +526,11 @@ iniziolettura2:
 NoDataHandler:
         FileClose(fnumb)
         MsgBox(ad.bw(19640))
+
+        Catch
+            FileClose(fnumb)
+            Throw
+        End Try
 
     End Function
 
@@ -1396,6 +1402,7 @@ NoDataHandler:
                 If sistema_vincolo(vincoli((i * 2) - 1), vincoli(i * 2), Edg, ntri, punti_tr) = -1 Then
                     LastErrorCode = cExitCodes.ecWrongConstraints
                 End If
+                ntri = UBound(Edg)
 
             Next i
 
