@@ -457,6 +457,18 @@ EndProc:
                     PL.Tag = i
 
                     idx = 1
+                    For ii = 1 To Neigh
+                        t = 0
+                        For CIdx = 1 To Neigh
+                            If CIdx <> ii Then
+                                If ComparePoint(rM(CIdx).v2, rM(ii).v1) = True Then t = 1
+                            End If
+                        Next CIdx
+                        If t = 0 Then
+                            idx = ii
+                            Exit For
+                        End If
+                    Next ii
                     Do
 
                         t = 0
