@@ -140,10 +140,13 @@ Module ModKriging
                     If Len(Value) > 2 Then
                         FF = FreeFile()
                         FileOpen(FF, CStr(Value), OpenMode.Binary)
-                        ' The file must hold a ParType record written with FilePut of this same
-                        ' structure. Otherwise the fields are misread.
-                        FileGet(FF, Par)
-                        FileClose(FF)
+                        Try
+                            ' The file must hold a ParType record written with FilePut of this same
+                            ' structure. Otherwise the fields are misread.
+                            FileGet(FF, Par)
+                        Finally
+                            FileClose(FF)
+                        End Try
                     End If
                 Case Triangulator.cKrigingConstants.KG_xCells
                     .xCells = CInt(Value)
@@ -435,6 +438,10 @@ Module ModKriging
         '
         ReDim Preserve xd(ND)
         ReDim Preserve yd(ND)
+        If ND >= 1 Then
+            xd(0) = xd(1)
+            yd(0) = yd(1)
+        End If
         A = DMINVAL(xd)
         b = DMAXVAL(xd)
         C = DMINVAL(yd)
@@ -743,6 +750,7 @@ Module ModKriging
         If ND > MAXDAT Then
             If iDbg > 0 Then PrintLine(VER, "ERROR TOO MANY DATA POINTS")
             IER = 1
+            If iDbg > 0 Then FileClose(VER)
             Exit Sub
         End If
 
@@ -754,12 +762,14 @@ Module ModKriging
         If Par.ndmax > MAXSAM Then
             If iDbg > 0 Then PrintLine(VER, "ERROR TOO MANY DATA POINTS")
             IER = 2
+            If iDbg > 0 Then FileClose(VER)
             Exit Sub
         End If
         '
         If Par.Nst > 4 Then
             If iDbg > 0 Then PrintLine(VER, "ERROR TOO MANY STRUCTURES")
             IER = 3
+            If iDbg > 0 Then FileClose(VER)
             Exit Sub
         End If
 
@@ -780,6 +790,7 @@ Module ModKriging
                 If Par.It(I) = 4 AndAlso (Par.aa(I) < 0.0 Or Par.aa(I) > 2.0) Then
                     If iDbg > 0 Then PrintLine(VER, "Power variogram with illegal power")
                     IER = 4
+                    If iDbg > 0 Then FileClose(VER)
                     Exit Sub
                 End If
             Next I
@@ -849,6 +860,7 @@ Module ModKriging
                 PrintLine(VER, "Program stopping.")
             End If
             IER = 5
+            If iDbg > 0 Then FileClose(VER)
             Exit Sub
         End If
         ' If nxdis or nydis is 0, NDB is 0 and no points are generated. The NDB <= 1 branches then
