@@ -4,17 +4,17 @@ Module pMesh
     Public Const VERYLARGE As Double = 1.0E+20
 
     ''' <summary>
-    ''' For negative d, -Int(1 - d) rounds down: -2.5 gives -Int(3.5) = -3. Values that round to
-    ''' zero, such as -0.3, are returned unchanged.
+    ''' For negative d, Int(d) rounds down: -2.5 gives Int(-2.5) = -3. Values that round to
+    ''' zero, such as -0.3, give -1.
     ''' </summary>
     Public Function Floor(ByRef d As Double) As Double
 
         If d >= 0 Then
             Floor = Int(d)
         ElseIf Math.Round(d) = 0.0 Then
-            Floor = d
+            Floor = Int(d)
         Else
-            Floor = -Int(1.0 - d)
+            Floor = Int(d)
         End If
 
     End Function
