@@ -20,6 +20,12 @@ Imports System.Runtime.InteropServices
     Private Shared blueBrush As SolidBrush = New SolidBrush(Color.Blue)
     Private Shared bluePen As Pen = New Pen(Color.Blue, 1.0F)
 
+    Private Shared Sub RilasciaFont()
+        For Each f As Font In New Font() {fn, fni, fp, fpi, fs, fsp}
+            If f IsNot Nothing Then f.Dispose()
+        Next
+    End Sub
+
 
     Public Shared Sub DrawGumbel(g As Graphics, s As Size, newTcev As Tcev)
         ' Must come before reading fn.Size, because this call creates and sizes the fonts used
@@ -125,8 +131,8 @@ Imports System.Runtime.InteropServices
     ''' <summary>
     ''' Shrinks both font sizes by 0.1 pt per pass, starting from 12/9, until the estimated width
     ''' fits s.Width. Sizes never grow, and a width that fits at 12pt takes one pass. The subscript
-    ''' size reaches zero after 90 passes, so a width too narrow for that makes the Font constructor
-    ''' reject the size.
+    ''' size reaches zero after 90 passes, so for a width too narrow for that the loop stops at the
+    ''' last positive size.
     ''' </summary>
     Private Shared Sub CalcoloGumbel(g As Graphics, s As Size, newTcev As Tcev)
         Dim x As Integer
@@ -137,6 +143,7 @@ Imports System.Runtime.InteropServices
         Do
             'reimposto la coordinata x
             x = 2
+            RilasciaFont()
             fn = New Font(FontFamily.GenericSansSerif, sy, FontStyle.Regular)
             fni = New Font(FontFamily.GenericSansSerif, sy, FontStyle.Italic)
             fp = New Font(FontFamily.GenericSansSerif, ssub, FontStyle.Regular)
@@ -197,7 +204,7 @@ Imports System.Runtime.InteropServices
                 sy += riduzione
                 ssub += riduzione
             End If
-        Loop While x > s.Width
+        Loop While x > s.Width AndAlso ssub > 0
     End Sub
 
     ''' <summary>
@@ -319,6 +326,7 @@ Imports System.Runtime.InteropServices
         Dim riduzione As Single = -0.1
         Do
             'reimposto la coordinata x
+            RilasciaFont()
             fn = New Font(FontFamily.GenericSansSerif, sy, FontStyle.Regular)
             fni = New Font(FontFamily.GenericSansSerif, sy, FontStyle.Italic)
             fp = New Font(FontFamily.GenericSansSerif, ssub, FontStyle.Regular)
@@ -371,7 +379,7 @@ Imports System.Runtime.InteropServices
                 sy += riduzione
                 ssub += riduzione
             End If
-        Loop While x > s.Width
+        Loop While x > s.Width AndAlso ssub > 0
     End Sub
 
     ''' <summary>
@@ -423,7 +431,7 @@ Imports System.Runtime.InteropServices
             x += CInt(szp.Width / 2)
         Else
             ' valore 
-            sz = g.MeasureString(newTcev.L1.ToString("0.00"), fn)
+            sz = g.MeasureString("-" + newTcev.L1.ToString("0.00"), fn)
             g.DrawString("-" + newTcev.L1.ToString("0.00"), fn, blueBrush, x, y - sz.Height)
             x += CInt(sz.Width)
         End If
@@ -485,7 +493,7 @@ Imports System.Runtime.InteropServices
             x += CInt(szp.Width / 2)
         Else
             ' valore 
-            sz = g.MeasureString(newTcev.L2.ToString("0.00"), fn)
+            sz = g.MeasureString("-" + newTcev.L2.ToString("0.00"), fn)
             g.DrawString("-" + newTcev.L2.ToString("0.00"), fn, blueBrush, x, y - sz.Height)
             x += CInt(sz.Width)
         End If
@@ -553,6 +561,7 @@ Imports System.Runtime.InteropServices
         Do
             'reimposto la coordinata x
             x = 2
+            RilasciaFont()
             fn = New Font(FontFamily.GenericSansSerif, sy, FontStyle.Regular)
             fni = New Font(FontFamily.GenericSansSerif, sy, FontStyle.Italic)
             fp = New Font(FontFamily.GenericSansSerif, ssub, FontStyle.Regular)
@@ -582,7 +591,7 @@ Imports System.Runtime.InteropServices
                 szp = g.MeasureString("1", fp)
                 x += CInt(szp.Width / 2)
             Else
-                sz = g.MeasureString(newTcev.L1.ToString("0.00"), fn)
+                sz = g.MeasureString("-" + newTcev.L1.ToString("0.00"), fn)
                 x += CInt(sz.Width)
             End If
             ' exp
@@ -612,7 +621,7 @@ Imports System.Runtime.InteropServices
                 szp = g.MeasureString("2", fp)
                 x += CInt(szp.Width / 2)
             Else
-                sz = g.MeasureString(newTcev.L2.ToString("0.00"), fn)
+                sz = g.MeasureString("-" + newTcev.L2.ToString("0.00"), fn)
                 x += CInt(sz.Width)
             End If
             ' exp
@@ -640,6 +649,6 @@ Imports System.Runtime.InteropServices
                 sy += riduzione
                 ssub += riduzione
             End If
-        Loop While x > s.Width
+        Loop While x > s.Width AndAlso ssub > 0
     End Sub    
 End Class
