@@ -199,6 +199,8 @@ Imports TCEV.Enums
             ' The standardized cubes add to about 0.972, and multiplying by 3/(2*1) gives about
             ' 1.46.
             _coeffAsimmetria = n / ((n - 1) * (n - 2)) * somma
+        Else
+            _coeffAsimmetria = Double.NaN
         End If
 
     End Sub
