@@ -1264,6 +1264,8 @@ Public Class Tcev
         Dim SomaN3 As Double = 0
         Dim SomaX2 As Double = 0
         Dim SomaN4 As Double = 0
+        Dim SomaN2 As Double = 0
+        Dim SomaD2 As Double = 0
         Dim delta As Double
 
         'Aggrego le funzioni
@@ -1277,6 +1279,8 @@ Public Class Tcev
             SomaN3 += (1 - xi / _T1) * Math.Exp(-xi / _T1) / delta
             SomaX2 += xi * Math.Exp(-xi / _T2)
             SomaN4 += (1 - xi / _T2) * Math.Exp(-xi / _T2) / delta
+            SomaN2 += Math.Exp(-xi / _T2) / delta
+            SomaD2 += Math.Exp(-xi / _T2)
         Next
 
         'Equazione rispetto a L1
@@ -1285,10 +1289,12 @@ Public Class Tcev
         Dim errore2 As Double = -_L1 / _T1 ^ 2 * (SomaX1 + SomaN3)
         'Equazione rispetto a T2
         Dim errore3 As Double = -_L2 / _T2 ^ 2 * (SomaX2 + SomaN4)
+        'Equazione rispetto a L2
+        Dim errore4 As Double = 1 / _T2 * SomaN2 - SomaD2
 
         ' Returns the largest absolute residual of the likelihood equations checked here. The loop
         ' stops when it drops below approx.
-        Return Math.Max(Math.Max(Math.Abs(errore1), Math.Abs(errore1)), Math.Max(Math.Abs(errore2), Math.Abs(errore3)))
+        Return Math.Max(Math.Max(Math.Abs(errore1), Math.Abs(errore4)), Math.Max(Math.Abs(errore2), Math.Abs(errore3)))
     End Function
 
 #End Region 'Stime modello TCEV
