@@ -325,7 +325,7 @@ Partial Class Avanzamento
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.Controls.Add(Me.TableLayoutPanel1)
-        Me.HelpProvider1.SetHelpKeyword(Me, "statoelaborazione.hml")
+        Me.HelpProvider1.SetHelpKeyword(Me, "statoelaborazione.htm")
         Me.HelpProvider1.SetHelpNavigator(Me, System.Windows.Forms.HelpNavigator.Topic)
         Me.Name = "Avanzamento"
         Me.HelpProvider1.SetShowHelp(Me, True)
