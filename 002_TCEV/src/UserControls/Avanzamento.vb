@@ -118,8 +118,9 @@ Public Class Avanzamento
 
     Private Sub SettingsButton_Click(sender As Object, e As EventArgs) Handles SettingsButton.Click
 
-        Dim settings As New Dialogs.Settings()
-        settings.ShowDialog(Me)
+        Using settings As New Dialogs.Settings()
+            settings.ShowDialog(Me)
+        End Using
 
     End Sub
 
