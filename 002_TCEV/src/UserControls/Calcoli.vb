@@ -128,7 +128,7 @@ Public Class Calcoli
         If e.Control Then
             If e.KeyCode = Keys.C Then
                 '--> copia testo selezionato
-                My.Computer.Clipboard.SetText(CType(sender, TextBox).SelectedText)
+                If CType(sender, TextBox).SelectedText <> "" Then My.Computer.Clipboard.SetText(CType(sender, TextBox).SelectedText)
             ElseIf e.KeyCode = Keys.V Then
                 '--> incolla testo
                 If My.Computer.Clipboard.ContainsText Then

@@ -409,7 +409,7 @@ Public Class TcevUser
       L2DirettaTextBox.KeyDown, AlfaDirettaTextBox.KeyDown, EpsilonDirettaTextBox.KeyDown, TsDirettaTextBox.KeyDown
       If e.Control Then
          If e.KeyCode = Keys.C Then
-            My.Computer.Clipboard.SetText(CType(sender, TextBox).SelectedText)
+            If CType(sender, TextBox).SelectedText <> "" Then My.Computer.Clipboard.SetText(CType(sender, TextBox).SelectedText)
          ElseIf e.KeyCode = Keys.V Then
             If My.Computer.Clipboard.ContainsText() Then
                ' Pasted text does not go through the KeyPress filter. Invalid characters are
