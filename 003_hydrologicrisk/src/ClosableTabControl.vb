@@ -182,12 +182,12 @@ Public Class ClosableTabControl
         If Me.TabPages(index).Controls.Count > 0 Then
             f = Me.TabPages(index).Controls(0)
         End If
-        f.Close()
+        If f IsNot Nothing Then f.Close()
 
         'if the form is not closed, exit the method
         'I have not been able to figure out how or if there is a way to cancel form.Close()
         'I use this method:
-        If f.IsHandleCreated Then
+        If f IsNot Nothing AndAlso f.IsHandleCreated Then
             Exit Sub
         End If
         ' Raised before removal so handlers can still read the page.
