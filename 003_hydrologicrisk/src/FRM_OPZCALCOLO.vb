@@ -27,7 +27,7 @@ Friend Class FRM_OPZCALCOLO
 			ii = UBound(Bacino(1).DatiGen.tr)
 			For i = 1 To ii
 				Bacino(1).DatiGen.OpzMp.HIV(i) = ValR(FGCV.Item(i, 3))
-				' Hmax_V and Hmax_M stay 0 when fewer than two closing sections exist, so any
+				' Hmax_V and Hmax_M stay 0 when no closing section exists, so any
 				' positive height is rejected then.
 				If Bacino(1).DatiGen.OpzMp.HIV(i) > Hmax_V Then
 					MsgBox(Lr(50418, "") & aq.gk(27820) & i & aq.gk(27593) & Lr(50419, ""), MsgBoxStyle.Information, Nothing)
@@ -81,7 +81,7 @@ Friend Class FRM_OPZCALCOLO
 		Call Load_Grid()
 		Dim imax As Object = UBound(Bacino(1).SezioniChiusura)
 		Dim Info As String
-		If imax < 2 Then
+		If imax < 1 Then
 			Info = Lr(50516, "")
 		Else
 			' Height is the section's vertical extent, e.g. Max.Y 12.5 and Min.Y 10.0 give 2.5.
