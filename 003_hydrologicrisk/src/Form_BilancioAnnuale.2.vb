@@ -41,7 +41,7 @@ Partial Friend Class Form_BilancioAnnuale
 			'UPGRADE_WARNING: Couldn't resolve default property of object Bacino().DatiGen.Temperatura_Media_Annua. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
             Bacino(1).DatiGen.Temperatura_Media_Annua = ValR(_Text1_4.Text)
             'UPGRADE_WARNING: Couldn't resolve default property of object Bacino().DatiGen.Pioggia_Media_Annua. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
-            Bacino(1).DatiGen.Pioggia_Media_Annua = Val(_Text1_0.Text)
+            Bacino(1).DatiGen.Pioggia_Media_Annua = ValR(_Text1_0.Text)
             'UPGRADE_WARNING: Couldn't resolve default property of object Bacino().DatiGen.UbicazioneBacino. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
             Bacino(1).DatiGen.UbicazioneBacino = Combo1.SelectedIndex
 			

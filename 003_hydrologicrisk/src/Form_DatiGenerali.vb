@@ -34,7 +34,7 @@ Partial Friend Class Form_DatiGenerali
 			.Giorni_Piovosi = CShort(Val(_Text1_8.Text))
             .Pioggia_critica_24h = CShort(ValR(_Text1_9.Text))
             .Temperatura_Media_Annua = ValR(_Text1_4.Text)
-            .Pioggia_Media_Annua = CShort(Val(_Text1_0.Text))
+            .Pioggia_Media_Annua = CShort(ValR(_Text1_0.Text))
 			.UbicazioneBacino = CByte(Combo1.SelectedIndex)
             Bacino(1).SezioniChiusura(0).Nome = Trim(_Text1_2.Text)
 
