@@ -7,12 +7,27 @@ Public Class Form_CalibraRaster
 
     Public Property Operazione As Operazioni = Operazioni.IMPORTA
 
+    Private Inizializzato As Boolean = False
+
     Private Sub Form_CalibraRaster_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Call Utility.TranslateForm(Me)
     End Sub
 
+    Private Sub Form_CalibraRaster_VisibleChanged(sender As Object, e As EventArgs) Handles MyBase.VisibleChanged
+        If Not Me.Visible Then Me.Inizializzato = False
+    End Sub
+
+    Private Sub ImpostaImmagine(ByVal Percorso As String)
+        Dim Precedente As Image = Me.PictureBox1.BackgroundImage
+        Me.PictureBox1.BackgroundImage = Image.FromFile(Percorso)
+        If Precedente IsNot Nothing Then Precedente.Dispose()
+    End Sub
+
     Private Sub Form_CalibraRaster_Activated(sender As Object, e As EventArgs) Handles MyBase.Activated
-        ' Recomputed on every activation from the shared raster's Action, so a value set here or
+        If Me.Inizializzato Then Return
+        Me.Inizializzato = True
+
+        ' Recomputed each time the form is shown from the shared raster's Action, so a value set here or
         ' by Cancel does not carry over; Action 1 means import.
         Me.Operazione = If(Module_Grafica.Raster_Renamed.Action = 1, Operazioni.IMPORTA, Operazioni.CALIBRA)
 
@@ -31,7 +46,7 @@ Public Class Form_CalibraRaster
 
                 End If
 
-                Me.PictureBox1.BackgroundImage = Image.FromFile(Me.TB_Path.Text)
+                Call ImpostaImmagine(Me.TB_Path.Text)
 
             Case Else
 
@@ -44,7 +59,7 @@ Public Class Form_CalibraRaster
             win.Filter = aq.gk(30599)
 
             If win.ShowDialog = Windows.Forms.DialogResult.OK Then
-                Me.PictureBox1.BackgroundImage = Image.FromFile(win.FileName)
+                Call ImpostaImmagine(win.FileName)
                 Me.TB_Path.Text = win.FileName
             End If
         End Using
@@ -79,8 +94,10 @@ Public Class Form_CalibraRaster
             Case Operazioni.CALIBRA
                 Module_Grafica.Raster_Renamed.Xo = Module_Pub.ValR(Me.TB_x.Text)
                 Module_Grafica.Raster_Renamed.Yo = Module_Pub.ValR(Me.TB_y.Text)
-                Module_Grafica.Raster_Renamed.Lr = Me.PictureBox1.BackgroundImage.Width / ScalaFactor
-                Module_Grafica.Raster_Renamed.Hr = Me.PictureBox1.BackgroundImage.Height / ScalaFactor
+                If Me.PictureBox1.BackgroundImage IsNot Nothing Then
+                    Module_Grafica.Raster_Renamed.Lr = Me.PictureBox1.BackgroundImage.Width / ScalaFactor
+                    Module_Grafica.Raster_Renamed.Hr = Me.PictureBox1.BackgroundImage.Height / ScalaFactor
+                End If
                 Module_Grafica.Raster_Renamed.File = Me.TB_Path.Text
             Case Else
 
