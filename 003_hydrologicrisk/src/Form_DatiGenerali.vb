@@ -40,6 +40,7 @@ Partial Friend Class Form_DatiGenerali
 
             ' The return-period list ends at the first row whose XTR is zero, blank or non-numeric
             ' (Val gives 0), so rows below a gap are not saved.
+            Num_Tr = Fg2.Rows.Count - 1
             For j = 1 To Fg2.Rows.Count - 1
                 If Val(Fg2.Item(j, 2)) = 0 Then
                     Num_Tr = j - 1
@@ -286,7 +287,8 @@ Partial Friend Class Form_DatiGenerali
 				' With more than one column selected, Delete moves the rows below the selection up
 				' by its height. Otherwise it clears just the current cell.
 				If Fg2.ColSel <> Fg2.Col Then        'se ho più colonne selezionate
-                    For i = 1 To Fg2.Rows.Count Step 1
+                    Selezione = Fg2.Rows.Count - 1
+                    For i = 1 To Fg2.Rows.Count - 1 Step 1
                         If Fg2.Item(i, 1) = "" Then
                             Selezione = i - 1
 							Exit For
@@ -295,7 +297,11 @@ Partial Friend Class Form_DatiGenerali
                     NumRighe = Fg2.RowSel - Fg2.Row + 1
                     For i = Fg2.Row To Selezione Step 1
                         For j = 1 To Fg2.Cols.Count - 1 Step 1
-                            Fg2.Item(i, j) = Fg2.Item(i + NumRighe, j)
+                            If i + NumRighe < Fg2.Rows.Count Then
+                                Fg2.Item(i, j) = Fg2.Item(i + NumRighe, j)
+                            Else
+                                Fg2.Item(i, j) = ""
+                            End If
                         Next
 					Next i
                     For i = 1 To Selezione Step 1
@@ -309,7 +315,8 @@ Partial Friend Class Form_DatiGenerali
 				End If
                 Exit Sub
             Case System.Windows.Forms.Keys.Insert     'ins
-                For i = 1 To Fg2.Rows.Count Step 1
+                Selezione = Fg2.Rows.Count - 1
+                For i = 1 To Fg2.Rows.Count - 1 Step 1
                     If Fg2.Item(i, 1) = "" Then
                         Selezione = i - 1
                         Exit For
@@ -318,7 +325,7 @@ Partial Friend Class Form_DatiGenerali
                 NumRighe = Fg2.RowSel - Fg2.Row + 1
                 For i = Selezione To Fg2.Row Step -1
                     For j = 1 To Fg2.Cols.Count - 1 Step 1
-                        Fg2.Item(i + NumRighe, j) = Fg2.Item(i, j)
+                        If i + NumRighe < Fg2.Rows.Count Then Fg2.Item(i + NumRighe, j) = Fg2.Item(i, j)
                     Next
                 Next i
                 For i = Fg2.Row To Fg2.RowSel Step 1
@@ -328,7 +335,7 @@ Partial Friend Class Form_DatiGenerali
                 Next i
                 ' After an insert, column 1 is renumbered 1..n, which replaces any text
                 ' descriptions in those rows.
-                For i = 1 To Selezione + NumRighe Step 1
+                For i = 1 To Math.Min(Selezione + NumRighe, Fg2.Rows.Count - 1) Step 1
                     Fg2.Item(i, 1) = i
                 Next i
                 Exit Sub
