@@ -303,12 +303,11 @@ Partial Friend Class Form_Disegno
                     Next jk
 
                     ' Fewer than two crossings means the section line does not cut the outline.
-                    ' Exit Sub here also abandons every later section and skips the DrawStyle
-                    ' reset at the end.
+                    ' Such a section is skipped and the remaining sections are still processed.
                     If Ops < 2 Then
                         Dim s = "Errore sub() bacino sezione  : " & .SezioniChiusura(jy).Nome
                         MsgBox(s, MsgBoxStyle.Information)
-                        Exit Sub
+                        Continue For
                     End If
 
                     ' Only the first two crossings are drawn, but the whole Coor array is passed
