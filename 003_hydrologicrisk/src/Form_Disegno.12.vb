@@ -17,6 +17,7 @@ Partial Class Form_Disegno
         Dim OK As Boolean = True
         Dim T, TCheck, k As Short
 
+        If UBound(Bacino(1).SezioniChiusura) < 1 Then Return True
         TCheck = UBound(Bacino(1).SezioniChiusura(1).Sezione.Qverifica)
 
         ' Every closure section must have as many overflow entries as section 1 has Qverifica
