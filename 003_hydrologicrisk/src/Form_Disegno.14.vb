@@ -289,7 +289,7 @@ Partial Friend Class Form_Disegno
             ' Rnd returns a value in [0, 1), so x stays in [Min.x, Max.x).
             x1 = Rnd() * DimX + dExt.Min.x
             y1 = Rnd() * DimY + dExt.Min.Y
-            z1 = Rnd() * dExt.Max.z + dExt.Min.z
+            z1 = Rnd() * (dExt.Max.z - dExt.Min.z) + dExt.Min.z
             Bacino(1).Mcoord(I).x = x1
             Bacino(1).Mcoord(I).Y = y1
             Bacino(1).Mcoord(I).z = z1
@@ -338,7 +338,7 @@ Partial Friend Class Form_Disegno
                         Next
                     End If
                     ' If the old selection no longer exists, the first entry is selected.
-                    If l_selezione > .Items.Count - 1 Then l_selezione = 1
+                    If l_selezione > .Items.Count Then l_selezione = 1
                     .SelectedIndex = l_selezione - 1
                 End With
             Else
