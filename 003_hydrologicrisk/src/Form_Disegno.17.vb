@@ -260,6 +260,7 @@ Partial Friend Class Form_Disegno
         ' Slot 0 is never filled; points start at index 1.
         ReDim Bacino(1).Mcoord(0)
         ReDim Bacino(1).VQCoord(0)
+        ReDim Bacino(1).ACoord(0)
         cnt = FreeFile()
         FileOpen(cnt, CasVal, OpenMode.Input)
 
@@ -288,8 +289,7 @@ Partial Friend Class Form_Disegno
                 Bacino(1).VQCoord(i).z = ValR(word(4))
 
             ElseIf word(0) = "Arco" Then
-                ' ACoord is not reset before reading, so arc points are appended to what is
-                ' already there.
+                ' ACoord is reset before reading, so arc points come only from this file.
                 i = UBound(Bacino(1).ACoord) + 1
                 ReDim Preserve Bacino(1).ACoord(i)
                 Bacino(1).ACoord(i).x = ValR(word(2))
