@@ -81,7 +81,7 @@ Partial Friend Class Form_Disegno
 #End Region
 
     Private Sub Command1_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles Command1.Click
-        On Error Resume Next
+        On Error GoTo BadNews
         Dim c As Short
         Dim F As Short
         Dim Q() = Nothing ' viene ridefinita dopo
@@ -105,6 +105,12 @@ Partial Friend Class Form_Disegno
         C = UBound(Q)
         FilePut(1, C)
         FilePut(1, Q)
+        FileClose(1)
+        Exit Sub
+BadNews:
+        MsgBox(Lr(50403) + vbNewLine & Lr(50429) & Str(Err.Number) _
++ vbCrLf & Err.Description, MsgBoxStyle.Critical, Lr(50404))
+        On Error Resume Next
         FileClose(1)
     End Sub
 
@@ -359,7 +365,7 @@ BadNews:
                     Else
                         k = SottoBacinoVista
                     End If
-                    If i <= UBound(Bacino(1).SezioniChiusura) Then
+                    If k < 1 OrElse k > UBound(Bacino(1).SezioniChiusura) OrElse i <= UBound(Bacino(1).SezioniChiusura(k).CoordinateBacino) Then
 
                         If (k > 0) And (k <= UBound(Bacino(1).SezioniChiusura)) Then
                             .SezioniChiusura(k).CoordinateBacino(i).x = X
@@ -416,8 +422,10 @@ BadNews:
                 ' Enter moves down one row. In the Z column the previous row's elevation is copied
                 ' into the new row, overwriting whatever it held, which speeds up entering a
                 ' constant height.
-                If .Row < .Rows.Count - 1 Then .Row = .Row + 1
-                If .Col = 4 Then Fg2(.Row, .Col) = Fg2(.Row - 1, .Col)
+                If .Row < .Rows.Count - 1 Then
+                    .Row = .Row + 1
+                    If .Col = 4 Then Fg2(.Row, .Col) = Fg2(.Row - 1, .Col)
+                End If
             End If
         End With
     End Sub
