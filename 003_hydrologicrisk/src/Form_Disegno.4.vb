@@ -19,6 +19,9 @@ Partial Friend Class Form_Disegno
         Dim n As Short = UBound(Bacino(1).ACoord)
         ReDim Xprof(n)
         ReDim Yprof(n)
+        ReDim Xsez(0)
+        ReDim Ysez(0)
+        ReDim Tsez(0)
         Xprof(1) = 0
         Yprof(1) = Bacino(1).ACoord(1).z
         For i = 1 To n - 1
