@@ -85,6 +85,7 @@ Partial Friend Class Form_Disegno
         End If
         Exit Sub
 err_mnucalcoloquote_Click:
+        MsgBox(Err.Description, MsgBoxStyle.ApplicationModal, Nothing)
     End Sub
     Sub mnucopia_Click(eventSender As Object, eventArgs As EventArgs) Handles mnucopia.Click
         Dim OperazioneAttiva As Short
@@ -115,7 +116,7 @@ err_mnucalcoloquote_Click:
         If Microsoft.VisualBasic.Right(_Text1_1.Text, 2) = "@9" Then
             TipoIncolla = "@2"
         Else
-            TipoIncolla = Microsoft.VisualBasic.Right(_Text1_1.Text, 1)
+            TipoIncolla = Microsoft.VisualBasic.Right(_Text1_1.Text, 2)
         End If
         ' Empty text gives an empty type, so the message is shown and nothing is pasted.
         If Len(TipoIncolla) = 0 Then
