@@ -118,6 +118,10 @@ Partial Friend Class Form_Disegno
                         CercaVertice(P, Bacino(1).Mcoord, x, Y, Grip, Jpunto)
                     Case Else
                         Indice = SottoBacinoVista
+                        If Indice > UBound(Bacino(1).SezioniChiusura) Then
+                            Jpunto = 0
+                            Exit Sub
+                        End If
                         With Bacino(1).SezioniChiusura(Indice)
                             'stanno nelle sezioni chiusura
                             If (Button = 0) Then
@@ -187,6 +191,10 @@ Partial Friend Class Form_Disegno
                 End If
 
             Case STATOPULSANTI.CalcellaVerticeAstaSecondaria
+                If IndiceAstaSecondaria > UBound(Bacino(1).AsteSecondarieCoord) Then
+                    Jpunto = 0
+                    Exit Sub
+                End If
                 CercaVertice(P, Bacino(1).AsteSecondarieCoord(IndiceAstaSecondaria).Mcoord, x, Y, Grip, Jpunto)
 
 
@@ -331,10 +339,13 @@ Partial Friend Class Form_Disegno
                 ModificaSezione = Cercasezionechiusura(x, Y)
                 With Bacino(1).SezioniChiusura(ModificaSezione)
                     'stanno nelle sezioni chiusura
+                    If Button = 0 Then
+                        ModificaVertice = 0
+                    End If
                     If (ModificaSezione > 0) Then
                         ' The endpoint test is a square of half-side Grip. P1 is tested first, so
-                        ' when both ends fall inside it P1 is moved. ModificaVertice is not
-                        ' cleared here and keeps the endpoint chosen on an earlier move.
+                        ' when both ends fall inside it P1 is moved. ModificaVertice is cleared
+                        ' on moves with no button, so a drag keeps the endpoint chosen before it.
                         If x >= .P1.X - Grip And x <= .P1.X + Grip And Y >= .P1.Y - Grip And Y <= .P1.Y + Grip Then
                             ModificaVertice = 1
                         ElseIf x >= .P2.X - Grip And x <= .P2.X + Grip And Y >= .P2.Y - Grip And Y <= .P2.Y + Grip Then

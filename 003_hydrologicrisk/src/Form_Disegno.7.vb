@@ -316,6 +316,7 @@ Partial Friend Class Form_Disegno
 						Put_FileTemp(MDIForm1.File1)
 					End If
 				Case STATOPULSANTI.TagliaVerticeAstaSecondaria
+					If IndiceAstaSecondaria > UBound(Bacino(1).AsteSecondarieCoord) Then Exit Select
 					Nve = UBound(Bacino(1).AsteSecondarieCoord(IndiceAstaSecondaria).Mcoord)
 					ReDim xxv(Nve)
 					ReDim yyv(Nve)
