@@ -344,9 +344,10 @@ Partial Friend Class Form_Disegno
                     Return
                 Case DialogResult.Yes
                     ' A missing file or the name matching the application directory path goes
-                    ' through Salva_Nome. The close is not cancelled afterwards.
+                    ' through Salva_Nome. A save dialog cancelled, with no file written, cancels the close.
                     If Not IO.File.Exists(NomeFile) OrElse NomeFile = My.Application.Info.DirectoryPath & StringTable.GetString(45813) Then
                         Salva_Nome()
+                        If Not IO.File.Exists(NomeFile) Then eventArgs.Cancel = True
                         Return
                     Else
                         Scrive_Dati(NomeFile)

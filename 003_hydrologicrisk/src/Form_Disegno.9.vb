@@ -223,7 +223,9 @@ Partial Class Form_Disegno
         ' The step is remembered in the registry and starts at 1. Non-numeric input gives Val 0,
         ' and zero or negative input is stored as 1.
         Dim pass As Short = CType(GetSetting("Geoframe", "EsclusionePunti", "Passo", 1), Short)
-        pass = CType(Val(InputBox(wr, My.Application.Info.Title, pass)), Short)
+        Dim risposta As String = InputBox(wr, My.Application.Info.Title, pass)
+        If risposta = "" Then Exit Sub
+        pass = CType(Val(risposta), Short)
         If pass <= 0 Then
             pass = 1
         End If
@@ -298,13 +300,16 @@ Partial Class Form_Disegno
                 If Len(FName) = 0 Then Exit Sub
                 use = 1
                 FileOpen(use, FName, OpenMode.Binary, OpenAccess.Read)
-                FileGetObject(1, Bpin1)
-                ReDim VertiMaxMorf(Bpin1)
-                FileGet(use, VertiMaxMorf)
-                FileGetObject(1, Bpin2)
-                ReDim SezThalweg(Bpin2)
-                FileGet(use, SezThalweg)
-                FileClose(1)
+                Try
+                    FileGetObject(1, Bpin1)
+                    ReDim VertiMaxMorf(Bpin1)
+                    FileGet(use, VertiMaxMorf)
+                    FileGetObject(1, Bpin2)
+                    ReDim SezThalweg(Bpin2)
+                    FileGet(use, SezThalweg)
+                Finally
+                    FileClose(1)
+                End Try
                 CopyArrayNET(VertiMaxMorf, Bacino(1).VQCoord)
                 CopyArrayNET(SezThalweg, Bacino(1).Mcoord)
             End Using
@@ -334,11 +339,12 @@ Partial Class Form_Disegno
 
 
         ' If the typed count cannot be converted to Short, execution moves to LblErr.
-        Dim numSec As Short = CType(InputBox(wr, My.Application.Info.Title, intSecNum + 1), Short)
+        Dim numSec As Short = -1
+        numSec = CType(InputBox(wr, My.Application.Info.Title, intSecNum + 1), Short)
 
 
         c = MDIForm1.ComboVertici
-        If Len(numSec) > 0 Then
+        If numSec >= 0 Then
             ReDim Preserve Bacino(1).AsteSecondarieCoord(numSec)
             ' Each newly added secondary channel gets an Mcoord array with one element, so later
             ' code can take UBound of it.
@@ -403,6 +409,7 @@ LblErr:
             If Ans = MsgBoxResult.Yes Then
                 If NomeFile = My.Application.Info.DirectoryPath & "\Temp.Gfp" Then
                     Salva_Nome()
+                    If NomeFile = My.Application.Info.DirectoryPath & "\Temp.Gfp" Then Exit Sub
                 Else
                     Scrive_Dati(NomeFile)
                 End If
