@@ -18,14 +18,17 @@ Public Class Form_FontNameChooser
 
     Private Sub CaricaFont()
 
-        Dim fonts As FontFamily() = New InstalledFontCollection().Families
+        Using fontCollection As New InstalledFontCollection()
+            Dim fonts As FontFamily() = fontCollection.Families
 
-        ' The list starts empty, so i is also the item index. If the name is not installed,
-        ' nothing is selected and Font keeps its value.
-        For i As Integer = 0 To fonts.Length - 1
-            CB_Fonts.Items.Add(fonts(i).Name)
-            If fonts(i).Name = Font Then CB_Fonts.SelectedIndex = i
-        Next
+            ' The list starts empty, so i is also the item index. If the name is not installed,
+            ' nothing is selected and Font keeps its value.
+            For i As Integer = 0 To fonts.Length - 1
+                CB_Fonts.Items.Add(fonts(i).Name)
+                If fonts(i).Name = Font Then CB_Fonts.SelectedIndex = i
+                fonts(i).Dispose()
+            Next
+        End Using
 
     End Sub
 
