@@ -501,7 +501,8 @@ Partial Friend Class Form_LeggePioggia
         Me.Frame2.Controls.Add(Me.ChKY)
         Me.Frame2.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Frame2.ForeColor = System.Drawing.SystemColors.ControlText
-        Me.Frame2.Location = New System.Drawing.Point(10, 635)
+        Me.Frame2.Dock = System.Windows.Forms.DockStyle.Bottom
+        Me.Frame2.Location = New System.Drawing.Point(0, 572)
         Me.Frame2.Name = "Frame2"
         Me.Frame2.Padding = New System.Windows.Forms.Padding(0)
         Me.Frame2.RightToLeft = System.Windows.Forms.RightToLeft.No
