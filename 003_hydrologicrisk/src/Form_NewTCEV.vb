@@ -90,7 +90,9 @@ Partial Friend Class Form_NewTCEV
             Flex_LetCellText(FG2, 1, 1, FG2.Rows.Count - 1, FG2.Cols.Count - 1, "")
 
             If (Len(MDIForm1.CommonDialog1Open.FileName) > 0) Then
+                Err.Clear()
                 FileOpen(1, MDIForm1.CommonDialog1Open.FileName, OpenMode.Input)
+                If Err.Number <> 0 Then Exit Sub
                 Do While Not EOF(1)
                     Riga_Input = LineInput(1)
                     Itb = Itb + 1
@@ -159,8 +161,8 @@ Partial Friend Class Form_NewTCEV
 
         ' Data columns: 1 return period, 2 area in km², 3 growth factor, 4 initial Q, 5 flood Q.
         myFG.Cols.Count = 6
-        FGQ.Item(0, 1) = Resource_ID.nomeSezione & Lr(50536) & Resource_UNIT.UM_Area
-        FGQ.Item(0, 2) = Lr(50251) & Resource_UNIT.UM_Period_In_Years
+        FGQ.Item(0, 1) = Lr(50251) & Resource_UNIT.UM_Period_In_Years
+        FGQ.Item(0, 2) = Resource_ID.nomeSezione & Lr(50536) & Resource_UNIT.UM_Area
         FGQ.Item(0, 3) = Lr(50586) & " " & Resource_UNIT.Q_Launo_piena
         FGQ.Item(0, 4) = Resource_ID.qIniziale & " " & Resource_UNIT.Q_Launo_media_giornaliera
         FGQ.Item(0, 5) = Lr(50587) & Resource_UNIT.Q_Launo_piena
@@ -201,9 +203,9 @@ Partial Friend Class Form_NewTCEV
 
         '--------------------
         Call Genera_TRV()
-        If Trv.Nodes.Count >= 2 Then
-            Trv.SelectedNode = Trv.Nodes(2)
-            Dim a As TreeNode = Trv.Nodes(2)
+        If Trv.Nodes.Count > 0 Then
+            Trv.SelectedNode = Trv.Nodes(0).Nodes(0)
+            Dim a As TreeNode = Trv.Nodes(0).Nodes(0)
 
             Trv_NodeClick(Trv, New TreeNodeMouseClickEventArgs(a, MouseButtons.None, 0, 0, 0))
         End If
