@@ -36,7 +36,7 @@ Partial Friend Class Form_PortataUdometrici
     Private Sub Fg2_ComboCloseUp(ByVal eventSender As Object, ByVal eventArgs As C1.Win.FlexGrid.RowColEventArgs) Handles Fg2.ComboCloseUp
         Dim Index As Short
         Me.Activate()
-        Index = ValR(Fg2.Item(Fg2.Row, Fg2.Col))
+        Index = Index_A(eventArgs.Row)
         TxtInfo.Text = CStr(Info(Index))
     End Sub
 
@@ -51,6 +51,11 @@ Partial Friend Class Form_PortataUdometrici
                 Dato = Fg2.Item(row, col)
                 Fg2.Row = Fg2.Row + 1
                 Fg2.Item(Fg2.Row, col) = Dato
+                If col = 2 Or col = 3 Then
+                    Dim Rn As Integer = Fg2.Row
+                    Dim Indexa As Short = Index_A(Rn)
+                    Qmax_Coeff_Uudometrico(Rn, Indexa)
+                End If
             End If
         End If
     End Sub
