@@ -173,9 +173,9 @@ Partial Class Form_SezioniChiusura
             Call Redraw1()
         ElseIf PTool = StatoPulsantiL.Distanza And Button = 1 Then
             Dim tmp As Geostru.xDirectCad.GeoStruCad.Objects.GCadDim
-            tmp = CAD.dwDim(Dis(1).x, Dis(1).Y, Dis(2).x, Dis(2).Y, Geostru.xDirectCad.GeoStruCad.Objects.EnumQuoteType.Lineare, 10, 10, Color.Black)
             Dis(2).x = CX
             Dis(2).Y = CY
+            tmp = CAD.dwDim(Dis(1).x, Dis(1).Y, Dis(2).x, Dis(2).Y, Geostru.xDirectCad.GeoStruCad.Objects.EnumQuoteType.Lineare, 10, 10, Color.Black)
             CAD.RemoveLastObject()
             Dim Dist As Double, alfa As Double
             Distanza1(Dis(1).x, Dis(1).Y, Dis(2).x, Dis(2).Y, Dist, alfa)
@@ -252,7 +252,7 @@ Partial Class Form_SezioniChiusura
                 CAD.dwPrint(CStr(m), VV(m).x, VV(m).Y, AltezzaTesti2, 0, Color.Black)
         Next
         For m = 1 To UBound(VV) - 1
-            CAD.dwLine(VV(m).x, VV(m).Y, VV(m + 1).x / Scala, VV(m + 1).Y, System.Drawing.ColorTranslator.FromOle(&H8000000C))
+            CAD.dwLine(VV(m).x, VV(m).Y, VV(m + 1).x, VV(m + 1).Y, System.Drawing.ColorTranslator.FromOle(&H8000000C))
         Next m
         Dim rtesto As Single
         rtesto = AltezzaTesti2
@@ -338,13 +338,13 @@ Partial Class Form_SezioniChiusura
             CAD.dwPrint(Lr(50599, ""), xc, Y1, AltezzaTesti2, 0, Color.Black)
             CAD.dwPrint(Lr(50598, ""), xc, (yr + yb) * 0.5 + hpr * 0.5, AltezzaTesti2, 0, Color.Black)
             For m = 1 To numpunti
-                CAD.dwLine(VV(m).x, VV(m).Y, VV(m).x, yc, System.Drawing.ColorTranslator.FromOle(GridColorvap))
+                CAD.dwLine(PuntiRef(m).x, PuntiRef(m).Y, PuntiRef(m).x, yc, System.Drawing.ColorTranslator.FromOle(GridColorvap))
                 ' An elevation label is skipped when its point is within 0.2 horizontally of the
                 ' previous reference point, which keeps the rotated texts from overlapping.
                 If PuntiRef(m).x - PuntiRef(m - 1).x > 0.2 Then
                     Dim St As String
-                    St = aq.gk(95645) & VB6Replacer.Format(VV(m).Y, aq.gk(95667))
-                    CAD.dwPrint(St, VV(m).x, yr, AltezzaTesti2, 90, Color.Black)
+                    St = aq.gk(95645) & VB6Replacer.Format(PuntiRef(m).Y, aq.gk(95667))
+                    CAD.dwPrint(St, PuntiRef(m).x, yr, AltezzaTesti2, 90, Color.Black)
                 End If
                 If m < numpunti Then
                     perx = (PuntiRef(m + 1).x - PuntiRef(m).x)
