@@ -17,7 +17,7 @@ Partial Friend Class Form_Disegno
 
     Private Sub FgColor_CellButtonClick(eventSender As Object, eventArgs As RowColEventArgs) Handles FgColor.CellButtonClick
         If eventArgs.Col = 2 Then
-            CmdColorColor.ShowDialog()
+            If CmdColorColor.ShowDialog() <> DialogResult.OK Then Exit Sub
             FgColor(eventArgs.Row, eventArgs.Col) = FormatColor(System.Drawing.ColorTranslator.ToOle(CmdColorColor.Color))
         End If
     End Sub

@@ -271,7 +271,7 @@ Partial Friend Class Form_SezioniChiusura
     End Sub
     Private Sub FgQV_CellButtonClick(ByVal eventSender As System.Object, ByVal eventArgs As RowColEventArgs) Handles FgQV.CellButtonClick
         ' Column 3 stores the chosen colour as a formatted OLE colour value.
-        If eventArgs.Col = 3 Then CommonDialog1Color.ShowDialog() : FgQV(eventArgs.Row, eventArgs.Col) = FormatColor(ColorTranslator.ToOle(CommonDialog1Color.Color))
+        If eventArgs.Col = 3 AndAlso CommonDialog1Color.ShowDialog() = System.Windows.Forms.DialogResult.OK Then FgQV(eventArgs.Row, eventArgs.Col) = FormatColor(ColorTranslator.ToOle(CommonDialog1Color.Color))
     End Sub
     Private Sub FgQV_MouseUpEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles FgQV.MouseUp
         If eventArgs.Button = System.Windows.Forms.MouseButtons.Right Then
