@@ -155,9 +155,10 @@ Partial Friend Class Form_SezioniChiusura
 
         Dim UBI As Short
         ' The first row whose number column reads as zero or blank ends the vertex list. For
-        ' example, rows 1-5 filled and row 6 blank gives VV(5). If no such row is found, UBI stays
-        ' 0 and VV keeps only the unused slot 0.
-        For i = 1 To Fg2.Rows.Count
+        ' example, rows 1-5 filled and row 6 blank gives VV(5). If no such row is found, every row
+        ' is a vertex.
+        UBI = Fg2.Rows.Count - 1
+        For i = 1 To Fg2.Rows.Count - 1
             If Val(Fg2(i, 1)) = 0 Then
                 UBI = i - 1
                 Exit For
