@@ -166,7 +166,7 @@ Partial Friend Class Form_SezioniChiusura
 
         ' The rows copied are those before the first row whose column 1 is numerically 0.
         nriga = 0
-        For i = 1 To Fg2.Rows.Count
+        For i = 1 To Fg2.Rows.Count - 1
             If Val(Fg2.Item(i, 1)) = 0 Then
                 nriga = i - 1
                 Exit For
@@ -192,8 +192,8 @@ Partial Friend Class Form_SezioniChiusura
         Dim Fg(FgQ.Rows.Count - 1, FgQ.Cols.Count - 1) As Object
         ' Only cells from row 1 and column 1 on are copied, so row 0 and column 0 of FgQV keep
         ' their content.
-        For I = 1 To FgQV.Rows.Count
-            For J = 1 To FgQV.Cols.Count
+        For I = 1 To FgQV.Rows.Count - 1
+            For J = 1 To FgQV.Cols.Count - 1
                 FgQV.Item(I, J) = FgQ.Item(I, J)
             Next
         Next
@@ -364,6 +364,7 @@ L0:
         Do While Not EOF(fnn)
             testo = LineInput(fnn)
 
+            Dim grassetto As Boolean = (Strings.Left(testo, 1) = gk(97180))
             testo = Replace(testo, gk(97180), "")
             If Len(testo) = 0 Then testo = gk(97189)
             Parm = Split(testo, gk(97199))
@@ -374,8 +375,8 @@ L0:
             If UBound(Parm) > 0 Then
                 Fg2_Strickler.Item(Y, 2) = Parm(1)
             End If
-            If Strings.Left(Parm(0), 1) = gk(97180) Then
-                Flex_LetCellGrassetto(Fg2_Strickler, Y, 1, Y, Fg2.Col, True)
+            If grassetto Then
+                Flex_LetCellGrassetto(Fg2_Strickler, Y, 1, Y, Fg2_Strickler.Cols.Count - 1, True)
             End If
         Loop
         FileClose(fnn)
