@@ -56,7 +56,7 @@ Partial Friend Class Form_Text
 		With e.Graphics
 			.FillEllipse(Brushes.LightBlue, P.DisplayRectangle)
 			With P.DisplayRectangle
-				e.Graphics.DrawLine(Pens.RoyalBlue, CInt((.Right - .Left) / 2), CInt((.Top - .Bottom) / 2), .Right, CInt((.Top - .Bottom) / 2))
+				e.Graphics.DrawLine(Pens.RoyalBlue, CInt((.Right - .Left) / 2), CInt((.Bottom - .Top) / 2), .Right, CInt((.Bottom - .Top) / 2))
 				e.Graphics.FillPie(Brushes.RoyalBlue, P.DisplayRectangle, 0, re)
 			End With
 		End With
