@@ -294,8 +294,11 @@ Partial Class MDIForm1
             Select Case strArgomento
                 Case Lr(91863), Lr(91872), Lr(91882), Lr(91888) ' SPESSORELINEEAUMENTA, SPESSORELINEEDIMINUISCI, SAP, PULISCI
                     ' 1 is the value pre-filled in the prompt.
-                    Module_BarraStatoTexInfo.SpessoreLinee = CSng(InputBox(Lr(91688), My.Application.Info.Title, 1))
-                    Form_Disegno.Redraw1()
+                    Dim strSpessore As String = InputBox(Lr(91688), My.Application.Info.Title, 1)
+                    If Len(strSpessore) > 0 Then
+                        Module_BarraStatoTexInfo.SpessoreLinee = CSng(strSpessore)
+                        Form_Disegno.Redraw1()
+                    End If
                 Case Lr(91894)
                 Case Lr(91901) '"CD", "DIR", "CARTELLA"
                     TXTINFO.Text = Lr(91860) & ShowExecutablePath(False)
@@ -399,15 +402,15 @@ Partial Class MDIForm1
 
         Dim root As System.Collections.Specialized.StringCollection = My.Settings.Recenti
 
-        ' The oldest entry is dropped at 10 before the duplicate check. Re-adding a path already
-        ' in a full list therefore removes both, leaving 9 entries.
-        If root.Count = 10 Then
-            root.RemoveAt(0)
-        End If
         ' Removing and re-appending moves an existing path to the newest position instead of
         ' listing it twice.
         If root.Contains(path) Then
             root.Remove(path)
+        End If
+        ' The oldest entry is dropped at 10 after the duplicate check, so re-adding a path already
+        ' in a full list keeps all 10 entries.
+        If root.Count = 10 Then
+            root.RemoveAt(0)
         End If
 
         root.Add(path)
