@@ -124,15 +124,16 @@ Module Module_AppPaths
             Dim installLeaf As String = Path.GetFileName(installRoot)
             If parentFolder IsNot Nothing Then
                 ' The pattern leaf & "*" also matches the current install folder. Leaf "App"
-                ' matches "App", "App_2" and "App2", but not "MyApp". If the new install is the
-                ' newest folder, it is the one picked.
+                ' matches "App", "App_2" and "App2", but not "MyApp". The current install folder
+                ' is skipped, so only a previous install can be picked.
                 Dim siblings() As String = Directory.GetDirectories(parentFolder, installLeaf & "*")
                 Dim bestCandidate As String = Nothing
                 Dim bestTime As DateTime = DateTime.MinValue
                 For Each sibling In siblings
                     Dim folderTime As DateTime = Directory.GetLastWriteTimeUtc(sibling)
                     ' A strict comparison, so on equal times the first folder enumerated is kept.
-                    If folderTime > bestTime Then
+                    If folderTime > bestTime AndAlso
+                        Not String.Equals(Path.GetFileName(sibling), installLeaf, StringComparison.OrdinalIgnoreCase) Then
                         bestTime = folderTime
                         bestCandidate = sibling
                     End If
