@@ -131,12 +131,9 @@ Friend Module Module_Convenzioni
             ' "hydrologicrisk.chm::/Piene storiche Termini di Convenzione.html".
             Const topic As String = "Piene storiche Termini di Convenzione"
 
-            ' URL format: HTML Help file::/topic.html
-            pdfPath &= "::/" & topic & ".html"
-
-            ' On .NET, UseShellExecute defaults to False, so it must be set to True to hand the
-            ' path to the shell. Errors are ignored, so a failed open does nothing visible.
-            System.Diagnostics.Process.Start(New ProcessStartInfo(pdfPath) With {.UseShellExecute = True})
+            ' The HTML Help viewer opens the file at the topic page (topic.html).
+            ' Errors are ignored, so a failed open does nothing visible.
+            Help.ShowHelp(TryCast(sender, Control), pdfPath, HelpNavigator.Topic, topic & ".html")
         Catch
         End Try
     End Sub
