@@ -30,6 +30,7 @@ Friend Class Form_LeggePioggia
         Dim i_Sezione As Object
 
         ' Counts return periods up to the first row of Fg4 whose T is zero or blank.
+        tr_Numero = Fg4.Rows.Count - 1
         For i = 1 To Fg4.Rows.Count - 1
             If Val(Fg4(i, 1)) = 0 Then
                 tr_Numero = i - 1

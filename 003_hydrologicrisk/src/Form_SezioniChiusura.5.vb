@@ -106,7 +106,8 @@ Partial Friend Class Form_SezioniChiusura
         Dim i, UBI As Short
 
         ' As in Save_Fg2, rows after the first zero in column 1 are ignored, and with no such row
-        ' nothing is read.
+        ' every row is read.
+        UBI = FgVer.Rows.Count - 1
         For i = 1 To FgVer.Rows.Count - 1
             If Val(FgVer(i, 1)) = 0 Then
                 UBI = i - 1
@@ -133,6 +134,7 @@ Partial Friend Class Form_SezioniChiusura
     Public Sub Save_FgQv()
         Dim i, UBI As Short
 
+        UBI = FgQV.Rows.Count - 1
         For i = 1 To FgQV.Rows.Count - 1
             If Val(FgQV(i, 1)) = 0 Then
                 UBI = i - 1

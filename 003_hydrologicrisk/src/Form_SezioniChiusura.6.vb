@@ -165,7 +165,7 @@ Partial Friend Class Form_SezioniChiusura
         Dim nriga As Short
 
         ' The rows copied are those before the first row whose column 1 is numerically 0.
-        nriga = 0
+        nriga = Fg2.Rows.Count - 1
         For i = 1 To Fg2.Rows.Count - 1
             If Val(Fg2.Item(i, 1)) = 0 Then
                 nriga = i - 1

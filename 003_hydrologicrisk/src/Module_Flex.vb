@@ -39,7 +39,8 @@ Module Module_Flex
     ''' </summary>
     Public Sub Save_VerticiSottoBacino(ByRef FG2 As C1FlexGrid, ByRef j As Short, ByRef jk As Short)
         Dim i As Short, N As Short
-        For i = 1 To FG2.Rows.Count
+        N = FG2.Rows.Count - 1
+        For i = 1 To FG2.Rows.Count - 1
             If Val(FG2(i, 1)) = 0 Then
                 N = i - 1
                 Exit For
@@ -142,7 +143,8 @@ Module Module_Flex
 
     Public Sub Save_VerticiQuotati(ByRef FG2 As C1FlexGrid, ByRef j As Short)
         Dim i As Short, N As Short
-        For i = 1 To FG2.Rows.Count
+        N = FG2.Rows.Count - 1
+        For i = 1 To FG2.Rows.Count - 1
             If Val(FG2(i, 1)) = 0 Then
                 N = i - 1
                 Exit For
@@ -163,6 +165,7 @@ Module Module_Flex
 
     Public Sub Save_VerticiBacino(ByRef FG2 As C1FlexGrid, ByRef j As Short)
         Dim i As Short, N As Short
+        N = FG2.Rows.Count - 1
         For i = 1 To FG2.Rows.Count - 1
             If Val(FG2(i, 1)) = 0 Then
                 N = i - 1
@@ -181,7 +184,8 @@ Module Module_Flex
 
     Public Sub Save_AstaPrincipale(ByRef FG2 As C1FlexGrid, ByRef j As Short)
         Dim i As Short, N As Short
-        For i = 1 To FG2.Rows.Count
+        N = FG2.Rows.Count - 1
+        For i = 1 To FG2.Rows.Count - 1
             If Val(FG2(i, 1)) = 0 Then
                 N = i - 1
                 Exit For
@@ -199,7 +203,8 @@ Module Module_Flex
 
     Public Sub Save_AstaSecondaria(ByRef FG2 As C1FlexGrid, ByRef NrBacino As Short, ByRef NrAsta As Short)
         Dim i As Short, N As Short
-        For i = 1 To FG2.Rows.Count
+        N = FG2.Rows.Count - 1
+        For i = 1 To FG2.Rows.Count - 1
             If Val(FG2(i, 1)) = 0 Then
                 N = i - 1
                 Exit For
