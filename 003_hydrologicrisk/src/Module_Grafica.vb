@@ -306,6 +306,11 @@ Module Module_Grafica
             For i = UBound(Bacino(1).SezioniChiusura) To 2 Step -1
                 Bacino(1).SezioniChiusura(i) = Bacino(1).SezioniChiusura(i - 1)
             Next i
+            Bacino(1).SezioniChiusura(1) = New SezioneChiusura
+            ReDim Bacino(1).SezioniChiusura(1).QRazionale(0)
+            ReDim Bacino(1).SezioniChiusura(1).Sezione.Esondazione(0)
+            ReDim Bacino(1).SezioniChiusura(1).Sezione.Qverifica(0)
+            ReDim Bacino(1).SezioniChiusura(1).Sezione.Coordinate(0)
             Insert = 1
             Bacino(1).SezioniChiusura(Insert).P1 = Dis(1)
             Bacino(1).SezioniChiusura(Insert).P2 = Dis(2)
@@ -336,7 +341,7 @@ Module Module_Grafica
             Bacino(1).SezioniChiusura(Insert).P1.z = Bacino(1).SezioniChiusura(Insert).Pm.z
             Bacino(1).SezioniChiusura(Insert).P2.z = Bacino(1).SezioniChiusura(Insert).Pm.z
             Bacino(1).SezioniChiusura(Insert).Sezione.PendenzaAlveo = Pendenza
-        ElseIf i1 > 1 And i1 <= UBound(Bacino(1).SezioniChiusura) Then
+        ElseIf i1 >= 1 And i1 <= UBound(Bacino(1).SezioniChiusura) Then
             'inserisco sezioni fra le altre
             Insert = UBound(Bacino(1).SezioniChiusura) + 1
             ReDim Preserve Bacino(1).SezioniChiusura(Insert)
