@@ -302,7 +302,7 @@ latino:
             y1 = (Apex(i + 1).Y - ypt) * Cos(theta) - (Apex(i + 1).x - xpt) * Sin(theta)
 
             theta = Atan2(y1, x1)
-            If theta = PI Then
+            If Abs(Abs(theta) - PI) < 0.000001 Then
                 INSIDEP = 3
                 Exit Function
             End If
