@@ -44,7 +44,7 @@ Module Module_ReportPub
         Catch ex As Exception
             colore1 = Color.White
         End Try
-        If colore1 = Color.Black Then colore1 = Color.White
+        If colore1.R = 0 AndAlso colore1.G = 0 AndAlso colore1.B = 0 Then colore1 = Color.White
 
         If AllLeft Then
             ' Tutte le righe allineate a sinistra
