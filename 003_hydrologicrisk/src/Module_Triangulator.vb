@@ -28,6 +28,7 @@ Module Module_Triangulator
 
 
         GetRampColor(cols, jk, nc)
+        If nc = 0 Then Exit Sub
 
         ' A one-colour ramp paints every triangle the same.
         If (nc = 1) Then
@@ -146,6 +147,7 @@ Module Module_Triangulator
             Terr.GetColorTable(cols, nc)
         End If
 
+        If cols Is Nothing Then cols = New Integer() {}
         CadMath = Nothing
         ' Ramp colours are converted to OLE colour values before they are assigned to triangles.
         For i = 0 To cols.Length - 1
