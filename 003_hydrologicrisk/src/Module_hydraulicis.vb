@@ -1046,7 +1046,7 @@ ErrH:
             Inters1(v1(j).x, v1(j).Y, v1(j + 1).x, v1(j + 1).Y, xx2, Y11, xx1, Y11, xx4, yy4, iin)
             ' A crossing within 0.0001 in x of the previous one is dropped, so a level passing
             ' through a shared vertex is counted once.
-            If xx4 <> 0 And yy4 <> 0 And iin = 3 And Math.Abs(xx4 - yy2) > 0.0001 Then
+            If yy4 <> 0 And iin = 3 And (i = 0 OrElse Math.Abs(xx4 - yy2) > 0.0001) Then
                 i = i + 1
                 ReDim Preserve XyI(i)
                 XyI(i).x = xx4
@@ -1147,6 +1147,8 @@ ErrH:
             For i = 1 To UBound(VV)
                 v1(i).Y = VV(i).Y - min1
             Next
+            ' Entry 0 is unused; left at the origin it would add a false bank to the cut.
+            v1(0) = v1(1)
 
             min1 = 320000
             max2 = -320000
