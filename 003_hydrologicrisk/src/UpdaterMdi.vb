@@ -503,16 +503,16 @@ Public Class UpdaterMdi
 
                 ' This guard keeps Vistariferimenti from being read when there is no
                 ' Form_SezioniChiusura.
-                If Not Form_SezioniChiusura Is Nothing Then
+                mdi.Invoke(
+                Sub()
+                    If Not Form_SezioniChiusura Is Nothing Then
 
-                    If mdi.RBS_Riferimenti.Pressed <> Form_SezioniChiusura.Vistariferimenti Then
-                        mdi.Invoke(
-                        Sub()
+                        If mdi.RBS_Riferimenti.Pressed <> Form_SezioniChiusura.Vistariferimenti Then
                             mdi.RBS_Riferimenti.Pressed = Form_SezioniChiusura.Vistariferimenti
-                        End Sub)
-                    End If
+                        End If
 
-                End If
+                    End If
+                End Sub)
 
                 ' The pause sets the polling rate. Being inside the Try, it is skipped when any
                 ' step above throws, for example Invoke after the form is disposed; the empty
