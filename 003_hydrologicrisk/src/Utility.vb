@@ -52,8 +52,7 @@ Partial Module Utility
                 .UseShellExecute = True
             End With
 
-            Instance.Start()
-            Instance.WaitForExit()
+            If Instance.Start() Then Instance.WaitForExit()
             Instance.Close()
         Catch
             MessageBox.Show(aq.gk(9618) & ProcessPath, aq.gk(9476))
@@ -376,8 +375,8 @@ fine:
     End Sub
 
     Private Sub Translate_MenuItems(menuItems As ToolStripItemCollection)
-        ' A separator in the drop-down makes this cast throw.
-        For Each tsm As ToolStripMenuItem In menuItems
+        ' Every kind of item, separators included, is run through Lr.
+        For Each tsm As ToolStripItem In menuItems
             tsm.Text = Lr(tsm.Tag, tsm.Text)
         Next
     End Sub 'Translate_MenuItems
@@ -478,7 +477,9 @@ fine:
                             imgF = System.Drawing.Imaging.ImageFormat.Bmp
                     End Select
 
-                    c.GetBitmapCurrentView(dd.W, dd.H).Save(saveFileDialog1.FileName, imgF)
+                    Using bmp As Image = c.GetBitmapCurrentView(dd.W, dd.H)
+                        bmp.Save(saveFileDialog1.FileName, imgF)
+                    End Using
                     Return True
                 End If
 
@@ -489,7 +490,8 @@ fine:
     End Function
     Public Sub CopiaCanvasImage(ByRef c As Geostru.xDirectCad.Canvas, softwareName As String, nIco As Icon)
 
-        Using notifyIcon As New NotifyIcon()
+        Dim notifyIcon As New NotifyIcon()
+        ReleaseNotifyIconOnClose(notifyIcon)
             ' The clipboard is cleared first, then filled with a fixed 1920 x 1080 view.
             My.Computer.Clipboard.Clear()
             My.Computer.Clipboard.SetImage(c.GetBitmapCurrentView(1920, 1080))
@@ -503,11 +505,11 @@ fine:
             ' can fail here.
             notifyIcon.Text = softwareName & aq.gk(8204)
             notifyIcon.ShowBalloonTip(2000)
-        End Using
     End Sub
 
     Public Sub Notify(title As String, nIco As Icon, message As String)
-        Using notifyIcon As New NotifyIcon()
+        Dim notifyIcon As New NotifyIcon()
+        ReleaseNotifyIconOnClose(notifyIcon)
             notifyIcon.Icon = nIco
             notifyIcon.Visible = True
             notifyIcon.BalloonTipTitle = title
@@ -515,7 +517,13 @@ fine:
             notifyIcon.BalloonTipIcon = ToolTipIcon.Info
             notifyIcon.Text = title
             notifyIcon.ShowBalloonTip(2000)
-        End Using
+    End Sub
+
+    Private Sub ReleaseNotifyIconOnClose(icon As NotifyIcon)
+        Dim release As EventHandler = Sub(sender As Object, e As EventArgs) icon.Dispose()
+        AddHandler icon.BalloonTipClosed, release
+        AddHandler icon.BalloonTipClicked, release
+        AddHandler Application.ApplicationExit, release
     End Sub
 
     Public Function GetCadTransposedMouseX(vd As Canvas, eventArgs As MouseEventArgs) As Double
