@@ -83,12 +83,12 @@ Friend Class ViewSez
                 End If
             End If
             cols(i).Elevation = p2.z
-            ' The first point keeps X = 0 and Rel2DDistance = 0, so later progressive sums start
+            ' The first point keeps Rel2DDistance = 0, so later progressive sums start
             ' from it.
             If i > 1 Then
                 cols(i).Rel2DDistance = x(i) - x(i - 1)
-                cols(i).X = (x(i)) / ScaX
             End If
+            cols(i).X = (x(i)) / ScaX
             cols(i).Y = (cols(i).Elevation) / ScaY
             pp.X = cols(i).X
             pp.Y = cols(i).Y
@@ -144,9 +144,9 @@ Friend Class ViewSez
         Dim dx As Double
         dx = 0
         For i = 1 To nc
+            dx = dx + cols(i).Rel2DDistance
             PrintLine(h, ConvStr(dx, Nothing))
             PrintLine(h, ConvStr(cols(i).Elevation, Nothing))
-            dx = dx + cols(i).Rel2DDistance
         Next
         FileClose(h)
 
@@ -157,6 +157,7 @@ Friend Class ViewSez
 
 ErrCrea:
         ' Errors are only shown to the user and are not passed on to the caller.
+        FileClose(h)
         MsgBox(Err.Description, MsgBoxStyle.ApplicationModal, Nothing)
 
     End Sub
@@ -269,8 +270,8 @@ ErrCrea:
                             CAD.dwPrint(tx, P1.X, P1.Y, sx, rad, ColorTranslator.FromOle(ColorText))
                         End If
                     Else
-                        ' At j = 1 this reads cols(0), whose X is 0.
-                        P1.X = cols(j - 1).X
+                        ' The label is centred on the vertical of point j.
+                        P1.X = cols(j).X
                         P2.X = cols(j).X
                         P1.X = P1.X + (P2.X - P1.X) * 0.5 + CAD.TextHeight(sx) * 0.5
                         P1.Y = YB - Cy + CAD.TextWidth(tx, sx) * 0.5
@@ -289,8 +290,10 @@ ErrCrea:
         ss(2) = "" & Utility.Lr(50525, "") & " V=1:" & ScaY
         ' With no Nome, ss(3) stays empty but its frame is still drawn.
         If Len(Nome) > 0 Then ss(3) = "" & (Nome)
-        ss(4) = "" & Utility.Lr(50526, "") & " = " & Fmt(BaseQ * 100, 2)
+        ss(4) = "" & Utility.Lr(50526, "") & " = " & Fmt(BaseQ * ScaY, 2)
         ' Each note line is two small font heights tall.
+        sx = HFontSmall
+        If sx = 0 Then sx = 1
         RY = sx + sx
         YB = BaseQ + RY
         P2.X = X1 + sx * 15
