@@ -152,6 +152,15 @@ Public Class CalculationJobsTests
             Assert.Equal(2, UBound(Bacino(1).SezioniChiusura(2).QRazionale))
             Assert.Equal(50S, Bacino(1).SezioniChiusura(2).Sezione.Esondazione(2).tr)
         End With
+        ' A grid filled to its last row keeps every return period.
+        f = New Form_DatiGenerali
+        f.Show()
+        Dim n = f.Fg2.Rows.Count - 1
+        For j = 1 To n
+            f.Fg2(j, 1) = "d" & j : f.Fg2(j, 2) = 10 * j
+        Next
+        f._Commandg_1.PerformClick()
+        Assert.Equal(n, UBound(Bacino(1).DatiGen.tr))
     End Sub
 
     ' The frame's note, the trial's disabled TCEV choice.
@@ -519,6 +528,12 @@ Public Class CalculationJobsTests
                                                           End Sub)
         Assert.Equal({0.0F, 0.55F, 0.55F, 0.65F}, Bacino(1).DatiGen.OpzMp.HIM)
         Assert.Equal(CSng(0.1), Bacino(1).DatiGen.OpzMp.PassoDH)
+        ' With a single closing section the heights are checked against it, with no message.
+        ReDim Preserve Bacino(1).SezioniChiusura(1)
+        Assert.Equal(0, Messaggi(Sub() ConFinestra(Of FRM_OPZCALCOLO)(Sub() Esegui(5250), Sub(f)
+                                                                                            f._OptM_1.Checked = True
+                                                                                            f._Commandg_1.PerformClick()
+                                                                                        End Sub)))
     End Sub
 
     ' Section at y = 1000, T = 10: Q/V = 6/4.907 = 1.223 m², first level above it 0.20 (A 1.24),

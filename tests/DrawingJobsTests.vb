@@ -280,6 +280,10 @@ Public Class DrawingJobsTests
         Assert.Equal({3, 1, 2}, {UBound(B().Mcoord), UBound(B().VQCoord), UBound(B().ACoord)})
         Assert.Equal({50.0, 40, 130}, {B().Mcoord(3).x, B().Mcoord(3).Y, B().Mcoord(3).z})
         Assert.Equal(130, fd.dExt.Max.z)
+        ' Imported again, it replaces the channel.
+        Answer(Typed(Path.Combine(dir, "basin.cad")))
+        Cmd(50630)
+        Assert.Equal(2, UBound(B().ACoord))
     End Sub
 
     <Fact>
@@ -355,6 +359,14 @@ Public Class DrawingJobsTests
         Assert.Equal(8, UBound(B().Mcoord))
         Assert.Equal({10.0, 80}, {B().Mcoord(1).x, B().Mcoord(8).x})
         Assert.Equal({450.0, 300, 185}, {B().AsteSecondarieCoord(1).Mcoord(1).x, B().AsteSecondarieCoord(1).Mcoord(1).Y, B().AsteSecondarieCoord(1).Mcoord(1).z})
+        ' A grid with no blank row keeps every row.
+        Dim g As New C1.Win.FlexGrid.C1FlexGrid
+        g.Rows.Count = 4 : g.Cols.Count = 6
+        For r = 1 To 3
+            g(r, 1) = CStr(r) : g(r, 2) = CStr(r * 10) : g(r, 3) = "5"
+        Next
+        Module_Flex.Save_VerticiBacino(g, 1)
+        Assert.Equal(3, UBound(B().Mcoord))
     End Sub
 
     <Fact>
@@ -391,6 +403,23 @@ Public Class DrawingJobsTests
         Cmd(4120)
         img = Objects(1)
         Assert.Equal({10.0, 20, 800, 400}, {img.XPos, img.YPos, img.Width, img.Height})
+        ' With the image file gone (its message closed), a later activation keeps what was typed
+        ' and OK keeps the size.
+        img.bitmap = Path.Combine(dir, "gone.png")
+        sel.SetValue(fd, sv)
+        Answer(Sub(f)
+                   Dim c = DirectCast(f, Form_CalibraRaster)
+                   Using t As New Timer With {.Interval = 50, .Enabled = True}
+                       AddHandler t.Tick, Sub() Application.OpenForms.Cast(Of Form)().Where(Function(m) m IsNot c AndAlso m.Modal).ToList().ForEach(Sub(m) m.Close())
+                       Raise(c, "OnActivated", EventArgs.Empty)
+                       c.TB_x.Text = "40"
+                       Raise(c, "OnActivated", EventArgs.Empty)
+                   End Using
+                   c.B_Ok.PerformClick()
+               End Sub)
+        Cmd(4120)
+        img = Objects(1)
+        Assert.Equal({40.0, 20, 800, 400}, {img.XPos, img.YPos, img.Width, img.Height})
         Cmd(2040)
         Assert.Equal(0, Objects.Count)
     End Sub
@@ -448,6 +477,14 @@ Public Class DrawingJobsTests
         Click(500, 300)
         Assert.Equal(3, UBound(B().VQCoord))
         Assert.Equal(700, B().VQCoord(2).x)
+        ' A vertex deletion on a secondary channel that the basin no longer has does nothing.
+        ReDim Preserve Bacino(1).AsteSecondarieCoord(0)
+        Dim n = UBound(B().Mcoord)
+        Cmd(4150)
+        Mouse("Move", B().Mcoord(1).x, B().Mcoord(1).Y, MouseButtons.None)
+        Cmd(4160)
+        Click(B().Mcoord(1).x, B().Mcoord(1).Y)
+        Assert.Equal(n, UBound(B().Mcoord))
     End Sub
 
     <Fact>
@@ -515,6 +552,10 @@ Public Class DrawingJobsTests
         Cmd(20040)
         Assert.Equal(3, UBound(B().AsteSecondarieCoord))
         Assert.Equal(5, Forms.MDIForm1.RCB_InputVertici.Items.Count)
+        ' Cancel, after its message, keeps the channels.
+        Answer(Press("Cancel", DialogResult.Cancel), Press("OK", DialogResult.OK))
+        Cmd(20040)
+        Assert.Equal(3, UBound(B().AsteSecondarieCoord))
     End Sub
 
     <Fact>
@@ -697,6 +738,13 @@ Public Class DrawingJobsTests
         Assert.Equal("kept", NomeFile)
         fd.Legge_Dati(Path.Combine(dir, "none.Gfp"))
         Assert.Equal(0, Objects.Count)
+        ' Opening over an unsaved drawing whose save dialog is cancelled keeps the drawing.
+        Import(BasinTxt())
+        NomeFile = hydrologicrisk.My.MyProject.Application.Info.DirectoryPath & "\Temp.Gfp"
+        Da_Salvare = True
+        Answer(Press("Yes", DialogResult.Yes), Press("Cancel", DialogResult.Cancel))
+        fd.Apri(Path.Combine(dir, "none.Gfp"))
+        Assert.Equal(8, UBound(B().Mcoord))
     End Sub
 
     <Fact>

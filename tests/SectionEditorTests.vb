@@ -296,6 +296,14 @@ Public Class SectionEditorTests
         ed._TxtV1_1.Text = "0.001"
         Assert.Equal({"20.000", "14.000", "1.429", "2.000"}, {ed.TxtA.Text, ed.TxtCB.Text, ed.TxtCRI.Text, ed.Text3.Text})
         Assert.Equal({"1.203", "24.067", "2.074", "0.800", "3.008"}, {ed._TxtV1_2.Text, ed._TxtV1_3.Text, ed._TxtV1_4.Text, ed._TxtV1_5.Text, ed._TxtV1_6.Text})
+        ' A level above the banks of a section starting at 0 cuts the wall raised there: trapezoid
+        ' 6 wide at 100, 13 at 103.5, cut at 104: (6 + 13) / 2 * 3.5 + 13 * 0.5 = 39.75 m².
+        Dim pts = {0, 0, 0, 103.5, 3.5, 100, 9.5, 100, 13, 103.5}
+        Dim sez = Enumerable.Range(0, 5).Select(Function(i) New Module_Grafica.Coord With {.x = pts(2 * i), .Y = pts(2 * i + 1)}).ToArray()
+        Dim wet() As Module_Grafica.Coord = Nothing, cuts() As Module_Grafica.Coord = Nothing, area As Single
+        Assert.True(Module_hydraulicis.ToGenerateSecion(104, Module_hydraulicis.CoordinateTemp(sez), wet, cuts, ""))
+        Module_Calculation.Gauss(wet, area, 0, 0)
+        Assert.Equal(39.75, area, 2)
     End Sub
 
     ' The slope of a section is positive when loaded: a negative one changes sign, none becomes 4E-04.

@@ -277,6 +277,10 @@ Public Class TcevTests
         Assert.True(blu(disegno(t, AddressOf TCEV.Formula.DrawCurvaCrescita)) > 100)
         t.SetParametriGumbel(0.1, 45.5)
         Assert.False(uguali(gumbelVuoto, disegno(t, AddressOf TCEV.Formula.DrawGumbel)))
+        ' A panel narrower than the smallest font still draws.
+        Using b As New Bitmap(20, 90), g = Graphics.FromImage(b)
+            TCEV.Formula.DrawTcev(g, b.Size, t)
+        End Using
     End Sub
 
     <Fact>

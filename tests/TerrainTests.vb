@@ -89,6 +89,13 @@ Public Class TerrainTests
         Dim h As Double
         c(1).GetPoint(2, x1, y1, h)
         Assert.Equal(110, h, 6)
+        ' The heights the mesher fills in lie on the plane of the data (off the hull's last edge).
+        c = New Collection From {Ring(cEnumModel.csHull, 0, 0, 10, 0, 10, 10, 0, 10)}
+        m = New AnisotropicTriangulator().GetTriangleMesh(Grid(5, 2.5, Function(u, v) 100 + u + 2 * v), c, True, 200, 25, True)
+        For i = 1 To m.PointCount
+            m.GetPoint(i, x1, y1, z1)
+            If x1 < 9.999 Then Assert.Equal(100 + x1 + 2 * y1, z1, 6)
+        Next
     End Sub
 
     ' Job 5: two overlapping meshes rebuilt on one shared boundary.
@@ -250,6 +257,10 @@ Public Class TerrainTests
         q.GetQuad(16, c(0), c(1), c(2), c(3), c(4), c(5), c(6), c(7), c(8), c(9), c(10), c(11))
         Assert.Equal({10.0, 10.0, 20.0}, c.Skip(6).Take(3).Select(Function(v) Math.Round(v, 6)))
         Assert.InRange(c(2), 14, 16)
+        ' Data away from the origin are gridded over their own extent.
+        p.Translate(100, 100, 0)
+        p.GetKriging().GetQuad(1, c(0), c(1), c(2), c(3), c(4), c(5), c(6), c(7), c(8), c(9), c(10), c(11))
+        Assert.Equal({100.0, 100.0, 0.0}, c.Take(3).Select(Function(v) Math.Round(v, 6)))
         Dim m = Tin(Grid(6, 2, Function(u, v) u + v))
         m.KrigeSet(cKrigingConstants.KG_DEFAULT)
         Assert.Equal(24 * 24, m.GetKriging().QuadCount)
@@ -543,6 +554,9 @@ Public Class TerrainTests
         Dim n = m.TriangleCount
         m.ButterflySubdivision(1)
         Assert.Equal(4 * n, m.TriangleCount)
+        m = Plane()
+        m.ButterflySubdivision(2)
+        Assert.Equal(16 * n, m.TriangleCount)
     End Sub
 
     ' A square resampling in 4 x 4 cells takes every cell, the last corner one too.
