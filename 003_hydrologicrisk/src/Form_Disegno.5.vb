@@ -5,7 +5,7 @@ Imports C1.Win.FlexGrid
 Imports Geostru
 Imports Geostru.Math
 Imports Geostru.xDirectCad
-Imports WinForms.DataVisualization.Charting
+Imports System.Windows.Forms.DataVisualization.Charting
 Imports Geostru.Terrain
 Imports hydrologicrisk.Module_Constants
 Imports hydrologicrisk.Module_Flex

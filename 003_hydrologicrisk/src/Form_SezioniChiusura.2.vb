@@ -4,7 +4,7 @@ Imports Dormeto.TCEV
 Imports Dormeto.Terrain
 Imports Dormeto.Updater
 Imports Geostru.xDirectCad.GeoStruCad
-Imports WinForms.DataVisualization.Charting
+Imports System.Windows.Forms.DataVisualization.Charting
 
 Partial Friend Class Form_SezioniChiusura
     Inherits System.Windows.Forms.Form
