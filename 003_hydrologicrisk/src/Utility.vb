@@ -492,31 +492,31 @@ fine:
 
         Dim notifyIcon As New NotifyIcon()
         ReleaseNotifyIconOnClose(notifyIcon)
-            ' The clipboard is cleared first, then filled with a fixed 1920 x 1080 view.
-            My.Computer.Clipboard.Clear()
-            My.Computer.Clipboard.SetImage(c.GetBitmapCurrentView(1920, 1080))
-            notifyIcon.Icon = nIco
-            notifyIcon.Visible = True
+        ' The clipboard is cleared first, then filled with a fixed 1920 x 1080 view.
+        My.Computer.Clipboard.Clear()
+        My.Computer.Clipboard.SetImage(c.GetBitmapCurrentView(1920, 1080))
+        notifyIcon.Icon = nIco
+        notifyIcon.Visible = True
 
-            notifyIcon.BalloonTipTitle = softwareName
-            notifyIcon.BalloonTipText = aq.gk(8504)
-            notifyIcon.BalloonTipIcon = ToolTipIcon.Info
-            ' NotifyIcon.Text has a length limit and throws when it is exceeded, so a long name
-            ' can fail here.
-            notifyIcon.Text = softwareName & aq.gk(8204)
-            notifyIcon.ShowBalloonTip(2000)
+        notifyIcon.BalloonTipTitle = softwareName
+        notifyIcon.BalloonTipText = aq.gk(8504)
+        notifyIcon.BalloonTipIcon = ToolTipIcon.Info
+        ' NotifyIcon.Text has a length limit and throws when it is exceeded, so a long name
+        ' can fail here.
+        notifyIcon.Text = softwareName & aq.gk(8204)
+        notifyIcon.ShowBalloonTip(2000)
     End Sub
 
     Public Sub Notify(title As String, nIco As Icon, message As String)
         Dim notifyIcon As New NotifyIcon()
         ReleaseNotifyIconOnClose(notifyIcon)
-            notifyIcon.Icon = nIco
-            notifyIcon.Visible = True
-            notifyIcon.BalloonTipTitle = title
-            notifyIcon.BalloonTipText = message
-            notifyIcon.BalloonTipIcon = ToolTipIcon.Info
-            notifyIcon.Text = title
-            notifyIcon.ShowBalloonTip(2000)
+        notifyIcon.Icon = nIco
+        notifyIcon.Visible = True
+        notifyIcon.BalloonTipTitle = title
+        notifyIcon.BalloonTipText = message
+        notifyIcon.BalloonTipIcon = ToolTipIcon.Info
+        notifyIcon.Text = title
+        notifyIcon.ShowBalloonTip(2000)
     End Sub
 
     Private Sub ReleaseNotifyIconOnClose(icon As NotifyIcon)
