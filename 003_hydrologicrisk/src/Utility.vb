@@ -520,7 +520,11 @@ fine:
     End Sub
 
     Private Sub ReleaseNotifyIconOnClose(icon As NotifyIcon)
-        Dim release As EventHandler = Sub(sender As Object, e As EventArgs) icon.Dispose()
+        Dim release As EventHandler = Nothing
+        release = Sub(sender As Object, e As EventArgs)
+                      RemoveHandler Application.ApplicationExit, release
+                      icon.Dispose()
+                  End Sub
         AddHandler icon.BalloonTipClosed, release
         AddHandler icon.BalloonTipClicked, release
         AddHandler Application.ApplicationExit, release
