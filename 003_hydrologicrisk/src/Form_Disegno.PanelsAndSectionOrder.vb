@@ -324,7 +324,7 @@ BadNews:
         ZUltimoPunto = Z
         With Bacino(Num)
             Select Case uni
-                Case "ft"
+                Case lr(87967) 'bacino
                     ' Rows beyond the array are not added. The user only gets a message.
                     If i <= UBound(.Mcoord) Then
                         .Mcoord(i).x = X
@@ -341,7 +341,7 @@ BadNews:
                     Else
                         Gosub_Check()
                     End If
-                Case "A.OP"
+                Case lr(87969) 'asta principale
                     If i <= UBound(.ACoord) Then
                         .ACoord(i).x = X
                         .ACoord(i).Y = Y
@@ -349,7 +349,7 @@ BadNews:
                     Else
                         Gosub_Check()
                     End If
-                Case "A.S"
+                Case lr(87980) 'asta secondaria
                     If i <= UBound(.AsteSecondarieCoord(IndiceAstaSecondaria).Mcoord) Then
                         .AsteSecondarieCoord(IndiceAstaSecondaria).Mcoord(i).x = X
                         .AsteSecondarieCoord(IndiceAstaSecondaria).Mcoord(i).Y = Y
