@@ -653,6 +653,14 @@ Public Class DrawingJobsTests
         Assert.Equal(0, CInt(B().SezioniChiusura(1).Generazioneautomaticabacino))
         fd.ChkSottobacini.CheckState = CheckState.Checked
         Assert.True(UBound(B().SezioniChiusura(1).CoordinateBacino) > 2, "generated again")
+        ' The colour table's button saves its filled rows, the count first.
+        fd.FgColor(1, 1) = "1.5" : fd.FgColor(2, 1) = "3" : fd.FgColor(3, 1) = ""
+        Raise(fd.Command1, "OnClick", EventArgs.Empty)
+        FileOpen(9, WritePath("ColorInundation.ZHC"), OpenMode.Binary, OpenAccess.Read)
+        Dim n As Short, h(2) As Double
+        FileGet(9, n) : FileGet(9, h(0)) : FileGet(9, h(0)) : FileGet(9, h(1)) : FileGet(9, h(0)) : FileGet(9, h(2))
+        FileClose(9)
+        Assert.Equal({2.0, 1.5, 3}, {n, h(1), h(2)})
     End Sub
 
     <Fact>

@@ -80,11 +80,17 @@ Partial Friend Class Form_Disegno
 
 #End Region
 
+    ' One row of the flood colour table as ColorInundation.ZHC stores it.
+    Private Structure FasciaColore
+        Dim HMin As Double
+        Dim HMax As Double
+    End Structure
+
     Private Sub Command1_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles Command1.Click
         On Error GoTo BadNews
         Dim c As Short
         Dim F As Short
-        Dim Q() = Nothing ' viene ridefinita dopo
+        Dim Q() As FasciaColore ' viene ridefinita dopo
         ' Counting stops at the first row whose column 1 evaluates to zero. For example, if rows
         ' 1-3 are filled and row 4 is empty, F = 3.
         For C = 1 To FgColor.Rows.Count - 1
