@@ -283,6 +283,8 @@ Public Class CalculationJobsTests
             End With
         Next
         Dim h10 As Object = Nothing
+        ' A stored law with fewer return periods than the basin is grown to the basin's three.
+        ReDim Preserve Legge_Pioggia(1)
         ConFinestra(Of Form_LeggePioggia)(Sub() Esegui(5230), Sub(f)
                                                                  f.SSCommand2.PerformClick()
                                                                  h10 = f.Fg3(1, 2)
@@ -293,6 +295,8 @@ Public Class CalculationJobsTests
         Assert.Equal(0.33F, Legge_Pioggia(1).n)
         Assert.Equal(41.16, Legge_Pioggia(1).a, 2)
         Assert.Equal(5, UBound(DatiPluviometrici))
+        Assert.Equal(100S, Legge_Pioggia(3).TempoRitorno)
+        Assert.True(Legge_Pioggia(3).a > Legge_Pioggia(2).a)
     End Sub
 
     ' The data grid's Ins/Del (rows with numbers), the log-scale boxes, Copy Graph; the Gumbel and

@@ -473,10 +473,12 @@ Friend Class Form_LeggePioggia
 
 
         ' Legge_Pioggia is extended only when the basin has more return periods. The T values of
-        ' every row are then taken from the basin, and Preserve keeps the existing depths.
+        ' every row are then taken from the basin, Preserve keeps the existing depths and the new
+        ' entries get an empty depth table.
         If LungTmp > UBound(Legge_Pioggia) Then
             ReDim Preserve Legge_Pioggia(LungTmp)
             For i = 1 To LungTmp
+                If Legge_Pioggia(i).Altezze Is Nothing Then Legge_Pioggia(i).Initialize()
                 Legge_Pioggia(i).TempoRitorno = Bacino(1).DatiGen.tr(i).Valore
             Next i
         End If
