@@ -328,6 +328,10 @@ Public Class CalculationJobsTests
         Clipboard.Clear()
         f.mnucopiag.PerformClick()
         Assert.True(Clipboard.ContainsImage())
+        ' Copy takes the grid the user works in.
+        f.Fg4(1, 7) = "41.5" : f.Fg4.Select(1, 7) : f.ActiveControl = f.Fg4
+        f.mnucopy.PerformClick()
+        Assert.Equal("41.5", Clipboard.GetText().Trim())
         Assert.Equal(0.0F, f.Hmax(1S, 0.2F, 20))
         Dim a, n As Single
         f.Hcrit_Fattori(10, 30, 30 * 3 ^ 0.4F, 30 * 6 ^ 0.4F, 30 * 12 ^ 0.4F, 30 * 24 ^ 0.4F, n, a)

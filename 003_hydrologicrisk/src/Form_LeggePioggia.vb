@@ -550,7 +550,10 @@ Friend Class Form_LeggePioggia
     Public Sub mnucopy_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnucopy.Click
         ' lancia la routine di GLIST che copia il testo dalla grid
         On Error Resume Next
-        Call Flex_Copia_Incolla_Seleziona(Fg2, OPERAZIONEFLEX.FLxCOPIA, False)
+        Dim ff As C1.Win.FlexGrid.C1FlexGrid = Fg2
+        If Me.ActiveControl.Name = "Fg3" Then ff = Fg3
+        If Me.ActiveControl.Name = "Fg4" Then ff = Fg4
+        Call Flex_Copia_Incolla_Seleziona(ff, OPERAZIONEFLEX.FLxCOPIA, False)
 
     End Sub
 	
