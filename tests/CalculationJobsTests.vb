@@ -493,6 +493,12 @@ Public Class CalculationJobsTests
             Bacino(1).SezioniChiusura(1).PendenzaBacino = 0.2
             f.CmpParametri.SelectedIndex = f.CmpParametri.Items.IndexOf("Nash")
             Assert.Equal({"3.74", "2.33"}, {f.TXTK.Text, f.TXTN.Text})
+            ' Hand-edited K and n, saved, are shown again when the window opens anew.
+            f.TXTK.Text = "5.00" : f.TXTN.Text = "3.00"
+            f.SSCommand2.PerformClick()
+            Esegui(5280)
+            f = hydrologicrisk.My.MyProject.Forms.Form_OndaPiena
+            Assert.Equal({"5.00", "3.00"}, {f.TXTK.Text, f.TXTN.Text})
         Finally
             hydrologicrisk.My.MyProject.Forms.MDIForm1.ClosableTabControl1.CloseForm(f)
         End Try

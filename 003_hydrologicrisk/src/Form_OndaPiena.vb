@@ -206,8 +206,6 @@ Friend Class Form_OndaPiena
 		With Bacino(1).SezioniChiusura(Jsez)
 			TxtPasso.Text = Format(.Idrogramma.PassoCalcolo, "0.00")
 			TxtTmax.Text = Format(.Idrogramma.TempoMax, "0.00")
-			TXTN.Text = Format(.Idrogramma.n, "0.00")
-			TXTK.Text = Format(.Idrogramma.K, "0.00")
 			' The area is stored in m² and shown in km².
 			TxtSEZA.Text = Format(Bacino(1).SezioniChiusura(Jsez).AreaBacino / 1000000, "0.00")
 			TxtSEZTC.Text = Format(Bacino(1).SezioniChiusura(Jsez).Tc, "0.00")
@@ -217,9 +215,13 @@ Friend Class Form_OndaPiena
 				TxtLeggeA.Text = Legge_Pioggia(PP).a
 				TxtLeggeN.Text = Legge_Pioggia(PP).n
 			End If
-			' Changing the index here raises CmpParametri_SelectedIndexChanged, which replaces the
-			' stored K and n in TXTK and TXTN with freshly estimated values.
+			' Changing the index here raises CmpParametri_SelectedIndexChanged, which puts freshly
+			' estimated values in TXTK and TXTN; the stored K and n then replace them, once stored.
 			CmpParametri.SelectedIndex = .Idrogramma.MetodoCalcoloParametri
+			If .Idrogramma.K <> 0 Or .Idrogramma.n <> 0 Then
+				TXTN.Text = Format(.Idrogramma.n, "0.00")
+				TXTK.Text = Format(.Idrogramma.K, "0.00")
+			End If
 		End With
 		Exit Sub
 L0:
