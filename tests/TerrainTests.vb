@@ -213,8 +213,8 @@ Public Class TerrainTests
         Assert.Equal(Math.Abs(vx), Math.Abs(vz), 6)
     End Sub
     ' Job 9: marching cubes turns a point cloud into a surface, with the case tables read from
-    ' Algorithms\Marching.bin. Each grid node holds the distance to the list's last point near it,
-    ' so the surface is a small sphere around that point.
+    ' Algorithms\Marching.bin. Each grid node holds the distance to its nearest point, so the
+    ' surface is small spheres around the points near the grid, here (0,0,0) and (0.5,0.5,0.5).
     <Fact>
     Public Sub Job09_MarchingCubes()
         Dim p = Ring(cEnumModel.tdPoint, 0, 0, 12, 0, 12, 12, 0, 12)
@@ -233,6 +233,17 @@ Public Class TerrainTests
         For i = 1 To m.PointCount
             m.GetPoint(i, x, y, z)
             Assert.InRange(Math.Sqrt((x - 0.5) ^ 2 + (y - 0.5) ^ 2 + (z - 0.5) ^ 2), 1, 3)
+        Next
+        ' A far point listed last does not take over the nodes nearer the first: the grid's
+        ' distances run from 0.87 to 16.45, so the iso level is 2.43 and the surface a sphere
+        ' of that radius around (0,0,0).
+        Dim two = Ring(cEnumModel.tdPoint, 0, 0)
+        two.AddVertex(12, 12, 12)
+        m = two.MC(1)
+        Assert.True(m.TriangleCount > 20)
+        For i = 1 To m.PointCount
+            m.GetPoint(i, x, y, z)
+            Assert.InRange(Math.Sqrt(x ^ 2 + y ^ 2 + z ^ 2), 2.3, 2.45)
         Next
     End Sub
 

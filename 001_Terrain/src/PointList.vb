@@ -500,23 +500,26 @@ Public Class PointList
                 cPnt.X = GridBBox.Min.X + Res * (j - 1)
                 For i = 1 To nY
                     cPnt.Y = GridBBox.Min.Y + Res * (i - 1)
-                    ' A node keeps the distance to the last vertex in list order within Rad; nodes
-                    ' with none stay 0.
+                    ' A node keeps the distance to its nearest vertex within Rad; nodes with none
+                    ' stay 0. MinD and MaxD span the distances kept.
+                    Sig = Rad
                     For Idx = 1 To Count
                         tmpPt = Vert(Idx)
                         dD = dist3(tmpPt.X, tmpPt.Y, tmpPt.Z, cPnt.X, cPnt.Y, cPnt.Z)
-                        If dD < Rad Then
+                        If dD < Sig Then
                             Sig = dD
-                            '/* localizzazione maxG */
-                            If Sig > MaxD Then
-                                MaxD = Sig
-                            End If
-                            If Sig < MinD Then
-                                MinD = Sig
-                            End If
                             XYZVal(j, i, k) = Sig
                         End If
                     Next Idx
+                    If Sig < Rad Then
+                        '/* localizzazione maxG */
+                        If Sig > MaxD Then
+                            MaxD = Sig
+                        End If
+                        If Sig < MinD Then
+                            MinD = Sig
+                        End If
+                    End If
                 Next i
             Next j
         Next k
