@@ -193,6 +193,11 @@ Public Class TerrainTests
         Dim other = Ring(cEnumModel.tdPolygon, 5, 5, 15, 5, 15, 15, 5, 15, 5, 5)
         Dim x = sq.BooleanXOR(other)
         Assert.NotNull(x)
+        ' The open outline's closing side is not walked, so the square's bottom side meets it
+        ' once: that side is left out, and no end at the origin comes into the result.
+        x = sq.BooleanXOR(Ring(cEnumModel.tdPolygon, 2, -5, 8, -5, 8, 5, 2, 5))
+        Assert.Equal(0, x.FindPoint(0, 0))
+        Assert.Equal({2, 3}, {x.FindPoint(8, 5), x.FindPoint(2, 5)})
         Dim band = Ring(cEnumModel.tdPolyline, 1, 5, 11, 5)
         band.OffSet(1)
         band.GetSurfaceArea(area, mid)

@@ -41,7 +41,7 @@ Public Class PointList
     ''' Collects the parts of Me's edges inside PLPolygon and the parts of PLPolygon's edges inside
     ''' Me, then joins them with LinesToPointList. An edge with both ends inside is kept whole. One
     ''' with a single end inside is cut at the first crossing. One with both ends outside keeps the
-    ''' span between its first and second crossings.
+    ''' span between its first and second crossings, and is left out when there is no second.
     ''' </summary>
     Public Function BooleanXOR(ByRef PLPolygon As PointList) As PointList
         Dim idx, idxC As Integer
@@ -107,7 +107,7 @@ Public Class PointList
                                                     tmpPt.X, tmpPt.Y,, 0, 0, 2) Then
                         mLin(cLin).v2 = tmpPt
                     Else
-                        System.Diagnostics.Debugger.Break()
+                        cLin = cLin - 1
                     End If
                 End If
             End If
@@ -148,7 +148,7 @@ Public Class PointList
                                                     tmpPt.X, tmpPt.Y,, 0, 0, 2) Then
                         mLin(cLin).v2 = tmpPt
                     Else
-                        System.Diagnostics.Debugger.Break()
+                        cLin = cLin - 1
                     End If
                 End If
             End If
