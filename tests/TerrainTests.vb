@@ -315,6 +315,8 @@ Public Class TerrainTests
         d = IO.File.ReadAllLines(Tmp("m.dxf"))
         Assert.Equal(3 * m.TriangleCount, d.Count(Function(l) l = "3DFACE"))
         Assert.Equal(3 * m.TriangleCount, d.Count(Function(l) l = "13"))
+        ' Without a colour the entities carry no colour group.
+        Assert.DoesNotContain("62", d)
         p.SaveToDXF(Tmp("p.dxf"), 1, 2, False, False)
         d = IO.File.ReadAllLines(Tmp("p.dxf"))
         Assert.Equal({"0", "VERTEX", "8", "1050"}, d.Take(4))

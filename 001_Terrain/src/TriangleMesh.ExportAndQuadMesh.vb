@@ -2,7 +2,7 @@ Partial Public Class TriangleMesh
 
 
 
-	Public Sub SaveToDXF(ByRef FileName As String, ByRef OpenMode As Integer, ByRef SaveMode As Integer, ByRef AddHeader As Boolean, ByRef AddEOF As Boolean, Optional ByRef Color As Integer = Nothing)
+	Public Sub SaveToDXF(ByRef FileName As String, ByRef OpenMode As Integer, ByRef SaveMode As Integer, ByRef AddHeader As Boolean, ByRef AddEOF As Boolean, Optional ByRef Color As Integer = -1)
 
 		Dim i As Integer
 		Dim File As Integer
