@@ -141,9 +141,16 @@ Partial Public Class TriangleMesh
                 p22(5) = p21(4)
                 p22(6) = p21(5)
         End Select
-        Tr(T1).A = p22(1)
-        Tr(T1).b = p22(2)
-        Tr(T1).C = p22(1)
+        ' p22(1) and p22(4) hold the shared P2. Of the other two, the one that is not P1 lies
+        ' opposite the edge and is kept in p22(2) and p22(5); the swapped edge joins these two.
+        If Equal(p22(2), P1, False) Then p22(2) = p22(3)
+        If Equal(p22(5), P1, False) Then p22(5) = p22(6)
+        Tr(T1).A = p22(2)
+        Tr(T1).b = p22(5)
+        Tr(T1).C = P1
+        Tr(T2).A = p22(2)
+        Tr(T2).b = p22(5)
+        Tr(T2).C = P2
     End Sub
 
     ''' <summary>
