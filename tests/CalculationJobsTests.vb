@@ -188,6 +188,9 @@ Public Class CalculationJobsTests
                                                             GetType(Control).GetMethod("OnLeave", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(s._Text1_2, {EventArgs.Empty})
                                                             s.Load_Text(1)
                                                             area = s._Text1_1.Text
+                                                            ' The group node loads nothing: leaving a box that still shows section 1 leaves section 0 as it is.
+                                                            s.Trv.SelectedNode = s.Trv.Nodes.Find("sintesi", True)(0)
+                                                            GetType(Control).GetMethod("OnLeave", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(s._Text1_2, {EventArgs.Empty})
                                                         End Sub)
         With Bacino(1).SezioniChiusura(0)
             Assert.Equal(4000000.0F, .AreaBacino)

@@ -99,7 +99,8 @@ Partial Friend Class Form_Sintesi
         ' never raises.
         On Error Resume Next
         Dim i As Short
-        If Trv.SelectedNode.Name = "Progetto" Then Exit Sub
+        ' Only the nodes that Trv_NodeClick loads, the basin and the sections, are written back.
+        If Trv.SelectedNode.Name <> "bacino" And Microsoft.VisualBasic.Right(Trv.SelectedNode.Name, 2) <> "Sc" Then Exit Sub
         ' Val reads only the leading digits of a node key, so "3Sc" gives section 3; any key with
         ' no leading digits gives section 0.
         i = CShort(Val(Trv.SelectedNode.Name))
