@@ -253,6 +253,17 @@ Public Class DrawingJobsTests
         fd.AzzeraDisegno(True)
         fd.DoActionExecute_FormDisegno(New C1.Win.Ribbon.RibbonListItem(New C1.Win.Ribbon.RibbonButton("x")) With {.Tag = 99999, .ToolTip = p})
         Assert.Equal(8, UBound(B().Mcoord))
+
+        ' A truncated copy says that its read failed.
+        Dim cut = Path.Combine(dir, "cut" & Path.GetFileName(p))
+        File.WriteAllBytes(cut, File.ReadAllBytes(p).Reverse().Skip(8).Reverse().ToArray())
+        Dim shown As String = Nothing
+        Answer(Sub(f)
+                   shown = f.GetType().Name
+                   f.Close()
+               End Sub)
+        fd.DoActionExecute_FormDisegno(New C1.Win.Ribbon.RibbonListItem(New C1.Win.Ribbon.RibbonButton("x")) With {.Tag = 99999, .ToolTip = cut})
+        Assert.Equal("MessageBoxForm", shown)
     End Sub
 
     <Fact>

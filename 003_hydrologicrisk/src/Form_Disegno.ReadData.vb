@@ -142,6 +142,8 @@ Partial Friend Class Form_Disegno
 
     FileGet(FileNum, dExt)
     FileClose(FileNum)
+    ' A read or conversion that failed above is reported; what was read stays loaded.
+    If Err.Number <> 0 Then MsgBox(Lr(50403) + vbNewLine & Lr(50429) & Str(Err.Number) + vbCrLf & Err.Description, MsgBoxStyle.Critical, Lr(50404))
 
 
     ' The tools are rebuilt only after all data is loaded.
