@@ -107,8 +107,13 @@ Public Class ReportJobsTests
         InMainWindow(Sub()
                          FillBasin()
                          ChooseSections(1, 1)
+                         ' A shape factor of the whole basin only; the section's critical velocity.
+                         Bacino(1).SezioniChiusura(0).FattoreFormaBacino = 1.5
+                         Bacino(1).SezioniChiusura(1).Sezione.MotoUniforme.Vm = 2.5 : Bacino(1).SezioniChiusura(1).Sezione.MotoUniforme.Vcrit = 3.75
                          Cmd(20010)
                          Dim text = ReportText(), s0 = Bacino(1).SezioniChiusura(0)
+                         Assert.Single(System.Text.RegularExpressions.Regex.Matches(text, "502871\.5"))
+                         Assert.Contains(vbTab & "503573.75", text)
                          Assert.Equal(1985025, s0.AreaBacino, 0)
                          Assert.Contains(": 50080: Job T", text)
                          Assert.Contains("502812.0 km²", text)

@@ -595,6 +595,8 @@ Module Module_Report
         StampaF(Tx, x1, True, 0, 3)
 
         For Y = 0 To UBound(Bacino(1).SezioniChiusura)
+            ' Cleared for each section, so an entry it leaves unset prints no line.
+            ReDim intestazione(16)
             With Bacino(1).SezioniChiusura(Y)
                 intestazione(0) = Utility.Lr(50280, "") & Trim(.Nome)
                 If .FattoreFormaBacino <> 0 Then intestazione(1) = Utility.Lr(50287, "") & .FattoreFormaBacino
@@ -821,9 +823,9 @@ Module Module_Report
             intestazione(6) = vbTab & Utility.Lr(50354, "") & VB6Replacer.Format(.Sezione.MotoUniforme.Q, Formato)
             intestazione(7) = ""
             intestazione(8) = vbTab & Utility.Lr(50355, "") & VB6Replacer.Format(.Sezione.MotoUniforme.Energia, Formato) & " m"
-            ' Critical depth prints only when it is positive.
+            ' Critical depth and velocity print only when positive.
             If .Sezione.MotoUniforme.Ycrit > 0 Then intestazione(9) = vbTab & Utility.Lr(50356, "") & VB6Replacer.Format(.Sezione.MotoUniforme.Ycrit, Formato) & " m"
-            If .Sezione.MotoUniforme.Vm > 0 Then intestazione(10) = vbTab & Utility.Lr(50357, "") & VB6Replacer.Format(.Sezione.MotoUniforme.Vm, Formato)
+            If .Sezione.MotoUniforme.Vcrit > 0 Then intestazione(10) = vbTab & Utility.Lr(50357, "") & VB6Replacer.Format(.Sezione.MotoUniforme.Vcrit, Formato)
             intestazione(11) = Separatore
             '
             For i = 1 To UBound(intestazione)
