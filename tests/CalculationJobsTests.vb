@@ -502,6 +502,13 @@ Public Class CalculationJobsTests
             Esegui(5280)
             f = hydrologicrisk.My.MyProject.Forms.Form_OndaPiena
             Assert.Equal({"5.00", "3.00"}, {f.TXTK.Text, f.TXTN.Text})
+            ' With no return periods there is no curve, and the results tab still opens.
+            ReDim Bacino(1).DatiGen.tr(0)
+            f.SSCommand2.PerformClick()
+            Esegui(5280)
+            f = hydrologicrisk.My.MyProject.Forms.Form_OndaPiena
+            f.SSTab1.SelectedIndex = 1
+            Assert.Equal(1, f.SSTab1.SelectedIndex)
         Finally
             hydrologicrisk.My.MyProject.Forms.MDIForm1.ClosableTabControl1.CloseForm(f)
         End Try

@@ -721,13 +721,16 @@ L0:
         B1 = ""
         With Bacino(1).SezioniChiusura(SezCorrente).Idrogramma
             ' All curves share one step and Tmax, so the times of curve 1 serve for every column.
-            For t = 1 To UBound(.OndaPiena_Renamed(1).t)
-                B1 = B1 & Chr(9) & Format(.OndaPiena_Renamed(1).t(t), Z)
-                For k = 1 To kk
-                    B1 = B1 & Chr(9) & Format(.OndaPiena_Renamed(k).Q(t), Z)
-                Next k
-                B1 = B1 & Chr(13)
-            Next
+            ' With no curve computed the table has no rows.
+            If UBound(.OndaPiena_Renamed) >= 1 Then
+                For t = 1 To UBound(.OndaPiena_Renamed(1).t)
+                    B1 = B1 & Chr(9) & Format(.OndaPiena_Renamed(1).t(t), Z)
+                    For k = 1 To kk
+                        B1 = B1 & Chr(9) & Format(.OndaPiena_Renamed(k).Q(t), Z)
+                    Next k
+                    B1 = B1 & Chr(13)
+                Next
+            End If
         End With
         StampaF(Tx, B1, False, 0, 1)
         StampaF(Tx, New String("-"c, 184) & Chr(13), False, 0, 1)
