@@ -1202,7 +1202,7 @@ Trovata:
             If j > nv Then j = 1
             If SEGMENT_INTERSECT(v(i).X, v(i).Y, v(j).X, v(j).Y, ySol.X, ySol.Y, xSol.X, xSol.Y) Then
                 Cross = LINE_INTERSECTION(v(i).X, v(i).Y, v(j).X, v(j).Y, ySol.X, ySol.Y, xSol.X, xSol.Y, d, Dt)
-                zI = Div(p1.z - (va * (d - p1.X) + vb * (Dt - p1.Y)), vc)
+                zI = p1.z - Div(va * (d - p1.X) + vb * (Dt - p1.Y), vc)
                 GoSub_AddPt(nPt, pt, d, Dt, zI)
             End If
         Next
