@@ -301,6 +301,16 @@ Public Class TcevTests
             serie.ConfirmButton.PerformClick()
             Assert.Equal(146.8, u.StatTcev.Campione.Dati(0))
             Assert.Equal("48.553", serie.MediaTextBox.Text)
+            ' A repeated measurement: the second value is also 146.8, then edited again; the selected one changes.
+            serie.BindingSourceDati.Position = 1
+            serie.EditButton.PerformClick()
+            serie.CurrTextBox.Text = "146.8"
+            serie.ConfirmButton.PerformClick()
+            serie.EditButton.PerformClick()
+            serie.CurrTextBox.Text = "53.1"
+            serie.ConfirmButton.PerformClick()
+            Assert.Equal({146.8, 53.1}, {u.StatTcev.Campione.Dati(0), u.StatTcev.Campione.Dati(1)})
+            Assert.Equal("48.553", serie.MediaTextBox.Text)
             ' Gumbel by moments from the toolbar; the parameters and the progress page show it.
             u.MomentiRadioButton.Checked = True
             u.StartToolStripButton.PerformClick()

@@ -179,7 +179,7 @@ Public Class SerieUser
 					BindingSourceDati.Position = p
 					AggiornaStatusBar()
 				Else
-					BindingSourceDati(BindingSourceDati.IndexOf(BindingSourceDati.Current)) = v
+					BindingSourceDati(BindingSourceDati.Position) = v
 					' Mono raises no ListChanged for this assignment; the reset (as in Sort_Click) repaints the list and raises it.
 					BindingSourceDati.ResetBindings(False)
 				End If
