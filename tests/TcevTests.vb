@@ -317,6 +317,24 @@ Public Class TcevTests
             Assert.Equal(u.StatTcev.Alfa.ToString("0.0000", Punto), u.AlfaTextBox.Text)
             Assert.Equal("Solution found", u.Avanzamento1.MessaggioLabel.Text)
             Assert.Equal("Ultima stima valida: Gumbel metodo dei momenti", u.ToolStripStatusLabel1.Text)
+            ' An add cancelled on an empty series leaves the value box empty; the data-decimals dialog still opens.
+            u.TabControl1.SelectedTab = u.TabPage1
+            Dim anteprima As String = Nothing
+            Using tm As New Timer With {.Interval = 50, .Enabled = True}
+                ' The question on resetting the estimate is closed; the dialog's preview is read, then it is cancelled.
+                AddHandler tm.Tick, Sub()
+                                        For Each d In Application.OpenForms.Cast(Of Form)().Where(Function(m) m.Modal).ToList()
+                                            If TypeOf d Is Decimali Then anteprima = DirectCast(d, Decimali).TextBox1.Text
+                                            d.Close()
+                                        Next
+                                    End Sub
+                u.StatTcev.Campione.LeggiArray(New Double() {})
+                serie.BindingNavigatorAddNewItem.PerformClick()
+                serie.CancelButton.PerformClick()
+                Assert.Equal("", serie.CurrTextBox.Text)
+                serie.DecDatoButton.PerformClick()
+            End Using
+            Assert.Equal("0.00", anteprima)
         Finally
             f.Close()
         End Try

@@ -269,7 +269,8 @@ Public Class SerieUser
 		ElseIf (sender Is DecAsimmetriaButton) Then
 			d = New Decimali(TipoCifreDecimali.Asimmetria, Double.Parse(AsimmetriaTextBox.Text, provider), provider)
 		ElseIf (sender Is DecDatoButton) Then
-			d = New Decimali(TipoCifreDecimali.DatoSerie, Double.Parse(CurrTextBox.Text, provider), provider)
+			' With no current value the box is empty; the preview then shows 0, as in the Calcoli panel.
+			d = New Decimali(TipoCifreDecimali.DatoSerie, If(CurrTextBox.Text = "", 0, Double.Parse(CurrTextBox.Text, provider)), provider)
 		End If
 
 		If (d IsNot Nothing) Then
