@@ -210,6 +210,9 @@ Public Class TerrainTests
         Dim pl = Ring(cEnumModel.tdPolyline, 0, 0, 3, 0, 3, 4)
         pl.ResizePolyLine(5)
         Assert.Equal(5, pl.Length(), 6)
+        pl = Ring(cEnumModel.tdPolyline, 0, 0, 10, 0, 10, 4)
+        pl.ResizePolyLine(5)
+        Assert.Equal({2, 2}, {pl.Count, pl.FindPoint(5, 0)})
         Dim tilt = Ring(cEnumModel.tdPoint, 0, 0, 1, 0, 0, 1, 1, 1)
         tilt.ChangePoint(2, , , 1) : tilt.ChangePoint(4, , , 1)
         Dim vd() As Double = Nothing, cx, cy, cz, vx, vy, vz As Double

@@ -937,7 +937,7 @@ Public Class PointList
             For i = 1 To Me.Count - 1
                 tD = cdist(Me.Vert(i), Me.Vert(i + 1))
                 tLength = tLength + tD
-                If tLength > Math.Abs(size) And i > 1 Then
+                If tLength > Math.Abs(size) Then
                     Me.Vert(i + 1) = ResizeLine(Me.Vert(i), Me.Vert(i + 1), tD - (tLength - Math.Abs(size)), 0)
                     Me.Count = i + 1
                     ReDim Preserve Me.Vert(Me.Count)
