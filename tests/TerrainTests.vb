@@ -170,6 +170,9 @@ Public Class TerrainTests
                 Assert.True(Math.Sqrt((x - x2) ^ 2 + (y - y2) ^ 2) >= 2)
             Next
         Next
+        ' Mode 3 drops only the point with no other within the radius, the last one included.
+        q = Ring(cEnumModel.tdPoint, 0, 0, 1, 0, 20, 0, 10, 10, 10, 11)
+        Assert.Equal({1, 4, 0}, {q.Reduce(3, 0, 0, 2), q.Count, q.FindPoint(20, 0)})
     End Sub
 
     ' Job 8: polygon operations on a 10 x 10 square and friends.

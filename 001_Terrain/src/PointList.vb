@@ -1325,7 +1325,7 @@ BOXHULL:
     End Sub
     ''' <summary>
     ''' Mode 1 drops every later vertex within xTol on X and yTol on Y of a kept one. Mode 2 drops
-    ''' every later vertex closer than Radius in XY. Mode 3 drops a vertex whose nearest later
+    ''' every later vertex closer than Radius in XY. Mode 3 drops a vertex whose nearest other
     ''' vertex lies farther than Radius. A mode outside 1..3 or a bad tolerance sets ecMissingData
     ''' and returns 0.
     ''' </summary>
@@ -1418,8 +1418,8 @@ BOXHULL:
                 tmpPt = Vert(i)
                 tmpDist = 1.0E+30
                 'Address of the starting point
-                For j = i + 1 To Count
-                    If Vert(j).t <> 1.0E+30 Then
+                For j = If(Mode = 3, 1, i + 1) To Count
+                    If Vert(j).t <> 1.0E+30 And j <> i Then
                         sDist = dist(tmpPt.X, tmpPt.Y, Vert(j).X, Vert(j).Y)
                         If Mode = 2 Then
                             If sDist < minDist Then
