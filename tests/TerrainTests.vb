@@ -562,6 +562,8 @@ Public Class TerrainTests
         Dim walls = g.ExtrudeOnMesh(7, down, Nothing)
         walls.GetExtents(x0, y0, z0, x1, y1, z1)
         Assert.Equal({4.0, 10.0}, {z0, z1})
+        ' The wall ring is closed: one quad, two triangles, for each side of the hull.
+        Assert.Equal(2 * g.GetPointList().GetConvexHull().Count, walls.TriangleCount)
     End Sub
 
     ' Job 20: resampling on a square grid, quads to triangles, B-spline surface, butterfly.

@@ -613,6 +613,12 @@ Partial Public Class TriangleMesh
             soli.Faces.Add(f)
             f = New cFace
         Next i
+        ' As in Extrude, the last quad joins the last column back to the first.
+        f.Indexes.Add(i)
+        f.Indexes.Add(FC + vc)
+        f.Indexes.Add(FC)
+        f.Indexes.Add(1)
+        soli.Faces.Add(f)
 
         ext0 = New TriangleMesh
         ext0 = soli.GetTriangleMesh()
