@@ -307,7 +307,7 @@ Partial Public Class TriangleMesh
                             End If
                         Next EdgeNum     'Now we have to check if other lines are crossing the triangle
                         If NumIntersect = 2 Then GoSub_AddLinea(RetPL, P0, P3, Retl)
-                        If NumIntersect = 1 Then Stop
+                        ' One crossing alone, where the edge only touches the face, adds no line.
                     End If
                 Next i2
                 'Return Intersection(s) for triangle formed by (p1,p2,p3)
@@ -360,7 +360,7 @@ Partial Public Class TriangleMesh
                             End If
                         Next EdgeNum     'Now we have to check if other lines are crossing the triangle
                         If NumIntersect = 2 Then GoSub_AddLinea(RetPL, P0, P3, Retl)
-                        If NumIntersect = 1 Then Stop
+                        ' One crossing alone, where the edge only touches the face, adds no line.
                     End If
                 Next
                 ' RetPlist is replaced only when the boxes overlap. If TriIdx is out of range or
@@ -473,7 +473,7 @@ Partial Public Class TriangleMesh
                             End If
                         Next EdgeNum     'Now we have to check if other lines are crossing the triangle
                         If NumIntersect = 2 Then GoSub_AddLinea(RetPL, P0, P3, Retl)
-                        If NumIntersect = 1 Then Stop
+                        ' One crossing alone, where the edge only touches the face, adds no line.
                     End If
                 Next i2
                 RetPlist = Retl
