@@ -277,6 +277,10 @@ Public Class DrawingJobsTests
         Assert.Equal({8, 1}, {UBound(B().Mcoord), UBound(B().VQCoord)})
         Assert.Equal({-50.0, 300, 180}, {B().Mcoord(8).x, B().Mcoord(8).Y, B().Mcoord(8).z})
         Assert.Equal(140, B().VQCoord(1).z)
+        ' Split into two polylines, the outline takes in no header coordinates of the second.
+        dxf.InsertRange(54, {"0", "SEQEND", "0", "POLYLINE", "8", "0", "66", "1", "10", "0.0", "20", "0.0"})
+        Import(WriteFile("basin2.dxf", dxf.ToArray()))
+        Assert.Equal({8, 1}, {UBound(B().Mcoord), UBound(B().VQCoord)})
 
         Import(BasinTxt())
         Assert.Equal({8, 3, 4}, {UBound(B().Mcoord), UBound(B().VQCoord), UBound(B().ACoord)})

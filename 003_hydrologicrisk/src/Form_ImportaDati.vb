@@ -258,6 +258,7 @@ Public Class Form_ImportaDati
         Dim rigaCoordinateY As String
         Dim sezioneEntita As Boolean = False
         Dim polilineaUnica As Boolean = False
+        Dim nuovaPolilinea As Boolean = False
 
         progressBar.Minimum = 0
         progressBar.Value = 0
@@ -329,6 +330,7 @@ Public Class Form_ImportaDati
                                 ' Contains also matches LWPOLYLINE.
                                 If rigaCoordinateY.Contains("POLYLINE") Then
                                     sezionePolilinea = True
+                                    nuovaPolilinea = True
                                 ElseIf rigaCoordinateY = "POINT" Then
                                     sezionePuntoLibero = True
                                 ElseIf rigaCoordinateY = "ENDSEC" Then
@@ -337,14 +339,17 @@ Public Class Form_ImportaDati
 
                             Else
                                 If sezionePolilinea Then
-                                    ' Only the first VERTEX in the file clears the list and the
-                                    ' pending point, which drops the POLYLINE header's own
-                                    ' coordinates. Later polylines append to the same list.
+                                    ' Only the first VERTEX in the file clears the list. The
+                                    ' first VERTEX of each polyline drops the pending point, the
+                                    ' POLYLINE header's own coordinates. Later polylines append
+                                    ' to the same list.
                                     If polilineaUnica = False Then
                                         polilineaUnica = True
                                         puntiPolilinea.Clear()
                                         punto = Nothing
                                     End If
+                                    If nuovaPolilinea Then punto = Nothing
+                                    nuovaPolilinea = False
                                 End If
                             End If
                     End Select
