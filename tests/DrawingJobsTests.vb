@@ -718,6 +718,14 @@ Public Class DrawingJobsTests
         v.EliminaNodo(v.Trv, v.Trv.Nodes.Find("1.ass", True)(0))
         Assert.Equal(1, UBound(B().AsteSecondarieCoord))
         Assert.Equal(7, B().AsteSecondarieCoord(1).Mcoord(1).x)
+        ' Deleting the channel shown in the grid empties the grid, so the next node's click does
+        ' not write it over the channel that moved into its place.
+        v.mnunuovaasta.PerformClick()
+        Bacino(1).AsteSecondarieCoord(2).Mcoord = {New Coord, New Coord With {.x = 9}}
+        Raise(v.Trv, "OnNodeMouseClick", New TreeNodeMouseClickEventArgs(v.Trv.Nodes.Find("1.ass", True)(0), MouseButtons.Left, 1, 0, 0))
+        v.mnuelimina.PerformClick()
+        Raise(v.Trv, "OnNodeMouseClick", New TreeNodeMouseClickEventArgs(v.Trv.Nodes.Find("asp", True)(0), MouseButtons.Left, 1, 0, 0))
+        Assert.Equal(9, B().AsteSecondarieCoord(1).Mcoord(1).x)
         v.mnunuovobacino.PerformClick()
         Assert.Equal(0, UBound(B().Mcoord))
         Assert.Equal("ivb", v.FG2.Tag)

@@ -250,6 +250,12 @@ Friend Class Form_Vertici
             Bacino(1).AsteSecondarieCoord(k) = Bacino(1).AsteSecondarieCoord(k + 1)
         Next
         ReDim Preserve Bacino(1).AsteSecondarieCoord(UBound(Bacino(1).AsteSecondarieCoord) - 1)
+        ' As in EliminaNodo, a grid that held the deleted channel is emptied, so Salva_FG2 does
+        ' not write it back.
+        If FG2.Tag = nodocorrente.Name Then
+            FG2.Tag = ""
+            Flex_LetCellText(FG2, 1, 1, FG2.Rows.Count - 1, FG2.Cols.Count - 1, "")
+        End If
         RinfrescaAlbero(Trv)
 
     End Sub
