@@ -285,15 +285,18 @@ Public Class CalculationJobsTests
                 .P_Durata12H = h(3) * (1 + d) : .P_Durata24H = h(4) * (1 + d)
             End With
         Next
-        Dim h10 As Object = Nothing
+        Dim h10 As Object = Nothing, ore As String() = Nothing
         ' A stored law with fewer return periods than the basin is grown to the basin's three.
         ReDim Preserve Legge_Pioggia(1)
         ConFinestra(Of Form_LeggePioggia)(Sub() Esegui(5230), Sub(f)
                                                                  f.SSCommand2.PerformClick()
                                                                  h10 = f.Fg3(1, 2)
+                                                                 ore = {f.Fg2(0, 3), f.Fg3(0, 6), f.Fg4(0, 6)}
                                                                  f.CmdOk.PerformClick()
                                                              End Sub)
         Assert.Equal(40.31, CDbl(h10), 2)
+        ' Columns 3 to 6 hold the 3, 6, 12 and 24-hour depths, and their headers say so.
+        Assert.Equal({"3", "24", "24"}, ore.Select(Function(t) t.Replace(Utility.Lr(50344, ""), "")))
         Assert.Equal(10S, Legge_Pioggia(1).TempoRitorno)
         Assert.Equal(0.33F, Legge_Pioggia(1).n)
         Assert.Equal(41.16, Legge_Pioggia(1).a, 2)

@@ -338,10 +338,10 @@ Friend Class Form_LeggePioggia
             Fg2.Cols.Count = 7
             Fg2(0, 1) = Lr(50499, "")
             Fg2(0, 2) = "H" & Lr(50500, "")
-            Fg2(0, 3) = CStr(1) & Lr(50344, "")
-            Fg2(0, 4) = CStr(3) & Lr(50344, "")
-            Fg2(0, 5) = CStr(6) & Lr(50344, "")
-            Fg2(0, 6) = CStr(12) & Lr(50344, "")
+            Fg2(0, 3) = CStr(3) & Lr(50344, "")
+            Fg2(0, 4) = CStr(6) & Lr(50344, "")
+            Fg2(0, 5) = CStr(12) & Lr(50344, "")
+            Fg2(0, 6) = CStr(24) & Lr(50344, "")
 
             Call SetFGridColWidth(Fg2, False, 6, False, True, 0)
         End With
@@ -352,10 +352,10 @@ Friend Class Form_LeggePioggia
             Fg3.Cols.Count = 7
             Fg3(0, 1) = Lr(50501, "")
             Fg3(0, 2) = "H" & Lr(50500, "")
-            Fg3(0, 3) = CStr(1) & Lr(50344, "")
-            Fg3(0, 4) = CStr(3) & Lr(50344, "")
-            Fg3(0, 5) = CStr(6) & Lr(50344, "")
-            Fg3(0, 6) = CStr(12) & Lr(50344, "")
+            Fg3(0, 3) = CStr(3) & Lr(50344, "")
+            Fg3(0, 4) = CStr(6) & Lr(50344, "")
+            Fg3(0, 5) = CStr(12) & Lr(50344, "")
+            Fg3(0, 6) = CStr(24) & Lr(50344, "")
 
             Call SetFGridColWidth(Fg3, False, 6, False, True, 0)
         End With
@@ -367,10 +367,10 @@ Friend Class Form_LeggePioggia
 
             Fg4(0, 1) = Lr(50501, "")
             Fg4(0, 2) = "H" & Lr(50500, "")
-            Fg4(0, 3) = CStr(1) & Lr(50344, "")
-            Fg4(0, 4) = CStr(3) & Lr(50344, "")
-            Fg4(0, 5) = CStr(6) & Lr(50344, "")
-            Fg4(0, 6) = CStr(12) & Lr(50344, "")
+            Fg4(0, 3) = CStr(3) & Lr(50344, "")
+            Fg4(0, 4) = CStr(6) & Lr(50344, "")
+            Fg4(0, 5) = CStr(12) & Lr(50344, "")
+            Fg4(0, 6) = CStr(24) & Lr(50344, "")
             Fg4(0, 7) = "a"
             Fg4(0, 8) = "n"
             Call SetFGridColWidth(Fg4, False, 8, False, True, 0)
